@@ -1,0 +1,4 @@
+Partial Class frmMailServers
+    Inherits DevExpress.XtraEditors.XtraForm
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class frmMain
+    Inherits DevExpress.XtraEditors.XtraForm
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class frmWorkerCtrl
+    Inherits DevExpress.XtraEditors.XtraForm
+
+End Class
