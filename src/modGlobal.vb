@@ -40,4 +40,35 @@ Module modGlobal
     Public fidAddNodesGroupID As Long = Nothing
     Public abortAddNodes As Boolean = False
 
+    'SRLog classes, as LU_LogClass holds them: 0 general, 1-6 the workers.
+    'Messages that are not tied to one worker are written as general (0).
+    Public Enum LogClass
+        Exception = 0
+    End Enum
+
+    Public Enum LogType
+        ProgramMessage = 0
+        System = 0
+    End Enum
+
+    Public Enum LogEntryType
+        [Error] = 0
+        Information = 0
+        Warning = 0
+    End Enum
+
+    Public Enum enumSvcType
+        Information = 0
+    End Enum
+
+    'Node_Class: 0 server, 1 workstation, 2 pingable device.
+    Public Enum NodeClass
+        cServer = 0
+    End Enum
+
+    'AlertClass 8 is the process alert.
+    Public Enum AlertType
+        ProcessAlert = 8
+    End Enum
+
 End Module
