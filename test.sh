@@ -12,7 +12,7 @@ if [ -n "$need" ]; then
   apt-get update -qq >/dev/null && DEBIAN_FRONTEND=noninteractive apt-get install -y -qq $need >/dev/null || { echo "apt-get failed"; echo "0 passed, 1 failed"; exit 1; }
 fi
 export MONO_IOMAP=all
-for p in stubs/SqlServer/SqlServer.vbproj tests/DaldaNia.Tests.vbproj; do
+for p in stubs/*/*.vbproj tests/DaldaNia.Tests.vbproj; do
   [ -f "$p" ] || continue
   dotnet build "$p" -nologo -v q 2>&1 | grep -E "error|rror\(s\)" | sort -u | tail -30
   [ "${PIPESTATUS[0]}" = 0 ] || { echo "build of $p failed"; echo "0 passed, 1 failed"; exit 1; }
