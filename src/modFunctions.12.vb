@@ -115,6 +115,147 @@ Partial Module modFunctions
 
 
     ''' <summary>
+    ''' Rebuilds the availability pie for ActiveNode from its PerfAvailability readings of the last
+    ''' AtAGlance_Grab_Size minutes: one slice of up and one of down readings.
+    ''' </summary>
+    Public Sub SnapshotAvailability()
+        Dim myConnection As SqlConnection
+        If My.Settings.Connect_Auth = True Then
+            myConnection = New SqlConnection("Data Source=" & My.Settings.Connect_Server & "\" & My.Settings.Connect_Instance & ";AttachDbFilename=" & My.Application.Info.DirectoryPath & "\Data\srdb2.mdf;User ID=" & My.Settings.Connect_Username & ";Password=" & My.Settings.Connect_Password & ";User Instance=True;Initial Catalog=srdb2;")
+        Else
+            myConnection = New SqlConnection("Data Source=" & My.Settings.Connect_Server & "\" & My.Settings.Connect_Instance & ";AttachDbFilename=" & My.Application.Info.DirectoryPath & "\Data\srdb2.mdf;Integrated Security=True;User Instance=True;Initial Catalog=srdb2;")
+        End If
+        Try
+            frmMain.chAvailability.Series.Clear()
+            Dim NodeRecord As New clsNode
+            NodeRecord.GetRecordByName(ActiveNode)
+            myConnection.Open()
+
+            Dim command3 As New SqlCommand("SELECT Result FROM PerfAvailability WHERE NodeID = @NodeID AND Reading BETWEEN DATEADD(minute,-@GrabSize,@StartTime) AND @EndTime", myConnection)
+            command3.Parameters.AddWithValue("@NodeID", NodeRecord.NodeID)
+            command3.Parameters.AddWithValue("@GrabSize", CInt(My.Settings.AtAGlance_Grab_Size))
+            command3.Parameters.AddWithValue("@StartTime", CurrentTime())
+            command3.Parameters.AddWithValue("@EndTime", CurrentTime())
+            Dim reader3 As SqlDataReader = command3.ExecuteReader(CommandBehavior.CloseConnection)
+
+            If reader3.HasRows = True Then
+                Dim TotalUp As Double = 0
+                Dim TotalDn As Double = 0
+                While reader3.Read
+                    If ToBin(reader3.Item("Result")) = 1 Then
+                        TotalUp += 1
+                    Else
+                        TotalDn += 1
+                    End If
+                End While
+
+                Dim TheSeries As New Series("Availability", IIf(My.Settings.Chart_3D = 0, ViewType.Pie3D, ViewType.Pie))
+                TheSeries.PointOptions.PointView = PointView.Values
+                TheSeries.Label.Visible = False
+                TheSeries.Points.Add(New SeriesPoint("Up", New Double() {TotalUp}))
+                TheSeries.Points.Add(New SeriesPoint("Down", New Double() {TotalDn}))
+                frmMain.chAvailability.Series.Add(TheSeries)
+            End If
+
+            command3.Dispose()
+            reader3.Close()
+        Catch Ex1 As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Fills the group tab's three charts for the monitored nodes of the group: alerts raised in
+    ''' the last 24 hours, availability (the share of up readings) and stress (the sum of the
+    ''' average processor, memory and pagefile loads), the last two over the last
+    ''' AtAGlance_Grab_Size minutes. A failure is logged and leaves the charts as far as built.
+    ''' </summary>
+    Sub BuildGroupAtAGlance(ByVal GroupID As Long)
+        Dim sqlConnection As SqlConnection
+        If My.Settings.Connect_Auth = True Then
+            sqlConnection = New SqlConnection("Data Source=" & My.Settings.Connect_Server & "\" & My.Settings.Connect_Instance & ";AttachDbFilename=" & My.Application.Info.DirectoryPath & "\Data\srdb2.mdf;User ID=" & My.Settings.Connect_Username & ";Password=" & My.Settings.Connect_Password & ";User Instance=True;Initial Catalog=srdb2;")
+        Else
+            sqlConnection = New SqlConnection("Data Source=" & My.Settings.Connect_Server & "\" & My.Settings.Connect_Instance & ";AttachDbFilename=" & My.Application.Info.DirectoryPath & "\Data\srdb2.mdf;Integrated Security=True;User Instance=True;Initial Catalog=srdb2;")
+        End If
+        Try
+            Dim sAlerts As New Series("Alerts", IIf(My.Settings.Chart_3D = 0, ViewType.Bar3D, ViewType.Bar))
+            Dim sHealth As New Series("Availability", IIf(My.Settings.Chart_3D = 0, ViewType.Bar3D, ViewType.Bar))
+            Dim sStress As New Series("Stress", ViewType.StackedArea)
+            sAlerts.Label.Visible = True
+            sHealth.Label.Visible = True
+            sStress.Label.Visible = False
+
+            sqlConnection.Open()
+            Dim sqlCommand As New SqlCommand("SELECT NodeID,Node_DisplayName,Node_Class FROM Nodes WHERE GroupID=@GroupID AND Node_Monitored=1 ORDER BY Node_Class,Node_DisplayName", sqlConnection)
+            sqlCommand.Parameters.AddWithValue("@GroupID", GroupID)
+            Dim sqlReader As SqlDataReader = sqlCommand.ExecuteReader()
+            Dim Nodes As New List(Of Object())
+            Do While sqlReader.Read
+                Nodes.Add(New Object() {sqlReader("NodeID"), sqlReader("Node_DisplayName"), sqlReader("Node_Class")})
+            Loop
+            sqlReader.Close()
+
+            For Each NodeRow As Object() In Nodes
+                ' Alerts raised in the last 24 hours.
+                Dim cmdCount As New SqlCommand("SELECT COUNT(*) AS Total FROM Alerts WHERE NodeID=@NodeID AND Occurred BETWEEN DATEADD(minute,-1440,@From) AND @To", sqlConnection)
+                cmdCount.Parameters.AddWithValue("@NodeID", NodeRow(0))
+                cmdCount.Parameters.AddWithValue("@From", CurrentTime())
+                cmdCount.Parameters.AddWithValue("@To", CurrentTime())
+                sqlReader = cmdCount.ExecuteReader()
+                If sqlReader.Read Then sAlerts.Points.Add(New SeriesPoint(NodeRow(1), New Double() {sqlReader("Total")}))
+                sqlReader.Close()
+
+                ' Availability, counted as ChartGroupAvailability counts it.
+                Dim cmdAvail As New SqlCommand("SELECT Result FROM PerfAvailability WHERE NodeID=@NodeID AND Reading BETWEEN DATEADD(minute,-@GrabSize,@From) AND @To", sqlConnection)
+                cmdAvail.Parameters.AddWithValue("@NodeID", NodeRow(0))
+                cmdAvail.Parameters.AddWithValue("@GrabSize", CInt(My.Settings.AtAGlance_Grab_Size))
+                cmdAvail.Parameters.AddWithValue("@From", CurrentTime())
+                cmdAvail.Parameters.AddWithValue("@To", CurrentTime())
+                sqlReader = cmdAvail.ExecuteReader()
+                Dim lTotal As Long = 0
+                Dim lUp As Long = 0
+                Do While sqlReader.Read
+                    lTotal += 1
+                    If ToBin(sqlReader("Result")) = 1 Then lUp += 1
+                Loop
+                sqlReader.Close()
+                If lTotal > 0 Then sHealth.Points.Add(New SeriesPoint(NodeRow(1), New Double() {CInt((lUp * 100) / lTotal)}))
+
+                ' Stress, for servers and workstations only, as ChartGroupStressIndex.
+                If NodeRow(2) < 2 Then
+                    Dim lRes As Long = 0
+                    For Each PerfTable As String In New String() {"PerfProcessor", "PerfMemory", "PerfPagefile"}
+                        Dim cmdAvg As New SqlCommand("SELECT AVG(LoadPer) AS AvgPer FROM " & PerfTable & " WHERE NodeID=@NodeID AND Reading BETWEEN DATEADD(minute,-@GrabSize,@From) AND @To", sqlConnection)
+                        cmdAvg.Parameters.AddWithValue("@NodeID", NodeRow(0))
+                        cmdAvg.Parameters.AddWithValue("@GrabSize", CInt(My.Settings.AtAGlance_Grab_Size))
+                        cmdAvg.Parameters.AddWithValue("@From", CurrentTime())
+                        cmdAvg.Parameters.AddWithValue("@To", CurrentTime())
+                        sqlReader = cmdAvg.ExecuteReader()
+                        If sqlReader.Read AndAlso Not IsDBNull(sqlReader("AvgPer")) Then lRes += sqlReader("AvgPer")
+                        sqlReader.Close()
+                    Next
+                    sStress.Points.Add(New SeriesPoint(NodeRow(1), New Double() {lRes}))
+                End If
+            Next
+            sqlConnection.Close()
+
+            frmMain.chGroupAlerts24Hours.Series.Add(sAlerts)
+            frmMain.chGroupHealth.Series.Add(sHealth)
+            frmMain.chGroupStress.Series.Add(sStress)
+            If My.Settings.Chart_3D = 0 Then
+                CType(CType(frmMain.chGroupHealth.Diagram, XYDiagram3D).AxisY.Label, AxisLabel).EndText = "%"
+                CType(CType(frmMain.chGroupAlerts24Hours.Diagram, XYDiagram3D).AxisX.Label, AxisLabel).Angle = 270
+                CType(CType(frmMain.chGroupHealth.Diagram, XYDiagram3D).AxisX.Label, AxisLabel).Angle = 270
+            Else
+                CType(frmMain.chGroupHealth.Diagram, XYDiagram).AxisY.Label.EndText = "%"
+                CType(frmMain.chGroupAlerts24Hours.Diagram, XYDiagram).AxisX.Label.Angle = 270
+                CType(frmMain.chGroupHealth.Diagram, XYDiagram).AxisX.Label.Angle = 270
+            End If
+        Catch excError As Exception
+            SRLog(excError.Message, 0)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' In VB, CType(True, Integer) is -1, so Abs turns True into 1 and leaves False as 0.
     ''' </summary>
     Public Function BoolToBin(ByVal BooleanIn As Boolean) As Integer
