@@ -6,7 +6,7 @@ set -u
 cd "$(dirname "$0")"
 export MONO_IOMAP=all
 OUT="$(pwd)/src/bin/Debug/net48"
-[ -f "$OUT/DaldaNia.exe" ] || { for p in stubs/*/*.vbproj src/DaldaNia.vbproj; do dotnet build "$p" -nologo -v q || exit 1; done; }
+for p in stubs/*/*.vbproj src/DaldaNia.vbproj; do dotnet build "$p" -nologo -v q >/dev/null || { echo "build of $p failed"; exit 1; }; done
 . stubs/services.sh
 start_services "$OUT"
 trap stop_services EXIT
