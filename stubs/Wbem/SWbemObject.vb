@@ -7,7 +7,8 @@ Namespace WbemScripting
     ''' <summary>
     ''' Properties are reached through the VB late binder's dynamic path (obj.Caption, obj.Roles(0)); the methods
     ''' are plain members, so ByRef out values come back to the caller. Values are typed as the scripting API
-    ''' gives them: uint64 and datetime as strings, other numbers as Integer, arrays as Object().
+    ''' gives them through COM: uint64 and datetime as strings, other numbers as Integer, arrays as Object(), and
+    ''' a null property (a VT_NULL variant) as DBNull.Value, whose ToString is "".
     ''' </summary>
     Public Class SWbemObject
         Inherits DynamicObject
@@ -18,11 +19,11 @@ Namespace WbemScripting
         Friend Sub New(ByVal className As String, ParamArray namesAndValues() As Object)
             Me.ClassName = className
             For index As Integer = 0 To namesAndValues.Length - 2 Step 2
-                Values(CStr(namesAndValues(index))) = namesAndValues(index + 1)
+                Values(CStr(namesAndValues(index))) = If(namesAndValues(index + 1), DBNull.Value)
             Next
         End Sub
 
-        ''' <summary>A property the class has but this host lacks is held as Nothing; any other name is a missing member.</summary>
+        ''' <summary>A property the class has but this host lacks is null (DBNull.Value); any other name is a missing member.</summary>
         Public Overrides Function TryGetMember(ByVal binder As GetMemberBinder, ByRef result As Object) As Boolean
             Return Values.TryGetValue(binder.Name, result)
         End Function
@@ -96,7 +97,7 @@ Namespace WbemScripting
         End Function
 
         Private Function Has(ByVal name As String, ByVal value As String) As Boolean
-            Return value.Equals(CStr(Values(name)), StringComparison.OrdinalIgnoreCase)
+            Return value.Equals(Convert.ToString(Values(name)), StringComparison.OrdinalIgnoreCase)
         End Function
 
         Private Function SetService(ByVal column As String, ByVal value As String) As Integer

@@ -58,7 +58,7 @@ Namespace WbemScripting
         ' Null never matches. Numbers compare as numbers, CIM datetimes on their yyyyMMddHHmmss part (the offset, even
         ' a "+-300" one, is not read), Booleans as Booleans, and other text without regard to case.
         Private Function Compare(ByVal value As Object, ByVal op As String, ByVal literal As Object) As Boolean
-            If value Is Nothing Then Return False
+            If value Is Nothing OrElse IsDBNull(value) Then Return False
             Dim order As Integer, left As Double, right As Double
             If TypeOf literal Is Boolean Then
                 order = CBool(value).CompareTo(CBool(literal))

@@ -76,9 +76,9 @@ Namespace DevExpress.XtraCharts
 
         Friend Function Text(ByVal Value As Double) As String
             Select Case Format
-                Case NumericFormat.Number : Return Value.ToString("N" & Precision)
-                Case NumericFormat.FixedPoint : Return Value.ToString("F" & Precision)
-                Case Else : Return Value.ToString("G")
+                Case NumericFormat.Number : Return Value.ToString("N" & Math.Max(0, Precision))
+                Case NumericFormat.FixedPoint : Return Value.ToString("F" & Math.Max(0, Precision))
+                Case Else : Return Math.Round(Value, Math.Max(0, Math.Min(15, Precision))).ToString("G")
             End Select
         End Function
     End Class

@@ -10,17 +10,11 @@ Namespace DevExpress.XtraEditors.Repository
         Implements ISupportInitialize
         Private fInit As Integer
         Friend Event Changed As EventHandler
-        Public Property Name As String = ""
-        Public Property AutoHeight As Boolean = True
-        Public ReadOnly Property Appearance As New DevExpress.Utils.AppearanceObject
-        Private fReadOnly As Boolean
-        Public Property [ReadOnly] As Boolean
+        ' True between BeginInit and EndInit: the editor raises no events then.
+        Friend ReadOnly Property IsLoading As Boolean
             Get
-                Return fReadOnly
+                Return fInit > 0
             End Get
-            Set(value As Boolean)
-                fReadOnly = value : OnChanged()
-            End Set
         End Property
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
             fInit += 1
@@ -53,14 +47,11 @@ Namespace DevExpress.XtraEditors.Repository
                 fMaximum = value : OnChanged()
             End Set
         End Property
-        Public Property [Step] As Integer = 1
-        Public Property ShowTitle As Boolean
-        Public Property PercentView As Boolean = True
     End Class
 
     Public Class RepositoryItemTextEdit
         Inherits RepositoryItem
-        Private fPasswordChar As Char, fMaxLength As Integer
+        Private fPasswordChar As Char
         Public ReadOnly Property Mask As New DevExpress.XtraEditors.Mask.MaskProperties
         Public Property PasswordChar As Char
             Get
@@ -68,14 +59,6 @@ Namespace DevExpress.XtraEditors.Repository
             End Get
             Set(value As Char)
                 fPasswordChar = value : OnChanged()
-            End Set
-        End Property
-        Public Property MaxLength As Integer
-            Get
-                Return fMaxLength
-            End Get
-            Set(value As Integer)
-                fMaxLength = value : OnChanged()
             End Set
         End Property
     End Class

@@ -1,0 +1,27 @@
+' Stand-in for DevExpress WinForms (DevExpress.XtraTab), written from the program's calls.
+Imports System.ComponentModel
+
+Namespace DevExpress.XtraTab
+
+    Public Class XtraTabPage
+        Inherits TabPage
+    End Class
+
+    Public Class XtraTabControl
+        Inherits TabControl
+        Implements ISupportInitialize
+        Public Property SelectedTabPage As XtraTabPage
+            Get
+                Return TryCast(SelectedTab, XtraTabPage)
+            End Get
+            Set(value As XtraTabPage)
+                SelectedTab = value
+            End Set
+        End Property
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
+    End Class
+
+End Namespace
