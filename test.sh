@@ -21,7 +21,7 @@ OUT="$ROOT/tests/bin/Debug/net48"
 . "$ROOT/stubs/services.sh"
 start_services "$OUT"
 trap stop_services EXIT
-rm -f "$OUT/results.xml"
+rm -f "$OUT/results.xml" "$OUT/Data/srdb2.mdf"
 ( cd "$OUT" && xvfb-run -a -s "-screen 0 1600x1000x24" mono xunit.console.exe DaldaNia.Tests.dll -parallel none -noshadow -xml results.xml )
 python3 - "$OUT/results.xml" <<'PY'
 import sys, xml.etree.ElementTree as ET
