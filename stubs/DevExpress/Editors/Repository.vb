@@ -10,6 +10,7 @@ Namespace DevExpress.XtraEditors.Repository
         Implements ISupportInitialize
         Private fInit As Integer
         Friend Event Changed As EventHandler
+        Public Property Name As String = ""
         ' True between BeginInit and EndInit: the editor raises no events then.
         Friend ReadOnly Property IsLoading As Boolean
             Get
