@@ -799,47 +799,47 @@ Partial Class frmMain
         'LayoutControlGroup1
         Me.LayoutControlGroup1.Items.AddRange(New DevExpress.XtraLayout.BaseLayoutItem() {Me.LayoutControlItem8, Me.LayoutControlItem7, Me.LayoutControlItem2, Me.LayoutControlItem1, Me.LayoutControlItem6, Me.LayoutControlItem4, Me.LayoutControlItem3, Me.LayoutControlItem5})
         Me.LayoutControlGroup1.Name = "LayoutControlGroup1"
-        Me.LayoutControlGroup1.Size = New System.Drawing.Size(1200, 600)
+        Me.LayoutControlGroup1.Size = New System.Drawing.Size(1200, 700)
         Me.LayoutControlGroup1.TextVisible = False
         Me.LayoutControlItem8.Control = Me.cmdBrowserBack
         Me.LayoutControlItem8.Location = New System.Drawing.Point(0, 0)
         Me.LayoutControlItem8.Name = "LayoutControlItem8"
-        Me.LayoutControlItem8.Size = New System.Drawing.Size(80, 26)
+        Me.LayoutControlItem8.Size = New System.Drawing.Size(90, 36)
         Me.LayoutControlItem8.TextVisible = False
         Me.LayoutControlItem7.Control = Me.cmdBrowserForward
-        Me.LayoutControlItem7.Location = New System.Drawing.Point(80, 0)
+        Me.LayoutControlItem7.Location = New System.Drawing.Point(90, 0)
         Me.LayoutControlItem7.Name = "LayoutControlItem7"
-        Me.LayoutControlItem7.Size = New System.Drawing.Size(80, 26)
+        Me.LayoutControlItem7.Size = New System.Drawing.Size(90, 36)
         Me.LayoutControlItem7.TextVisible = False
         Me.LayoutControlItem2.Control = Me.txtURL
-        Me.LayoutControlItem2.Location = New System.Drawing.Point(160, 0)
+        Me.LayoutControlItem2.Location = New System.Drawing.Point(180, 0)
         Me.LayoutControlItem2.Name = "LayoutControlItem2"
-        Me.LayoutControlItem2.Size = New System.Drawing.Size(720, 26)
+        Me.LayoutControlItem2.Size = New System.Drawing.Size(660, 36)
         Me.LayoutControlItem2.Text = "Address:"
         Me.LayoutControlItem1.Control = Me.cmdBrowserGo
-        Me.LayoutControlItem1.Location = New System.Drawing.Point(880, 0)
+        Me.LayoutControlItem1.Location = New System.Drawing.Point(840, 0)
         Me.LayoutControlItem1.Name = "LayoutControlItem1"
-        Me.LayoutControlItem1.Size = New System.Drawing.Size(80, 26)
+        Me.LayoutControlItem1.Size = New System.Drawing.Size(90, 36)
         Me.LayoutControlItem1.TextVisible = False
         Me.LayoutControlItem6.Control = Me.cmdBrowserPrint
-        Me.LayoutControlItem6.Location = New System.Drawing.Point(960, 0)
+        Me.LayoutControlItem6.Location = New System.Drawing.Point(930, 0)
         Me.LayoutControlItem6.Name = "LayoutControlItem6"
-        Me.LayoutControlItem6.Size = New System.Drawing.Size(80, 26)
+        Me.LayoutControlItem6.Size = New System.Drawing.Size(90, 36)
         Me.LayoutControlItem6.TextVisible = False
         Me.LayoutControlItem4.Control = Me.cmdBrowserSave
-        Me.LayoutControlItem4.Location = New System.Drawing.Point(1040, 0)
+        Me.LayoutControlItem4.Location = New System.Drawing.Point(1020, 0)
         Me.LayoutControlItem4.Name = "LayoutControlItem4"
-        Me.LayoutControlItem4.Size = New System.Drawing.Size(80, 26)
+        Me.LayoutControlItem4.Size = New System.Drawing.Size(90, 36)
         Me.LayoutControlItem4.TextVisible = False
         Me.LayoutControlItem3.Control = Me.cmdBrowserEmail
-        Me.LayoutControlItem3.Location = New System.Drawing.Point(1120, 0)
+        Me.LayoutControlItem3.Location = New System.Drawing.Point(1110, 0)
         Me.LayoutControlItem3.Name = "LayoutControlItem3"
-        Me.LayoutControlItem3.Size = New System.Drawing.Size(80, 26)
+        Me.LayoutControlItem3.Size = New System.Drawing.Size(90, 36)
         Me.LayoutControlItem3.TextVisible = False
         Me.LayoutControlItem5.Control = Me.wbMain
-        Me.LayoutControlItem5.Location = New System.Drawing.Point(0, 26)
+        Me.LayoutControlItem5.Location = New System.Drawing.Point(0, 36)
         Me.LayoutControlItem5.Name = "LayoutControlItem5"
-        Me.LayoutControlItem5.Size = New System.Drawing.Size(1200, 574)
+        Me.LayoutControlItem5.Size = New System.Drawing.Size(1200, 664)
         Me.LayoutControlItem5.TextVisible = False
         'lcNodeAtAGlance
         Me.lcNodeAtAGlance.Controls.Add(Me.chAvailability)
@@ -856,56 +856,48 @@ Partial Class frmMain
         'LayoutControlGroup2
         Me.LayoutControlGroup2.Items.AddRange(New DevExpress.XtraLayout.BaseLayoutItem() {Me.LayoutControlItem16, Me.LayoutControlItem15, Me.LayoutControlItem14, Me.LayoutControlItem13, Me.LayoutControlItem12, Me.LayoutControlItem11, Me.LayoutControlItem10, Me.LayoutControlItem9})
         Me.LayoutControlGroup2.Name = "LayoutControlGroup2"
-        Me.LayoutControlGroup2.Size = New System.Drawing.Size(1200, 600)
+        Me.LayoutControlGroup2.Size = New System.Drawing.Size(1200, 700)
         Me.LayoutControlGroup2.TextVisible = False
         Me.LayoutControlItem16.Control = Me.chAvailability
         Me.LayoutControlItem16.Location = New System.Drawing.Point(0, 0)
         Me.LayoutControlItem16.Name = "LayoutControlItem16"
-        Me.LayoutControlItem16.Size = New System.Drawing.Size(600, 150)
+        Me.LayoutControlItem16.Size = New System.Drawing.Size(600, 175)
         Me.LayoutControlItem16.Text = "Availability"
-        Me.LayoutControlItem16.TextLocation = DevExpress.Utils.Locations.Top
         Me.LayoutControlItem15.Control = Me.chRoundTrip
         Me.LayoutControlItem15.Location = New System.Drawing.Point(600, 0)
         Me.LayoutControlItem15.Name = "LayoutControlItem15"
-        Me.LayoutControlItem15.Size = New System.Drawing.Size(600, 150)
+        Me.LayoutControlItem15.Size = New System.Drawing.Size(600, 175)
         Me.LayoutControlItem15.Text = "Response Time"
-        Me.LayoutControlItem15.TextLocation = DevExpress.Utils.Locations.Top
         Me.LayoutControlItem14.Control = Me.chCPU
-        Me.LayoutControlItem14.Location = New System.Drawing.Point(0, 150)
+        Me.LayoutControlItem14.Location = New System.Drawing.Point(0, 175)
         Me.LayoutControlItem14.Name = "LayoutControlItem14"
-        Me.LayoutControlItem14.Size = New System.Drawing.Size(600, 150)
+        Me.LayoutControlItem14.Size = New System.Drawing.Size(600, 175)
         Me.LayoutControlItem14.Text = "Processor"
-        Me.LayoutControlItem14.TextLocation = DevExpress.Utils.Locations.Top
         Me.LayoutControlItem13.Control = Me.chCPUInst
-        Me.LayoutControlItem13.Location = New System.Drawing.Point(600, 150)
+        Me.LayoutControlItem13.Location = New System.Drawing.Point(600, 175)
         Me.LayoutControlItem13.Name = "LayoutControlItem13"
-        Me.LayoutControlItem13.Size = New System.Drawing.Size(600, 150)
+        Me.LayoutControlItem13.Size = New System.Drawing.Size(600, 175)
         Me.LayoutControlItem13.Text = "Processor Instances"
-        Me.LayoutControlItem13.TextLocation = DevExpress.Utils.Locations.Top
         Me.LayoutControlItem12.Control = Me.chMemory
-        Me.LayoutControlItem12.Location = New System.Drawing.Point(0, 300)
+        Me.LayoutControlItem12.Location = New System.Drawing.Point(0, 350)
         Me.LayoutControlItem12.Name = "LayoutControlItem12"
-        Me.LayoutControlItem12.Size = New System.Drawing.Size(600, 150)
+        Me.LayoutControlItem12.Size = New System.Drawing.Size(600, 175)
         Me.LayoutControlItem12.Text = "Memory"
-        Me.LayoutControlItem12.TextLocation = DevExpress.Utils.Locations.Top
         Me.LayoutControlItem11.Control = Me.chPagefile
-        Me.LayoutControlItem11.Location = New System.Drawing.Point(600, 300)
+        Me.LayoutControlItem11.Location = New System.Drawing.Point(600, 350)
         Me.LayoutControlItem11.Name = "LayoutControlItem11"
-        Me.LayoutControlItem11.Size = New System.Drawing.Size(600, 150)
+        Me.LayoutControlItem11.Size = New System.Drawing.Size(600, 175)
         Me.LayoutControlItem11.Text = "Pagefile"
-        Me.LayoutControlItem11.TextLocation = DevExpress.Utils.Locations.Top
         Me.LayoutControlItem10.Control = Me.chDisks
-        Me.LayoutControlItem10.Location = New System.Drawing.Point(0, 450)
+        Me.LayoutControlItem10.Location = New System.Drawing.Point(0, 525)
         Me.LayoutControlItem10.Name = "LayoutControlItem10"
-        Me.LayoutControlItem10.Size = New System.Drawing.Size(600, 150)
+        Me.LayoutControlItem10.Size = New System.Drawing.Size(600, 175)
         Me.LayoutControlItem10.Text = "Disks"
-        Me.LayoutControlItem10.TextLocation = DevExpress.Utils.Locations.Top
         Me.LayoutControlItem9.Control = Me.chDiskTrend
-        Me.LayoutControlItem9.Location = New System.Drawing.Point(600, 450)
+        Me.LayoutControlItem9.Location = New System.Drawing.Point(600, 525)
         Me.LayoutControlItem9.Name = "LayoutControlItem9"
-        Me.LayoutControlItem9.Size = New System.Drawing.Size(600, 150)
+        Me.LayoutControlItem9.Size = New System.Drawing.Size(600, 175)
         Me.LayoutControlItem9.Text = "Disk Trend"
-        Me.LayoutControlItem9.TextLocation = DevExpress.Utils.Locations.Top
         'LayoutControl1
         Me.LayoutControl1.Controls.Add(Me.TableLayoutPanel1)
         Me.LayoutControl1.Controls.Add(Me.gcGroupAlerts)
@@ -915,19 +907,18 @@ Partial Class frmMain
         'LayoutControlGroup3
         Me.LayoutControlGroup3.Items.AddRange(New DevExpress.XtraLayout.BaseLayoutItem() {Me.LayoutControlItem17, Me.LayoutControlItem18})
         Me.LayoutControlGroup3.Name = "LayoutControlGroup3"
-        Me.LayoutControlGroup3.Size = New System.Drawing.Size(1200, 600)
+        Me.LayoutControlGroup3.Size = New System.Drawing.Size(1200, 700)
         Me.LayoutControlGroup3.TextVisible = False
         Me.LayoutControlItem17.Control = Me.TableLayoutPanel1
         Me.LayoutControlItem17.Location = New System.Drawing.Point(0, 0)
         Me.LayoutControlItem17.Name = "LayoutControlItem17"
-        Me.LayoutControlItem17.Size = New System.Drawing.Size(1200, 300)
+        Me.LayoutControlItem17.Size = New System.Drawing.Size(1200, 400)
         Me.LayoutControlItem17.TextVisible = False
         Me.LayoutControlItem18.Control = Me.gcGroupAlerts
-        Me.LayoutControlItem18.Location = New System.Drawing.Point(0, 300)
+        Me.LayoutControlItem18.Location = New System.Drawing.Point(0, 400)
         Me.LayoutControlItem18.Name = "LayoutControlItem18"
         Me.LayoutControlItem18.Size = New System.Drawing.Size(1200, 300)
         Me.LayoutControlItem18.Text = "Alerts"
-        Me.LayoutControlItem18.TextLocation = DevExpress.Utils.Locations.Top
         'lcNodeExplorer
         Me.lcNodeExplorer.Controls.Add(Me.tlNodeExplorer)
         Me.lcNodeExplorer.Controls.Add(Me.gcNodeAlerts)
@@ -937,19 +928,18 @@ Partial Class frmMain
         'LayoutControlGroup5
         Me.LayoutControlGroup5.Items.AddRange(New DevExpress.XtraLayout.BaseLayoutItem() {Me.LayoutControlItem32, Me.LayoutControlItem33})
         Me.LayoutControlGroup5.Name = "LayoutControlGroup5"
-        Me.LayoutControlGroup5.Size = New System.Drawing.Size(1200, 600)
+        Me.LayoutControlGroup5.Size = New System.Drawing.Size(1200, 700)
         Me.LayoutControlGroup5.TextVisible = False
         Me.LayoutControlItem32.Control = Me.tlNodeExplorer
         Me.LayoutControlItem32.Location = New System.Drawing.Point(0, 0)
         Me.LayoutControlItem32.Name = "LayoutControlItem32"
-        Me.LayoutControlItem32.Size = New System.Drawing.Size(1200, 380)
+        Me.LayoutControlItem32.Size = New System.Drawing.Size(1200, 450)
         Me.LayoutControlItem32.TextVisible = False
         Me.LayoutControlItem33.Control = Me.gcNodeAlerts
-        Me.LayoutControlItem33.Location = New System.Drawing.Point(0, 380)
+        Me.LayoutControlItem33.Location = New System.Drawing.Point(0, 450)
         Me.LayoutControlItem33.Name = "LayoutControlItem33"
-        Me.LayoutControlItem33.Size = New System.Drawing.Size(1200, 220)
+        Me.LayoutControlItem33.Size = New System.Drawing.Size(1200, 250)
         Me.LayoutControlItem33.Text = "Alerts"
-        Me.LayoutControlItem33.TextLocation = DevExpress.Utils.Locations.Top
         'lcRunReports
         Me.lcRunReports.Controls.Add(Me.lstReportName)
         Me.lcRunReports.Controls.Add(Me.rgReportType)
@@ -979,124 +969,121 @@ Partial Class frmMain
         'LayoutControlGroup4
         Me.LayoutControlGroup4.Items.AddRange(New DevExpress.XtraLayout.BaseLayoutItem() {Me.LayoutControlItem28, Me.LayoutControlItem25, Me.LayoutControlItem24, Me.LayoutControlItem27, Me.LayoutControlItem26, Me.LayoutControlItem42, Me.LayoutControlItem23, Me.LayoutControlItem22, Me.LayoutControlItem21, Me.LayoutControlItem20, Me.LayoutControlItem19, Me.LayoutControlItem40, Me.LayoutControlItem39, Me.LayoutControlItem38, Me.LayoutControlItem36, Me.LayoutControlItem35, Me.LayoutControlItem37, Me.LayoutControlItem34, Me.LayoutControlItem31, Me.LayoutControlItem41, Me.LayoutControlItem30, Me.LayoutControlItem29, Me.EmptySpaceItem1})
         Me.LayoutControlGroup4.Name = "LayoutControlGroup4"
-        Me.LayoutControlGroup4.Size = New System.Drawing.Size(1200, 600)
+        Me.LayoutControlGroup4.Size = New System.Drawing.Size(1200, 700)
         Me.LayoutControlGroup4.TextVisible = False
         Me.LayoutControlItem28.Control = Me.lstReportName
         Me.LayoutControlItem28.Location = New System.Drawing.Point(0, 0)
         Me.LayoutControlItem28.Name = "LayoutControlItem28"
-        Me.LayoutControlItem28.Size = New System.Drawing.Size(1200, 24)
+        Me.LayoutControlItem28.Size = New System.Drawing.Size(1200, 31)
         Me.LayoutControlItem28.Text = "Report Name:"
         Me.LayoutControlItem25.Control = Me.rgReportType
-        Me.LayoutControlItem25.Location = New System.Drawing.Point(0, 24)
+        Me.LayoutControlItem25.Location = New System.Drawing.Point(0, 31)
         Me.LayoutControlItem25.Name = "LayoutControlItem25"
-        Me.LayoutControlItem25.Size = New System.Drawing.Size(600, 270)
+        Me.LayoutControlItem25.Size = New System.Drawing.Size(600, 217)
         Me.LayoutControlItem25.Text = "Report Type:"
-        Me.LayoutControlItem25.TextLocation = DevExpress.Utils.Locations.Top
         Me.LayoutControlItem24.Control = Me.rgReportPeriod
-        Me.LayoutControlItem24.Location = New System.Drawing.Point(600, 24)
+        Me.LayoutControlItem24.Location = New System.Drawing.Point(600, 31)
         Me.LayoutControlItem24.Name = "LayoutControlItem24"
-        Me.LayoutControlItem24.Size = New System.Drawing.Size(600, 270)
+        Me.LayoutControlItem24.Size = New System.Drawing.Size(600, 217)
         Me.LayoutControlItem24.Text = "Period:"
-        Me.LayoutControlItem24.TextLocation = DevExpress.Utils.Locations.Top
         Me.LayoutControlItem27.Control = Me.lstReportGroup
-        Me.LayoutControlItem27.Location = New System.Drawing.Point(0, 294)
+        Me.LayoutControlItem27.Location = New System.Drawing.Point(0, 248)
         Me.LayoutControlItem27.Name = "LayoutControlItem27"
-        Me.LayoutControlItem27.Size = New System.Drawing.Size(400, 24)
+        Me.LayoutControlItem27.Size = New System.Drawing.Size(400, 31)
         Me.LayoutControlItem27.Text = "Group:"
         Me.LayoutControlItem26.Control = Me.lstReportNode
-        Me.LayoutControlItem26.Location = New System.Drawing.Point(400, 294)
+        Me.LayoutControlItem26.Location = New System.Drawing.Point(400, 248)
         Me.LayoutControlItem26.Name = "LayoutControlItem26"
-        Me.LayoutControlItem26.Size = New System.Drawing.Size(400, 24)
+        Me.LayoutControlItem26.Size = New System.Drawing.Size(400, 31)
         Me.LayoutControlItem26.Text = "Node:"
         Me.LayoutControlItem42.Control = Me.lstReportBranding
-        Me.LayoutControlItem42.Location = New System.Drawing.Point(800, 294)
+        Me.LayoutControlItem42.Location = New System.Drawing.Point(800, 248)
         Me.LayoutControlItem42.Name = "LayoutControlItem42"
-        Me.LayoutControlItem42.Size = New System.Drawing.Size(400, 24)
+        Me.LayoutControlItem42.Size = New System.Drawing.Size(400, 31)
         Me.LayoutControlItem42.Text = "Branding:"
         Me.LayoutControlItem23.Control = Me.dtReportStartDate
-        Me.LayoutControlItem23.Location = New System.Drawing.Point(0, 318)
+        Me.LayoutControlItem23.Location = New System.Drawing.Point(0, 279)
         Me.LayoutControlItem23.Name = "LayoutControlItem23"
-        Me.LayoutControlItem23.Size = New System.Drawing.Size(300, 24)
+        Me.LayoutControlItem23.Size = New System.Drawing.Size(300, 31)
         Me.LayoutControlItem23.Text = "Start Date:"
         Me.LayoutControlItem22.Control = Me.dtReportStartTime
-        Me.LayoutControlItem22.Location = New System.Drawing.Point(300, 318)
+        Me.LayoutControlItem22.Location = New System.Drawing.Point(300, 279)
         Me.LayoutControlItem22.Name = "LayoutControlItem22"
-        Me.LayoutControlItem22.Size = New System.Drawing.Size(300, 24)
+        Me.LayoutControlItem22.Size = New System.Drawing.Size(300, 31)
         Me.LayoutControlItem22.Text = "Start Time:"
         Me.LayoutControlItem21.Control = Me.dtReportEndDate
-        Me.LayoutControlItem21.Location = New System.Drawing.Point(600, 318)
+        Me.LayoutControlItem21.Location = New System.Drawing.Point(600, 279)
         Me.LayoutControlItem21.Name = "LayoutControlItem21"
-        Me.LayoutControlItem21.Size = New System.Drawing.Size(300, 24)
+        Me.LayoutControlItem21.Size = New System.Drawing.Size(300, 31)
         Me.LayoutControlItem21.Text = "End Date:"
         Me.LayoutControlItem20.Control = Me.dtReportEndTime
-        Me.LayoutControlItem20.Location = New System.Drawing.Point(900, 318)
+        Me.LayoutControlItem20.Location = New System.Drawing.Point(900, 279)
         Me.LayoutControlItem20.Name = "LayoutControlItem20"
-        Me.LayoutControlItem20.Size = New System.Drawing.Size(300, 24)
+        Me.LayoutControlItem20.Size = New System.Drawing.Size(300, 31)
         Me.LayoutControlItem20.Text = "End Time:"
         Me.LayoutControlItem19.Control = Me.chkReportSaveAs
-        Me.LayoutControlItem19.Location = New System.Drawing.Point(0, 342)
+        Me.LayoutControlItem19.Location = New System.Drawing.Point(0, 310)
         Me.LayoutControlItem19.Name = "LayoutControlItem19"
-        Me.LayoutControlItem19.Size = New System.Drawing.Size(200, 24)
+        Me.LayoutControlItem19.Size = New System.Drawing.Size(200, 36)
         Me.LayoutControlItem19.TextVisible = False
         Me.LayoutControlItem40.Control = Me.txtReportSaveTo
-        Me.LayoutControlItem40.Location = New System.Drawing.Point(200, 342)
+        Me.LayoutControlItem40.Location = New System.Drawing.Point(200, 310)
         Me.LayoutControlItem40.Name = "LayoutControlItem40"
-        Me.LayoutControlItem40.Size = New System.Drawing.Size(900, 24)
+        Me.LayoutControlItem40.Size = New System.Drawing.Size(900, 36)
         Me.LayoutControlItem40.Text = "Folder:"
         Me.LayoutControlItem39.Control = Me.cmdReportBrowse
-        Me.LayoutControlItem39.Location = New System.Drawing.Point(1100, 342)
+        Me.LayoutControlItem39.Location = New System.Drawing.Point(1100, 310)
         Me.LayoutControlItem39.Name = "LayoutControlItem39"
-        Me.LayoutControlItem39.Size = New System.Drawing.Size(100, 24)
+        Me.LayoutControlItem39.Size = New System.Drawing.Size(100, 36)
         Me.LayoutControlItem39.TextVisible = False
         Me.LayoutControlItem38.Control = Me.chkReportEmail
-        Me.LayoutControlItem38.Location = New System.Drawing.Point(0, 366)
+        Me.LayoutControlItem38.Location = New System.Drawing.Point(0, 346)
         Me.LayoutControlItem38.Name = "LayoutControlItem38"
-        Me.LayoutControlItem38.Size = New System.Drawing.Size(200, 24)
+        Me.LayoutControlItem38.Size = New System.Drawing.Size(200, 31)
         Me.LayoutControlItem38.TextVisible = False
         Me.LayoutControlItem36.Control = Me.txtReportSubject
-        Me.LayoutControlItem36.Location = New System.Drawing.Point(200, 366)
+        Me.LayoutControlItem36.Location = New System.Drawing.Point(200, 346)
         Me.LayoutControlItem36.Name = "LayoutControlItem36"
-        Me.LayoutControlItem36.Size = New System.Drawing.Size(1000, 24)
+        Me.LayoutControlItem36.Size = New System.Drawing.Size(1000, 31)
         Me.LayoutControlItem36.Text = "Subject:"
         Me.LayoutControlItem35.Control = Me.txtReportComment
-        Me.LayoutControlItem35.Location = New System.Drawing.Point(0, 390)
+        Me.LayoutControlItem35.Location = New System.Drawing.Point(0, 377)
         Me.LayoutControlItem35.Name = "LayoutControlItem35"
-        Me.LayoutControlItem35.Size = New System.Drawing.Size(1200, 24)
+        Me.LayoutControlItem35.Size = New System.Drawing.Size(1200, 31)
         Me.LayoutControlItem35.Text = "Comment:"
         Me.LayoutControlItem37.Control = Me.lstReportContacts
-        Me.LayoutControlItem37.Location = New System.Drawing.Point(0, 414)
+        Me.LayoutControlItem37.Location = New System.Drawing.Point(0, 408)
         Me.LayoutControlItem37.Name = "LayoutControlItem37"
-        Me.LayoutControlItem37.Size = New System.Drawing.Size(1200, 160)
+        Me.LayoutControlItem37.Size = New System.Drawing.Size(1200, 256)
         Me.LayoutControlItem37.Text = "Contacts:"
-        Me.LayoutControlItem37.TextLocation = DevExpress.Utils.Locations.Top
         Me.LayoutControlItem34.Control = Me.cmdReportSave
-        Me.LayoutControlItem34.Location = New System.Drawing.Point(0, 574)
+        Me.LayoutControlItem34.Location = New System.Drawing.Point(0, 664)
         Me.LayoutControlItem34.Name = "LayoutControlItem34"
-        Me.LayoutControlItem34.Size = New System.Drawing.Size(100, 26)
+        Me.LayoutControlItem34.Size = New System.Drawing.Size(100, 36)
         Me.LayoutControlItem34.TextVisible = False
         Me.LayoutControlItem31.Control = Me.cmdReportRemove
-        Me.LayoutControlItem31.Location = New System.Drawing.Point(100, 574)
+        Me.LayoutControlItem31.Location = New System.Drawing.Point(100, 664)
         Me.LayoutControlItem31.Name = "LayoutControlItem31"
-        Me.LayoutControlItem31.Size = New System.Drawing.Size(100, 26)
+        Me.LayoutControlItem31.Size = New System.Drawing.Size(100, 36)
         Me.LayoutControlItem31.TextVisible = False
         Me.LayoutControlItem41.Control = Me.cmdReportClear
-        Me.LayoutControlItem41.Location = New System.Drawing.Point(200, 574)
+        Me.LayoutControlItem41.Location = New System.Drawing.Point(200, 664)
         Me.LayoutControlItem41.Name = "LayoutControlItem41"
-        Me.LayoutControlItem41.Size = New System.Drawing.Size(100, 26)
+        Me.LayoutControlItem41.Size = New System.Drawing.Size(100, 36)
         Me.LayoutControlItem41.TextVisible = False
         Me.LayoutControlItem30.Control = Me.cmdReportRunNow
-        Me.LayoutControlItem30.Location = New System.Drawing.Point(300, 574)
+        Me.LayoutControlItem30.Location = New System.Drawing.Point(300, 664)
         Me.LayoutControlItem30.Name = "LayoutControlItem30"
-        Me.LayoutControlItem30.Size = New System.Drawing.Size(100, 26)
+        Me.LayoutControlItem30.Size = New System.Drawing.Size(100, 36)
         Me.LayoutControlItem30.TextVisible = False
         Me.LayoutControlItem29.Control = Me.cmdReportSchedule
-        Me.LayoutControlItem29.Location = New System.Drawing.Point(400, 574)
+        Me.LayoutControlItem29.Location = New System.Drawing.Point(400, 664)
         Me.LayoutControlItem29.Name = "LayoutControlItem29"
-        Me.LayoutControlItem29.Size = New System.Drawing.Size(100, 26)
+        Me.LayoutControlItem29.Size = New System.Drawing.Size(100, 36)
         Me.LayoutControlItem29.TextVisible = False
-        Me.EmptySpaceItem1.Location = New System.Drawing.Point(500, 574)
+        Me.EmptySpaceItem1.Location = New System.Drawing.Point(500, 664)
         Me.EmptySpaceItem1.Name = "EmptySpaceItem1"
-        Me.EmptySpaceItem1.Size = New System.Drawing.Size(700, 26)
+        Me.EmptySpaceItem1.Size = New System.Drawing.Size(700, 36)
         'gcGroupExplorer
         Me.gcGroupExplorer.ContextMenuStrip = Me.cmGroupExplorer
         Me.gcGroupExplorer.Dock = System.Windows.Forms.DockStyle.Fill
@@ -1179,13 +1166,11 @@ Partial Class frmMain
         Me.tlNodeExplorer.Name = "tlNodeExplorer"
         Me.tlNodeExplorer.OptionsBehavior.Editable = False
         Me.tlNodeExplorer.SelectImageList = Me.imgNodeExplorer
-        'tlcObject
         Me.tlcObject.Caption = "Object"
         Me.tlcObject.FieldName = "Object"
         Me.tlcObject.Name = "tlcObject"
         Me.tlcObject.Visible = True
         Me.tlcObject.VisibleIndex = 0
-        'tlcData
         Me.tlcData.Caption = "Data"
         Me.tlcData.FieldName = "Data"
         Me.tlcData.Name = "tlcData"
@@ -1198,19 +1183,16 @@ Partial Class frmMain
         Me.tlSchedule.Name = "tlSchedule"
         Me.tlSchedule.OptionsBehavior.Editable = False
         Me.tlSchedule.SelectImageList = Me.imgSchedule
-        'TreeListColumn1
         Me.TreeListColumn1.Caption = "Schedule"
         Me.TreeListColumn1.FieldName = "Schedule"
         Me.TreeListColumn1.Name = "TreeListColumn1"
         Me.TreeListColumn1.Visible = True
         Me.TreeListColumn1.VisibleIndex = 0
-        'TreeListColumn2
         Me.TreeListColumn2.Caption = "Report"
         Me.TreeListColumn2.FieldName = "Report"
         Me.TreeListColumn2.Name = "TreeListColumn2"
         Me.TreeListColumn2.Visible = True
         Me.TreeListColumn2.VisibleIndex = 1
-        'TreeListColumn3
         Me.TreeListColumn3.Caption = "Schedule ID"
         Me.TreeListColumn3.FieldName = "ScheduleID"
         Me.TreeListColumn3.Name = "TreeListColumn3"
@@ -1280,98 +1262,71 @@ Partial Class frmMain
         Me.wbNodeEventSummary.Dock = System.Windows.Forms.DockStyle.Fill
         Me.wbNodeEventSummary.IsWebBrowserContextMenuEnabled = False
         Me.wbNodeEventSummary.Name = "wbNodeEventSummary"
-        'cmdBrowserBack
+        'Buttons and editors
         Me.cmdBrowserBack.Name = "cmdBrowserBack"
         Me.cmdBrowserBack.Text = "Back"
-        'cmdBrowserForward
         Me.cmdBrowserForward.Name = "cmdBrowserForward"
         Me.cmdBrowserForward.Text = "Forward"
-        'cmdBrowserGo
         Me.cmdBrowserGo.Name = "cmdBrowserGo"
         Me.cmdBrowserGo.Text = "Go"
-        'cmdBrowserPrint
         Me.cmdBrowserPrint.Name = "cmdBrowserPrint"
         Me.cmdBrowserPrint.Text = "Print"
-        'cmdBrowserSave
         Me.cmdBrowserSave.Name = "cmdBrowserSave"
         Me.cmdBrowserSave.Text = "Save"
-        'cmdBrowserEmail
         Me.cmdBrowserEmail.Name = "cmdBrowserEmail"
         Me.cmdBrowserEmail.Text = "E-mail"
-        'cmdReportSave
         Me.cmdReportSave.Name = "cmdReportSave"
         Me.cmdReportSave.Text = "Save"
-        'cmdReportRemove
         Me.cmdReportRemove.Name = "cmdReportRemove"
         Me.cmdReportRemove.Text = "Remove"
-        'cmdReportClear
         Me.cmdReportClear.Name = "cmdReportClear"
         Me.cmdReportClear.Text = "Clear"
-        'cmdReportRunNow
         Me.cmdReportRunNow.Name = "cmdReportRunNow"
         Me.cmdReportRunNow.Text = "Run Now"
-        'cmdReportSchedule
         Me.cmdReportSchedule.Name = "cmdReportSchedule"
         Me.cmdReportSchedule.Text = "Schedule"
-        'cmdReportBrowse
         Me.cmdReportBrowse.Name = "cmdReportBrowse"
         Me.cmdReportBrowse.Text = "Browse..."
-        'txtURL
         Me.txtURL.Name = "txtURL"
-        'txtReportSaveTo
         Me.txtReportSaveTo.Name = "txtReportSaveTo"
-        'txtReportSubject
         Me.txtReportSubject.Name = "txtReportSubject"
-        'txtReportComment
         Me.txtReportComment.Name = "txtReportComment"
-        'chkReportSaveAs
+        Me.lstReportContacts.Name = "lstReportContacts"
         Me.chkReportSaveAs.Name = "chkReportSaveAs"
         Me.chkReportSaveAs.Properties.Caption = "Save To Folder"
-        'chkReportEmail
         Me.chkReportEmail.Name = "chkReportEmail"
         Me.chkReportEmail.Properties.Caption = "E-mail To Contacts"
-        'lstReportName
         Me.lstReportName.Name = "lstReportName"
         Me.lstReportName.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
-        'lstReportGroup
         Me.lstReportGroup.Name = "lstReportGroup"
         Me.lstReportGroup.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
         Me.lstReportGroup.Properties.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.DisableTextEditor
-        'lstReportNode
         Me.lstReportNode.Name = "lstReportNode"
         Me.lstReportNode.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
         Me.lstReportNode.Properties.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.DisableTextEditor
-        'lstReportBranding
         Me.lstReportBranding.Name = "lstReportBranding"
         Me.lstReportBranding.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
         Me.lstReportBranding.Properties.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.DisableTextEditor
-        'dtReportStartDate
         Me.dtReportStartDate.EditValue = Nothing
         Me.dtReportStartDate.Name = "dtReportStartDate"
         Me.dtReportStartDate.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
-        'dtReportEndDate
         Me.dtReportEndDate.EditValue = Nothing
         Me.dtReportEndDate.Name = "dtReportEndDate"
         Me.dtReportEndDate.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
-        'dtReportStartTime
         Me.dtReportStartTime.EditValue = New Date(2008, 1, 1, 0, 0, 0, 0)
         Me.dtReportStartTime.Name = "dtReportStartTime"
         Me.dtReportStartTime.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton})
-        'dtReportEndTime
         Me.dtReportEndTime.EditValue = New Date(2008, 1, 1, 0, 0, 0, 0)
         Me.dtReportEndTime.Name = "dtReportEndTime"
         Me.dtReportEndTime.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton})
-        'rgReportType
         Me.rgReportType.Name = "rgReportType"
+        Me.rgReportType.Properties.Columns = 1
         Me.rgReportType.Properties.Items.AddRange(New DevExpress.XtraEditors.Controls.RadioGroupItem() {New DevExpress.XtraEditors.Controls.RadioGroupItem(Nothing, "Group Health Report"), New DevExpress.XtraEditors.Controls.RadioGroupItem(Nothing, "Node Health Report"), New DevExpress.XtraEditors.Controls.RadioGroupItem(Nothing, "Server Inventory Report"), New DevExpress.XtraEditors.Controls.RadioGroupItem(Nothing, "Workstation Inventory Report"), New DevExpress.XtraEditors.Controls.RadioGroupItem(Nothing, "Group CPU Utilization Report"), New DevExpress.XtraEditors.Controls.RadioGroupItem(Nothing, "Group Memory Utilization Report"), New DevExpress.XtraEditors.Controls.RadioGroupItem(Nothing, "Group Pagefile Utilization Report"), New DevExpress.XtraEditors.Controls.RadioGroupItem(Nothing, "Group Availability Report")})
         Me.rgReportType.SelectedIndex = 0
-        'rgReportPeriod
         Me.rgReportPeriod.Name = "rgReportPeriod"
         Me.rgReportPeriod.Properties.Columns = 2
         Me.rgReportPeriod.Properties.Items.AddRange(New DevExpress.XtraEditors.Controls.RadioGroupItem() {New DevExpress.XtraEditors.Controls.RadioGroupItem(Nothing, "Today Only"), New DevExpress.XtraEditors.Controls.RadioGroupItem(Nothing, "Yesterday Only"), New DevExpress.XtraEditors.Controls.RadioGroupItem(Nothing, "This Week To Date"), New DevExpress.XtraEditors.Controls.RadioGroupItem(Nothing, "Previous Week"), New DevExpress.XtraEditors.Controls.RadioGroupItem(Nothing, "This Month To Date"), New DevExpress.XtraEditors.Controls.RadioGroupItem(Nothing, "Previous Month"), New DevExpress.XtraEditors.Controls.RadioGroupItem(Nothing, "Last 3 Months"), New DevExpress.XtraEditors.Controls.RadioGroupItem(Nothing, "Last 6 Months"), New DevExpress.XtraEditors.Controls.RadioGroupItem(Nothing, "This Year To Date"), New DevExpress.XtraEditors.Controls.RadioGroupItem(Nothing, "Full Year"), New DevExpress.XtraEditors.Controls.RadioGroupItem(Nothing, "Customized Range")})
         Me.rgReportPeriod.SelectedIndex = 0
-        'lstReportContacts
-        Me.lstReportContacts.Name = "lstReportContacts"
         'cmGroupExplorer
         Me.cmGroupExplorer.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.cmdGroupExplorerPDF, Me.cmdGroupExplorerHTML, Me.cmdGroupExplorerTXT, Me.cmdGroupExplorerXLS, Me.cmdGroupExplorerPrint})
         Me.cmGroupExplorer.Name = "cmGroupExplorer"
@@ -1665,38 +1620,26 @@ Partial Class frmMain
         Me.niMain.Icon = Me.Icon
         Me.niMain.Text = "Dordalin Rex"
         Me.niMain.Visible = True
-        'tmDiscovery
+        'Timers and workers
         Me.tmDiscovery.Interval = 3600000
-        'tmReporting
         Me.tmReporting.Interval = 60000
-        'tmPostbox
         Me.tmPostbox.Enabled = True
         Me.tmPostbox.Interval = 5000
-        'tmAlertsRefresh
         Me.tmAlertsRefresh.Enabled = True
         Me.tmAlertsRefresh.Interval = 5000
-        'tmDaysCounter
         Me.tmDaysCounter.Interval = 3600000
-        'bwAvailability
         Me.bwAvailability.WorkerReportsProgress = True
         Me.bwAvailability.WorkerSupportsCancellation = True
-        'bwMonitoring
         Me.bwMonitoring.WorkerReportsProgress = True
         Me.bwMonitoring.WorkerSupportsCancellation = True
-        'bwEvents
         Me.bwEvents.WorkerReportsProgress = True
         Me.bwEvents.WorkerSupportsCancellation = True
-        'bwDiscovery
         Me.bwDiscovery.WorkerReportsProgress = True
         Me.bwDiscovery.WorkerSupportsCancellation = True
-        'bwCleanup
         Me.bwCleanup.WorkerReportsProgress = True
         Me.bwCleanup.WorkerSupportsCancellation = True
-        'bwReporting
         Me.bwReporting.WorkerReportsProgress = True
         Me.bwReporting.WorkerSupportsCancellation = True
-        'dlgFolder
-        Me.dlgFolder.Description = "Folder for the report files"
         'frmMain
         Me.ClientSize = New System.Drawing.Size(1280, 800)
         Me.Controls.Add(Me.SplitContainerControl1)

@@ -70,14 +70,6 @@ Namespace DevExpress.XtraEditors
                 If Not Properties.IsLoading Then RaiseEvent SelectedIndexChanged(Me, EventArgs.Empty)
             End Set
         End Property
-        Public Property EditValue As Object
-            Get
-                Return If(fIndex >= 0 AndAlso fIndex < Properties.Items.Count, Properties.Items(fIndex).Value, Nothing)
-            End Get
-            Set(value As Object)
-                SelectedIndex = Properties.Items.ToList().FindIndex(Function(i) Equals(i.Value, value))
-            End Set
-        End Property
         Public Property SuperTip As SuperToolTip
             Get
                 Return fSuperTip
@@ -136,9 +128,8 @@ Namespace DevExpress.XtraEditors
                 Me.Value = If(value Is Nothing OrElse Convert.IsDBNull(value), 0, CInt(value))
             End Set
         End Property
-        Protected Overrides Sub OnValueChanged(e As EventArgs)
+        Private Sub TrackBarControl_ValueChanged(sender As Object, e As EventArgs) Handles MyBase.ValueChanged
             fWanted = MyBase.Value
-            MyBase.OnValueChanged(e)
             If Not Properties.IsLoading Then RaiseEvent EditValueChanged(Me, EventArgs.Empty)
         End Sub
         Public Property SuperTip As SuperToolTip
@@ -226,7 +217,7 @@ Namespace DevExpress.XtraEditors
         Public Property GlyphAlignment As HorzAlignment
         Public Sub New()
             Items = New ImageListBoxItemCollection(Me)
-            DrawMode = DrawMode.OwnerDrawFixed : ItemHeight = 18 : HorizontalScrollbar = True
+            DrawMode = DrawMode.OwnerDrawFixed : ItemHeight = 18 : HorizontalScrollbar = True : BackColor = SystemColors.Window
         End Sub
         Public ReadOnly Property ItemCount As Integer
             Get
@@ -237,7 +228,9 @@ Namespace DevExpress.XtraEditors
             If index >= 0 AndAlso index < ItemCount Then TopIndex = Math.Max(0, index - ClientSize.Height \ ItemHeight + 1)
         End Sub
         Protected Overrides Sub OnDrawItem(e As DrawItemEventArgs)
-            e.DrawBackground()
+            Using back As New SolidBrush(If((e.State And DrawItemState.Selected) <> 0, SystemColors.Highlight, BackColor))
+                e.Graphics.FillRectangle(back, e.Bounds)
+            End Using
             If e.Index < 0 Then Return
             Dim item = TryCast(MyBase.Items(e.Index), ImageListBoxItem)
             Dim images = TryCast(ImageList, ImageCollection)
@@ -247,7 +240,7 @@ Namespace DevExpress.XtraEditors
                 e.Graphics.DrawImage(images.Images(item.ImageIndex), x, e.Bounds.Y + 1, 16, 16)
                 If GlyphAlignment <> HorzAlignment.Far Then textBounds.X += 18
             End If
-            TextRenderer.DrawText(e.Graphics, MyBase.Items(e.Index).ToString().Replace(vbTab, "    "), e.Font, textBounds, e.ForeColor, TextFormatFlags.VerticalCenter Or TextFormatFlags.Left)
+            TextRenderer.DrawText(e.Graphics, MyBase.Items(e.Index).ToString().Replace(vbTab, "    "), e.Font, textBounds, ForeColor, TextFormatFlags.VerticalCenter Or TextFormatFlags.Left)
         End Sub
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
@@ -311,17 +304,9 @@ Namespace DevExpress.XtraEditors
         End Sub
     End Class
 
-    ' Two panels side by side (Horizontal) or one above the other, split at SplitterPosition.
+    ' Two panels side by side, split at SplitterPosition.
     Public Class SplitContainerControl
         Inherits SplitContainer
-        Public Property Horizontal As Boolean
-            Get
-                Return Orientation = Orientation.Vertical
-            End Get
-            Set(value As Boolean)
-                Orientation = If(value, Orientation.Vertical, Orientation.Horizontal)
-            End Set
-        End Property
         Public Property SplitterPosition As Integer
             Get
                 Return SplitterDistance

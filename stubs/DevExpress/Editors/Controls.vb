@@ -43,25 +43,28 @@ Namespace DevExpress.XtraEditors.Controls
         End Function
     End Class
 
-    ' A list that tells its editor when its items change.
+    ' A list that tells its editor when its items change: Add for an item put at the end, Refresh otherwise.
     Public Class NotifyingCollection(Of T)
         Inherits System.Collections.ObjectModel.Collection(Of T)
-        Friend Event Changed As EventHandler
+        Friend Event Changed As System.ComponentModel.CollectionChangeEventHandler
         Public Sub AddRange(items As IEnumerable(Of T))
-            For Each i In items : MyBase.InsertItem(Count, i) : Next
-            RaiseEvent Changed(Me, EventArgs.Empty)
+            For Each i In items : Add(i) : Next
+        End Sub
+        Private Sub Notify(action As System.ComponentModel.CollectionChangeAction, element As Object)
+            RaiseEvent Changed(Me, New System.ComponentModel.CollectionChangeEventArgs(action, element))
         End Sub
         Protected Overrides Sub InsertItem(index As Integer, item As T)
-            MyBase.InsertItem(index, item) : RaiseEvent Changed(Me, EventArgs.Empty)
+            MyBase.InsertItem(index, item)
+            Notify(If(index = Count - 1, System.ComponentModel.CollectionChangeAction.Add, System.ComponentModel.CollectionChangeAction.Refresh), item)
         End Sub
         Protected Overrides Sub RemoveItem(index As Integer)
-            MyBase.RemoveItem(index) : RaiseEvent Changed(Me, EventArgs.Empty)
+            MyBase.RemoveItem(index) : Notify(System.ComponentModel.CollectionChangeAction.Refresh, Nothing)
         End Sub
         Protected Overrides Sub SetItem(index As Integer, item As T)
-            MyBase.SetItem(index, item) : RaiseEvent Changed(Me, EventArgs.Empty)
+            MyBase.SetItem(index, item) : Notify(System.ComponentModel.CollectionChangeAction.Refresh, Nothing)
         End Sub
         Protected Overrides Sub ClearItems()
-            MyBase.ClearItems() : RaiseEvent Changed(Me, EventArgs.Empty)
+            MyBase.ClearItems() : Notify(System.ComponentModel.CollectionChangeAction.Refresh, Nothing)
         End Sub
     End Class
 

@@ -45,14 +45,6 @@ Namespace DevExpress.XtraEditors
         Protected Overridable Sub ApplyProperties()
             PasswordChar = fProperties.PasswordChar
         End Sub
-        Public Property EditValue As Object
-            Get
-                Return Text
-            End Get
-            Set(value As Object)
-                Text = If(value Is Nothing, "", value.ToString())
-            End Set
-        End Property
         Public Property SuperTip As SuperToolTip
             Get
                 Return fSuperTip
@@ -88,15 +80,18 @@ Namespace DevExpress.XtraEditors
         Public Sub New()
             DropDownStyle = ComboBoxStyle.DropDown
             AddHandler Properties.Changed, Sub() Sorted = Properties.Sorted
-            AddHandler Properties.Items.Changed, Sub() SyncItems()
+            AddHandler Properties.Items.Changed, AddressOf SyncItems
         End Sub
-        Private Sub SyncItems()
+        ' Mirrors Properties.Items into the list; the text typed or set stays, as the code expects.
+        Private Sub SyncItems(sender As Object, e As CollectionChangeEventArgs)
             Dim keep = Text
-            BeginUpdate()
-            MyBase.Items.Clear()
-            MyBase.Items.AddRange(Properties.Items.ToArray())
-            EndUpdate()
-            If Properties.Items.Count = 0 Then Text = "" Else If keep <> "" Then Text = keep
+            If e.Action = CollectionChangeAction.Add Then
+                MyBase.Items.Add(e.Element)
+            Else
+                MyBase.Items.Clear()
+                MyBase.Items.AddRange(Properties.Items.ToArray())
+            End If
+            If Text <> keep Then Text = keep
         End Sub
         Public Overrides Property Text As String
             Get
@@ -144,7 +139,7 @@ Namespace DevExpress.XtraEditors
             Minimum = If(noBounds, Decimal.MinValue, Properties.MinValue)
             Maximum = If(noBounds, Decimal.MaxValue, Properties.MaxValue)
             Increment = Properties.Increment
-            DecimalPlaces = If(Properties.IsFloatValue AndAlso Properties.Mask.EditMask = "", 2, 0)
+            DecimalPlaces = If(Properties.IsFloatValue AndAlso Properties.Increment <> Decimal.Truncate(Properties.Increment), 2, 0)
             Value = fWanted
         End Sub
         Public Shadows Property Value As Decimal
@@ -170,12 +165,12 @@ Namespace DevExpress.XtraEditors
             End Get
             Set(value As String)
                 Dim number As Decimal
-                If Decimal.TryParse(value, number) Then Me.Value = number Else MyBase.Text = value
+                MyBase.Text = value
+                If Decimal.TryParse(value, number) AndAlso number <> MyBase.Value Then Me.Value = number
             End Set
         End Property
-        Protected Overrides Sub OnValueChanged(e As EventArgs)
+        Private Sub SpinEdit_ValueChanged(sender As Object, e As EventArgs) Handles MyBase.ValueChanged
             fWanted = MyBase.Value
-            MyBase.OnValueChanged(e)
         End Sub
         Public Property SuperTip As SuperToolTip
             Get
@@ -264,13 +259,17 @@ Namespace DevExpress.XtraEditors
         Inherits UserControl
         Private fSuperTip As SuperToolTip, fValue As Object
         Private ReadOnly fBox As New TextBox With {.ReadOnly = True, .Dock = DockStyle.Fill}
-        Private ReadOnly fButton As New Button With {.Text = "▼", .Dock = DockStyle.Right, .Width = 20}
+        Private ReadOnly fButton As New Button With {.Dock = DockStyle.Right, .Width = 18}
         Private fDropDown As ToolStripDropDown
         Public ReadOnly Property Properties As New RepositoryItemPopupContainerEdit
         Public Property StyleController As Object
         Public Sub New()
             Controls.Add(fBox) : Controls.Add(fButton)
             AddHandler fButton.Click, Sub() ShowPopup()
+            AddHandler fButton.Paint, Sub(sender, e) ControlPaint.DrawComboButton(e.Graphics, fButton.ClientRectangle, ButtonState.Normal)
+        End Sub
+        Protected Overrides Sub SetBoundsCore(x As Integer, y As Integer, width As Integer, height As Integer, specified As BoundsSpecified)
+            MyBase.SetBoundsCore(x, y, width, fBox.PreferredHeight, specified)
         End Sub
         Public Property EditValue As Object
             Get
@@ -285,7 +284,7 @@ Namespace DevExpress.XtraEditors
             If popup Is Nothing Then Return
             If fDropDown Is Nothing Then
                 popup.Parent?.Controls.Remove(popup)
-                popup.Visible = True
+                popup.Font = Font : popup.Visible = True
                 fDropDown = New ToolStripDropDown With {.AutoSize = True}
                 fDropDown.Items.Add(New ToolStripControlHost(popup) With {.AutoSize = False, .Size = popup.Size})
             End If
@@ -299,6 +298,10 @@ Namespace DevExpress.XtraEditors
                 fSuperTip = value : SuperToolTip.Attach(fBox, value)
             End Set
         End Property
+        Protected Overrides Sub Dispose(disposing As Boolean)
+            If disposing Then fDropDown?.Dispose()
+            MyBase.Dispose(disposing)
+        End Sub
     End Class
 
 End Namespace

@@ -103,8 +103,14 @@ Namespace DevExpress.XtraLayout
         End Sub
         Private Sub Arrange()
             Dim sx = Math.Max(ClientSize.Width, 1) / fRoot.Size.Width, sy = Math.Max(ClientSize.Height, 1) / fRoot.Size.Height
-            For Each item In fRoot.Items.OfType(Of LayoutControlItem)()
-                If item.Control Is Nothing Then Continue For
+            Dim shown = fRoot.Items.OfType(Of LayoutControlItem)().Where(Function(i) i.Control IsNot Nothing).ToList()
+            ' Captions of items that start at the same x share one width, so their controls line up.
+            Dim textWidths As New Dictionary(Of Integer, Integer)
+            For Each item In shown.Where(Function(i) i.TextVisible AndAlso i.Text <> "")
+                Dim w = Math.Max(CInt(item.TextSize.Width * sx), TextRenderer.MeasureText(item.Text, Font).Width + 2)
+                textWidths(item.Location.X) = Math.Max(w, If(textWidths.ContainsKey(item.Location.X), textWidths(item.Location.X), 0))
+            Next
+            For Each item In shown
                 Dim left = CInt((item.Location.X + ItemInset) * sx), top = CInt((item.Location.Y + ItemInset) * sy)
                 Dim width = CInt((item.Size.Width - ItemPadding) * sx), height = CInt((item.Size.Height - ItemPadding) * sy)
                 If item.TextVisible AndAlso item.Text <> "" Then
@@ -112,10 +118,9 @@ Namespace DevExpress.XtraLayout
                         item.Caption = New Label With {.AutoSize = False, .TextAlign = ContentAlignment.MiddleLeft}
                         Controls.Add(item.Caption)
                     End If
-                    Dim textWidth = If(item.TextSize.Width > 0, item.TextSize.Width, TextRenderer.MeasureText(item.Text, Font).Width)
-                    textWidth = CInt(textWidth * sx)
+                    Dim textWidth = textWidths(item.Location.X)
                     item.Caption.Text = item.Text
-                    item.Caption.Bounds = New Rectangle(left, top, textWidth, Math.Min(height, Math.Max(item.Control.Height, 20)))
+                    item.Caption.Bounds = New Rectangle(left, top, textWidth, Math.Min(height, 20))
                     item.Caption.Visible = True
                     left += textWidth + item.TextToControlDistance : width -= textWidth + item.TextToControlDistance
                 ElseIf item.Caption IsNot Nothing Then

@@ -30,8 +30,6 @@ Namespace DevExpress.Utils
         Public Property UseImage As Boolean
         Public Property UseFont As Boolean
         Public Property UseTextOptions As Boolean
-        Public Property UseForeColor As Boolean
-        Public Property UseBackColor As Boolean
     End Class
 
     Public Class TextOptions
@@ -46,8 +44,6 @@ Namespace DevExpress.Utils
         Public ReadOnly Property Options As New AppearanceOptions
         Public ReadOnly Property TextOptions As New TextOptions
         Public Property Image As Image
-        Public Property ForeColor As Color = Color.Empty
-        Public Property BackColor As Color = Color.Empty
         Public Property Font As Font
             Get
                 Return fFont
@@ -114,7 +110,6 @@ Namespace DevExpress.Utils
         Inherits Component
         Implements ISupportInitialize
         Public ReadOnly Property Images As New List(Of Image)
-        Public Property ImageSize As Size = New Size(16, 16)
         Public Sub New()
         End Sub
         Public Sub New(container As IContainer)
@@ -161,16 +156,9 @@ End Namespace
 
 Namespace DevExpress.LookAndFeel
 
-    Public Class UserLookAndFeel
-        Public Property SkinName As String = ""
-        Public Property UseDefaultLookAndFeel As Boolean = True
-        Public Property UseWindowsXPTheme As Boolean
-    End Class
-
     ' Application-wide look of the original controls; the stand-in draws plain WinForms.
     Public Class DefaultLookAndFeel
         Inherits Component
-        Public ReadOnly Property LookAndFeel As New UserLookAndFeel
         Public Sub New()
         End Sub
         Public Sub New(container As IContainer)
