@@ -397,206 +397,7 @@ Partial Class frmMain
         Me.lstReportBranding = New DevExpress.XtraEditors.ComboBoxEdit()
         Me.LayoutControlItem42 = New DevExpress.XtraLayout.LayoutControlItem()
         Me.cmdBrowserBack = New DevExpress.XtraEditors.SimpleButton()
-        'rcMain
-        Me.rcMain.Images = Me.img_rcSmall
-        Me.rcMain.LargeImages = Me.img_rcLarge
-        Me.rcMain.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.labSelection, Me.labProgAvailability, Me.labProgMonitoring, Me.labProgEvents, Me.labProgDiscovery, Me.labProgCleanup, Me.labProgReporting, Me.cmdWorkerControl, Me.cmdViewLogs, Me.cmdPurgeLogs, Me.cmdDatabaseConsole, Me.cmdSystemOptions, Me.cmdPingOptions, Me.cmdMonitoringOptions, Me.cmdMailServers, Me.cmdBrandingOptions, Me.cmdChartingOptions, Me.cmdRolePatternEditor, Me.cmdRegistration, Me.cmdDordalinRex, Me.cmdGroupAdd, Me.cmdGroupRemove, Me.cmdGroupRename, Me.cmdGroupProperties, Me.cmdGroupStartMonitoring, Me.cmdGroupStopMonitoring, Me.cmdGroupHTML, Me.cmdNodeAdd, Me.cmdNodeRemove, Me.cmdNodeRename, Me.cmdRediscover, Me.cmdNodeOverrides, Me.cmdNodeStartMonitoring, Me.cmdNodeStopMonitoring, Me.cmdManageProcessKeys, Me.cmdPingNode, Me.cmdRebootNode, Me.cmdNodeServices, Me.cmdNodeProcesses, Me.cmdControlNode, Me.cmdNodeHTML, Me.cmdExportData, Me.cmdManageContacts, Me.cmdManageAlertProfiles, Me.cmdManageThresholdSets, Me.cmdEventTriggers, Me.cmdClearAlerts, Me.cmdPurgeClearedAlerts, Me.cmdAlertsToExternal})
-        Me.rcMain.Name = "rcMain"
-        Me.rcMain.Pages.AddRange(New DevExpress.XtraBars.Ribbon.RibbonPage() {Me.rpSystem, Me.rpGroups, Me.rpNodes, Me.rpNotifications})
-        Me.rcMain.RepositoryItems.AddRange(New DevExpress.XtraEditors.Repository.RepositoryItem() {Me.progMain, Me.progHealth, Me.progAvailability, Me.progMonitoring, Me.progEvents, Me.progDiscovery, Me.progCleanup, Me.progReporting})
-        Me.rcMain.StatusBar = Me.rsbMain
-        'rpSystem
-        Me.rpSystem.Groups.AddRange(New DevExpress.XtraBars.Ribbon.RibbonPageGroup() {Me.rpgWorkers, Me.rpgLogs, Me.rpgOptions, Me.pgAbout})
-        Me.rpSystem.Name = "rpSystem"
-        Me.rpSystem.Text = "System"
-        'rpgWorkers
-        Me.rpgWorkers.ItemLinks.Add(Me.cmdWorkerControl)
-        Me.rpgWorkers.Name = "rpgWorkers"
-        Me.rpgWorkers.Text = "Workers"
-        Me.cmdWorkerControl.Caption = "Worker Control"
-        Me.cmdWorkerControl.Name = "cmdWorkerControl"
-        'rpgLogs
-        Me.rpgLogs.ItemLinks.Add(Me.cmdViewLogs)
-        Me.rpgLogs.ItemLinks.Add(Me.cmdPurgeLogs)
-        Me.rpgLogs.ItemLinks.Add(Me.cmdDatabaseConsole)
-        Me.rpgLogs.Name = "rpgLogs"
-        Me.rpgLogs.Text = "Logs"
-        Me.cmdViewLogs.Caption = "View Logs"
-        Me.cmdViewLogs.Name = "cmdViewLogs"
-        Me.cmdPurgeLogs.Caption = "Purge Logs"
-        Me.cmdPurgeLogs.Name = "cmdPurgeLogs"
-        Me.cmdDatabaseConsole.Caption = "Database Console"
-        Me.cmdDatabaseConsole.Name = "cmdDatabaseConsole"
-        'rpgOptions
-        Me.rpgOptions.ItemLinks.Add(Me.cmdSystemOptions)
-        Me.rpgOptions.ItemLinks.Add(Me.cmdPingOptions)
-        Me.rpgOptions.ItemLinks.Add(Me.cmdMonitoringOptions)
-        Me.rpgOptions.ItemLinks.Add(Me.cmdMailServers)
-        Me.rpgOptions.ItemLinks.Add(Me.cmdBrandingOptions)
-        Me.rpgOptions.ItemLinks.Add(Me.cmdChartingOptions)
-        Me.rpgOptions.ItemLinks.Add(Me.cmdRolePatternEditor)
-        Me.rpgOptions.Name = "rpgOptions"
-        Me.rpgOptions.Text = "Options"
-        Me.cmdSystemOptions.Caption = "System Options"
-        Me.cmdSystemOptions.Name = "cmdSystemOptions"
-        Me.cmdPingOptions.Caption = "Ping Options"
-        Me.cmdPingOptions.Name = "cmdPingOptions"
-        Me.cmdMonitoringOptions.Caption = "Monitoring Options"
-        Me.cmdMonitoringOptions.Name = "cmdMonitoringOptions"
-        Me.cmdMailServers.Caption = "Mail Servers"
-        Me.cmdMailServers.Name = "cmdMailServers"
-        Me.cmdBrandingOptions.Caption = "Branding Options"
-        Me.cmdBrandingOptions.Name = "cmdBrandingOptions"
-        Me.cmdChartingOptions.Caption = "Charting Options"
-        Me.cmdChartingOptions.Name = "cmdChartingOptions"
-        Me.cmdRolePatternEditor.Caption = "Role Pattern Editor"
-        Me.cmdRolePatternEditor.Name = "cmdRolePatternEditor"
-        'pgAbout
-        Me.pgAbout.ItemLinks.Add(Me.cmdRegistration)
-        Me.pgAbout.ItemLinks.Add(Me.cmdDordalinRex)
-        Me.pgAbout.Name = "pgAbout"
-        Me.pgAbout.Text = "About"
-        Me.cmdRegistration.Caption = "Registration"
-        Me.cmdRegistration.Name = "cmdRegistration"
-        Me.cmdDordalinRex.Caption = "About Dordalin Rex"
-        Me.cmdDordalinRex.Name = "cmdDordalinRex"
-        'rpGroups
-        Me.rpGroups.Groups.AddRange(New DevExpress.XtraBars.Ribbon.RibbonPageGroup() {Me.rpgGroupManagement, Me.rpgGroupMonitoring, Me.rpgGroupOutput})
-        Me.rpGroups.Name = "rpGroups"
-        Me.rpGroups.Text = "Groups"
-        'rpgGroupManagement
-        Me.rpgGroupManagement.ItemLinks.Add(Me.cmdGroupAdd)
-        Me.rpgGroupManagement.ItemLinks.Add(Me.cmdGroupRemove)
-        Me.rpgGroupManagement.ItemLinks.Add(Me.cmdGroupRename)
-        Me.rpgGroupManagement.ItemLinks.Add(Me.cmdGroupProperties)
-        Me.rpgGroupManagement.Name = "rpgGroupManagement"
-        Me.rpgGroupManagement.Text = "Management"
-        Me.cmdGroupAdd.Caption = "Add Group"
-        Me.cmdGroupAdd.Name = "cmdGroupAdd"
-        Me.cmdGroupRemove.Caption = "Remove Group"
-        Me.cmdGroupRemove.Name = "cmdGroupRemove"
-        Me.cmdGroupRename.Caption = "Rename Group"
-        Me.cmdGroupRename.Name = "cmdGroupRename"
-        Me.cmdGroupProperties.Caption = "Group Properties"
-        Me.cmdGroupProperties.Name = "cmdGroupProperties"
-        'rpgGroupMonitoring
-        Me.rpgGroupMonitoring.ItemLinks.Add(Me.cmdGroupStartMonitoring)
-        Me.rpgGroupMonitoring.ItemLinks.Add(Me.cmdGroupStopMonitoring)
-        Me.rpgGroupMonitoring.Name = "rpgGroupMonitoring"
-        Me.rpgGroupMonitoring.Text = "Monitoring"
-        Me.cmdGroupStartMonitoring.Caption = "Start Monitoring"
-        Me.cmdGroupStartMonitoring.Name = "cmdGroupStartMonitoring"
-        Me.cmdGroupStopMonitoring.Caption = "Stop Monitoring"
-        Me.cmdGroupStopMonitoring.Name = "cmdGroupStopMonitoring"
-        'rpgGroupOutput
-        Me.rpgGroupOutput.ItemLinks.Add(Me.cmdGroupHTML)
-        Me.rpgGroupOutput.Name = "rpgGroupOutput"
-        Me.rpgGroupOutput.Text = "Output"
-        Me.cmdGroupHTML.Caption = "To HTML"
-        Me.cmdGroupHTML.Name = "cmdGroupHTML"
-        'rpNodes
-        Me.rpNodes.Groups.AddRange(New DevExpress.XtraBars.Ribbon.RibbonPageGroup() {Me.rpgNodeManagement, Me.rpgNodeMonitoring, Me.pgActions, Me.rpgNodeOutput})
-        Me.rpNodes.Name = "rpNodes"
-        Me.rpNodes.Text = "Nodes"
-        'rpgNodeManagement
-        Me.rpgNodeManagement.ItemLinks.Add(Me.cmdNodeAdd)
-        Me.rpgNodeManagement.ItemLinks.Add(Me.cmdNodeRemove)
-        Me.rpgNodeManagement.ItemLinks.Add(Me.cmdNodeRename)
-        Me.rpgNodeManagement.ItemLinks.Add(Me.cmdRediscover)
-        Me.rpgNodeManagement.ItemLinks.Add(Me.cmdNodeOverrides)
-        Me.rpgNodeManagement.Name = "rpgNodeManagement"
-        Me.rpgNodeManagement.Text = "Management"
-        Me.cmdNodeAdd.Caption = "Add Nodes"
-        Me.cmdNodeAdd.Name = "cmdNodeAdd"
-        Me.cmdNodeRemove.Caption = "Remove Node"
-        Me.cmdNodeRemove.Name = "cmdNodeRemove"
-        Me.cmdNodeRename.Caption = "Rename Node"
-        Me.cmdNodeRename.Name = "cmdNodeRename"
-        Me.cmdRediscover.Caption = "Rediscover"
-        Me.cmdRediscover.Name = "cmdRediscover"
-        Me.cmdNodeOverrides.Caption = "Overrides"
-        Me.cmdNodeOverrides.Name = "cmdNodeOverrides"
-        'rpgNodeMonitoring
-        Me.rpgNodeMonitoring.ItemLinks.Add(Me.cmdNodeStartMonitoring)
-        Me.rpgNodeMonitoring.ItemLinks.Add(Me.cmdNodeStopMonitoring)
-        Me.rpgNodeMonitoring.ItemLinks.Add(Me.cmdManageProcessKeys)
-        Me.rpgNodeMonitoring.Name = "rpgNodeMonitoring"
-        Me.rpgNodeMonitoring.Text = "Monitoring"
-        Me.cmdNodeStartMonitoring.Caption = "Start Monitoring"
-        Me.cmdNodeStartMonitoring.Name = "cmdNodeStartMonitoring"
-        Me.cmdNodeStopMonitoring.Caption = "Stop Monitoring"
-        Me.cmdNodeStopMonitoring.Name = "cmdNodeStopMonitoring"
-        Me.cmdManageProcessKeys.Caption = "Process Keys"
-        Me.cmdManageProcessKeys.Name = "cmdManageProcessKeys"
-        'pgActions
-        Me.pgActions.ItemLinks.Add(Me.cmdPingNode)
-        Me.pgActions.ItemLinks.Add(Me.cmdRebootNode)
-        Me.pgActions.ItemLinks.Add(Me.cmdNodeServices)
-        Me.pgActions.ItemLinks.Add(Me.cmdNodeProcesses)
-        Me.pgActions.ItemLinks.Add(Me.cmdControlNode)
-        Me.pgActions.Name = "pgActions"
-        Me.pgActions.Text = "Actions"
-        Me.cmdPingNode.Caption = "Ping"
-        Me.cmdPingNode.Name = "cmdPingNode"
-        Me.cmdRebootNode.Caption = "Reboot"
-        Me.cmdRebootNode.Name = "cmdRebootNode"
-        Me.cmdNodeServices.Caption = "Services"
-        Me.cmdNodeServices.Name = "cmdNodeServices"
-        Me.cmdNodeProcesses.Caption = "Processes"
-        Me.cmdNodeProcesses.Name = "cmdNodeProcesses"
-        Me.cmdControlNode.Caption = "Remote Control"
-        Me.cmdControlNode.Name = "cmdControlNode"
-        'rpgNodeOutput
-        Me.rpgNodeOutput.ItemLinks.Add(Me.cmdNodeHTML)
-        Me.rpgNodeOutput.ItemLinks.Add(Me.cmdExportData)
-        Me.rpgNodeOutput.Name = "rpgNodeOutput"
-        Me.rpgNodeOutput.Text = "Output"
-        Me.cmdNodeHTML.Caption = "To HTML"
-        Me.cmdNodeHTML.Name = "cmdNodeHTML"
-        Me.cmdExportData.Caption = "Export Data"
-        Me.cmdExportData.Name = "cmdExportData"
-        'rpNotifications
-        Me.rpNotifications.Groups.AddRange(New DevExpress.XtraBars.Ribbon.RibbonPageGroup() {Me.rpgAlertManagement, Me.rpgAlertActions})
-        Me.rpNotifications.Name = "rpNotifications"
-        Me.rpNotifications.Text = "Notifications"
-        'rpgAlertManagement
-        Me.rpgAlertManagement.ItemLinks.Add(Me.cmdManageContacts)
-        Me.rpgAlertManagement.ItemLinks.Add(Me.cmdManageAlertProfiles)
-        Me.rpgAlertManagement.ItemLinks.Add(Me.cmdManageThresholdSets)
-        Me.rpgAlertManagement.ItemLinks.Add(Me.cmdEventTriggers)
-        Me.rpgAlertManagement.Name = "rpgAlertManagement"
-        Me.rpgAlertManagement.Text = "Management"
-        Me.cmdManageContacts.Caption = "Contacts"
-        Me.cmdManageContacts.Name = "cmdManageContacts"
-        Me.cmdManageAlertProfiles.Caption = "Alert Profiles"
-        Me.cmdManageAlertProfiles.Name = "cmdManageAlertProfiles"
-        Me.cmdManageThresholdSets.Caption = "Threshold Sets"
-        Me.cmdManageThresholdSets.Name = "cmdManageThresholdSets"
-        Me.cmdEventTriggers.Caption = "Event Triggers"
-        Me.cmdEventTriggers.Name = "cmdEventTriggers"
-        'rpgAlertActions
-        Me.rpgAlertActions.ItemLinks.Add(Me.cmdClearAlerts)
-        Me.rpgAlertActions.ItemLinks.Add(Me.cmdPurgeClearedAlerts)
-        Me.rpgAlertActions.ItemLinks.Add(Me.cmdAlertsToExternal)
-        Me.rpgAlertActions.Name = "rpgAlertActions"
-        Me.rpgAlertActions.Text = "Actions"
-        Me.cmdClearAlerts.Caption = "Clear Alerts"
-        Me.cmdClearAlerts.Name = "cmdClearAlerts"
-        Me.cmdPurgeClearedAlerts.Caption = "Purge Cleared Alerts"
-        Me.cmdPurgeClearedAlerts.Name = "cmdPurgeClearedAlerts"
-        Me.cmdAlertsToExternal.Caption = "External Alerts"
-        Me.cmdAlertsToExternal.Name = "cmdAlertsToExternal"
-        'rsbMain
-        Me.rsbMain.ItemLinks.Add(Me.labSelection)
-        Me.rsbMain.ItemLinks.Add(Me.labProgAvailability)
-        Me.rsbMain.ItemLinks.Add(Me.labProgMonitoring)
-        Me.rsbMain.ItemLinks.Add(Me.labProgEvents)
-        Me.rsbMain.ItemLinks.Add(Me.labProgDiscovery)
-        Me.rsbMain.ItemLinks.Add(Me.labProgCleanup)
-        Me.rsbMain.ItemLinks.Add(Me.labProgReporting)
-        Me.rsbMain.Name = "rsbMain"
-        Me.rsbMain.Ribbon = Me.rcMain
-        'labSelection
+        'Bar items
         Me.labSelection.Caption = "Active Group: <> Active Node: <>"
         Me.labSelection.Name = "labSelection"
         Me.labProgAvailability.Caption = "Availability"
@@ -629,6 +430,90 @@ Partial Class frmMain
         Me.labProgReporting.EditValue = 0
         Me.labProgReporting.Name = "labProgReporting"
         Me.labProgReporting.Width = 80
+        Me.cmdWorkerControl.Caption = "Worker Control"
+        Me.cmdWorkerControl.Name = "cmdWorkerControl"
+        Me.cmdViewLogs.Caption = "View Logs"
+        Me.cmdViewLogs.Name = "cmdViewLogs"
+        Me.cmdPurgeLogs.Caption = "Purge Logs"
+        Me.cmdPurgeLogs.Name = "cmdPurgeLogs"
+        Me.cmdDatabaseConsole.Caption = "Database Console"
+        Me.cmdDatabaseConsole.Name = "cmdDatabaseConsole"
+        Me.cmdSystemOptions.Caption = "System Options"
+        Me.cmdSystemOptions.Name = "cmdSystemOptions"
+        Me.cmdPingOptions.Caption = "Ping Options"
+        Me.cmdPingOptions.Name = "cmdPingOptions"
+        Me.cmdMonitoringOptions.Caption = "Monitoring Options"
+        Me.cmdMonitoringOptions.Name = "cmdMonitoringOptions"
+        Me.cmdMailServers.Caption = "Mail Servers"
+        Me.cmdMailServers.Name = "cmdMailServers"
+        Me.cmdBrandingOptions.Caption = "Branding Options"
+        Me.cmdBrandingOptions.Name = "cmdBrandingOptions"
+        Me.cmdChartingOptions.Caption = "Charting Options"
+        Me.cmdChartingOptions.Name = "cmdChartingOptions"
+        Me.cmdRolePatternEditor.Caption = "Role Pattern Editor"
+        Me.cmdRolePatternEditor.Name = "cmdRolePatternEditor"
+        Me.cmdRegistration.Caption = "Registration"
+        Me.cmdRegistration.Name = "cmdRegistration"
+        Me.cmdDordalinRex.Caption = "About Dordalin Rex"
+        Me.cmdDordalinRex.Name = "cmdDordalinRex"
+        Me.cmdGroupAdd.Caption = "Add Group"
+        Me.cmdGroupAdd.Name = "cmdGroupAdd"
+        Me.cmdGroupRemove.Caption = "Remove Group"
+        Me.cmdGroupRemove.Name = "cmdGroupRemove"
+        Me.cmdGroupRename.Caption = "Rename Group"
+        Me.cmdGroupRename.Name = "cmdGroupRename"
+        Me.cmdGroupProperties.Caption = "Group Properties"
+        Me.cmdGroupProperties.Name = "cmdGroupProperties"
+        Me.cmdGroupStartMonitoring.Caption = "Start Monitoring"
+        Me.cmdGroupStartMonitoring.Name = "cmdGroupStartMonitoring"
+        Me.cmdGroupStopMonitoring.Caption = "Stop Monitoring"
+        Me.cmdGroupStopMonitoring.Name = "cmdGroupStopMonitoring"
+        Me.cmdGroupHTML.Caption = "To HTML"
+        Me.cmdGroupHTML.Name = "cmdGroupHTML"
+        Me.cmdNodeAdd.Caption = "Add Nodes"
+        Me.cmdNodeAdd.Name = "cmdNodeAdd"
+        Me.cmdNodeRemove.Caption = "Remove Node"
+        Me.cmdNodeRemove.Name = "cmdNodeRemove"
+        Me.cmdNodeRename.Caption = "Rename Node"
+        Me.cmdNodeRename.Name = "cmdNodeRename"
+        Me.cmdRediscover.Caption = "Rediscover"
+        Me.cmdRediscover.Name = "cmdRediscover"
+        Me.cmdNodeOverrides.Caption = "Overrides"
+        Me.cmdNodeOverrides.Name = "cmdNodeOverrides"
+        Me.cmdNodeStartMonitoring.Caption = "Start Monitoring"
+        Me.cmdNodeStartMonitoring.Name = "cmdNodeStartMonitoring"
+        Me.cmdNodeStopMonitoring.Caption = "Stop Monitoring"
+        Me.cmdNodeStopMonitoring.Name = "cmdNodeStopMonitoring"
+        Me.cmdManageProcessKeys.Caption = "Process Keys"
+        Me.cmdManageProcessKeys.Name = "cmdManageProcessKeys"
+        Me.cmdPingNode.Caption = "Ping"
+        Me.cmdPingNode.Name = "cmdPingNode"
+        Me.cmdRebootNode.Caption = "Reboot"
+        Me.cmdRebootNode.Name = "cmdRebootNode"
+        Me.cmdNodeServices.Caption = "Services"
+        Me.cmdNodeServices.Name = "cmdNodeServices"
+        Me.cmdNodeProcesses.Caption = "Processes"
+        Me.cmdNodeProcesses.Name = "cmdNodeProcesses"
+        Me.cmdControlNode.Caption = "Remote Control"
+        Me.cmdControlNode.Name = "cmdControlNode"
+        Me.cmdNodeHTML.Caption = "To HTML"
+        Me.cmdNodeHTML.Name = "cmdNodeHTML"
+        Me.cmdExportData.Caption = "Export Data"
+        Me.cmdExportData.Name = "cmdExportData"
+        Me.cmdManageContacts.Caption = "Contacts"
+        Me.cmdManageContacts.Name = "cmdManageContacts"
+        Me.cmdManageAlertProfiles.Caption = "Alert Profiles"
+        Me.cmdManageAlertProfiles.Name = "cmdManageAlertProfiles"
+        Me.cmdManageThresholdSets.Caption = "Threshold Sets"
+        Me.cmdManageThresholdSets.Name = "cmdManageThresholdSets"
+        Me.cmdEventTriggers.Caption = "Event Triggers"
+        Me.cmdEventTriggers.Name = "cmdEventTriggers"
+        Me.cmdClearAlerts.Caption = "Clear Alerts"
+        Me.cmdClearAlerts.Name = "cmdClearAlerts"
+        Me.cmdPurgeClearedAlerts.Caption = "Purge Cleared Alerts"
+        Me.cmdPurgeClearedAlerts.Name = "cmdPurgeClearedAlerts"
+        Me.cmdAlertsToExternal.Caption = "External Alerts"
+        Me.cmdAlertsToExternal.Name = "cmdAlertsToExternal"
         Me.progMain.Name = "progMain"
         Me.progHealth.Name = "progHealth"
         Me.progAvailability.Name = "progAvailability"
@@ -637,6 +522,121 @@ Partial Class frmMain
         Me.progDiscovery.Name = "progDiscovery"
         Me.progCleanup.Name = "progCleanup"
         Me.progReporting.Name = "progReporting"
+        'rcMain
+        Me.rcMain.Images = Me.img_rcSmall
+        Me.rcMain.LargeImages = Me.img_rcLarge
+        Me.rcMain.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.labSelection, Me.labProgAvailability, Me.labProgMonitoring, Me.labProgEvents, Me.labProgDiscovery, Me.labProgCleanup, Me.labProgReporting, Me.cmdWorkerControl, Me.cmdViewLogs, Me.cmdPurgeLogs, Me.cmdDatabaseConsole, Me.cmdSystemOptions, Me.cmdPingOptions, Me.cmdMonitoringOptions, Me.cmdMailServers, Me.cmdBrandingOptions, Me.cmdChartingOptions, Me.cmdRolePatternEditor, Me.cmdRegistration, Me.cmdDordalinRex, Me.cmdGroupAdd, Me.cmdGroupRemove, Me.cmdGroupRename, Me.cmdGroupProperties, Me.cmdGroupStartMonitoring, Me.cmdGroupStopMonitoring, Me.cmdGroupHTML, Me.cmdNodeAdd, Me.cmdNodeRemove, Me.cmdNodeRename, Me.cmdRediscover, Me.cmdNodeOverrides, Me.cmdNodeStartMonitoring, Me.cmdNodeStopMonitoring, Me.cmdManageProcessKeys, Me.cmdPingNode, Me.cmdRebootNode, Me.cmdNodeServices, Me.cmdNodeProcesses, Me.cmdControlNode, Me.cmdNodeHTML, Me.cmdExportData, Me.cmdManageContacts, Me.cmdManageAlertProfiles, Me.cmdManageThresholdSets, Me.cmdEventTriggers, Me.cmdClearAlerts, Me.cmdPurgeClearedAlerts, Me.cmdAlertsToExternal})
+        Me.rcMain.Name = "rcMain"
+        Me.rcMain.Pages.AddRange(New DevExpress.XtraBars.Ribbon.RibbonPage() {Me.rpSystem, Me.rpGroups, Me.rpNodes, Me.rpNotifications})
+        Me.rcMain.RepositoryItems.AddRange(New DevExpress.XtraEditors.Repository.RepositoryItem() {Me.progMain, Me.progHealth, Me.progAvailability, Me.progMonitoring, Me.progEvents, Me.progDiscovery, Me.progCleanup, Me.progReporting})
+        Me.rcMain.StatusBar = Me.rsbMain
+        'rpSystem
+        Me.rpSystem.Groups.AddRange(New DevExpress.XtraBars.Ribbon.RibbonPageGroup() {Me.rpgWorkers, Me.rpgLogs, Me.rpgOptions, Me.pgAbout})
+        Me.rpSystem.Name = "rpSystem"
+        Me.rpSystem.Text = "System"
+        'rpgWorkers
+        Me.rpgWorkers.ItemLinks.Add(Me.cmdWorkerControl)
+        Me.rpgWorkers.Name = "rpgWorkers"
+        Me.rpgWorkers.Text = "Workers"
+        'rpgLogs
+        Me.rpgLogs.ItemLinks.Add(Me.cmdViewLogs)
+        Me.rpgLogs.ItemLinks.Add(Me.cmdPurgeLogs)
+        Me.rpgLogs.ItemLinks.Add(Me.cmdDatabaseConsole)
+        Me.rpgLogs.Name = "rpgLogs"
+        Me.rpgLogs.Text = "Logs"
+        'rpgOptions
+        Me.rpgOptions.ItemLinks.Add(Me.cmdSystemOptions)
+        Me.rpgOptions.ItemLinks.Add(Me.cmdPingOptions)
+        Me.rpgOptions.ItemLinks.Add(Me.cmdMonitoringOptions)
+        Me.rpgOptions.ItemLinks.Add(Me.cmdMailServers)
+        Me.rpgOptions.ItemLinks.Add(Me.cmdBrandingOptions)
+        Me.rpgOptions.ItemLinks.Add(Me.cmdChartingOptions)
+        Me.rpgOptions.ItemLinks.Add(Me.cmdRolePatternEditor)
+        Me.rpgOptions.Name = "rpgOptions"
+        Me.rpgOptions.Text = "Options"
+        'pgAbout
+        Me.pgAbout.ItemLinks.Add(Me.cmdRegistration)
+        Me.pgAbout.ItemLinks.Add(Me.cmdDordalinRex)
+        Me.pgAbout.Name = "pgAbout"
+        Me.pgAbout.Text = "About"
+        'rpGroups
+        Me.rpGroups.Groups.AddRange(New DevExpress.XtraBars.Ribbon.RibbonPageGroup() {Me.rpgGroupManagement, Me.rpgGroupMonitoring, Me.rpgGroupOutput})
+        Me.rpGroups.Name = "rpGroups"
+        Me.rpGroups.Text = "Groups"
+        'rpgGroupManagement
+        Me.rpgGroupManagement.ItemLinks.Add(Me.cmdGroupAdd)
+        Me.rpgGroupManagement.ItemLinks.Add(Me.cmdGroupRemove)
+        Me.rpgGroupManagement.ItemLinks.Add(Me.cmdGroupRename)
+        Me.rpgGroupManagement.ItemLinks.Add(Me.cmdGroupProperties)
+        Me.rpgGroupManagement.Name = "rpgGroupManagement"
+        Me.rpgGroupManagement.Text = "Management"
+        'rpgGroupMonitoring
+        Me.rpgGroupMonitoring.ItemLinks.Add(Me.cmdGroupStartMonitoring)
+        Me.rpgGroupMonitoring.ItemLinks.Add(Me.cmdGroupStopMonitoring)
+        Me.rpgGroupMonitoring.Name = "rpgGroupMonitoring"
+        Me.rpgGroupMonitoring.Text = "Monitoring"
+        'rpgGroupOutput
+        Me.rpgGroupOutput.ItemLinks.Add(Me.cmdGroupHTML)
+        Me.rpgGroupOutput.Name = "rpgGroupOutput"
+        Me.rpgGroupOutput.Text = "Output"
+        'rpNodes
+        Me.rpNodes.Groups.AddRange(New DevExpress.XtraBars.Ribbon.RibbonPageGroup() {Me.rpgNodeManagement, Me.rpgNodeMonitoring, Me.pgActions, Me.rpgNodeOutput})
+        Me.rpNodes.Name = "rpNodes"
+        Me.rpNodes.Text = "Nodes"
+        'rpgNodeManagement
+        Me.rpgNodeManagement.ItemLinks.Add(Me.cmdNodeAdd)
+        Me.rpgNodeManagement.ItemLinks.Add(Me.cmdNodeRemove)
+        Me.rpgNodeManagement.ItemLinks.Add(Me.cmdNodeRename)
+        Me.rpgNodeManagement.ItemLinks.Add(Me.cmdRediscover)
+        Me.rpgNodeManagement.ItemLinks.Add(Me.cmdNodeOverrides)
+        Me.rpgNodeManagement.Name = "rpgNodeManagement"
+        Me.rpgNodeManagement.Text = "Management"
+        'rpgNodeMonitoring
+        Me.rpgNodeMonitoring.ItemLinks.Add(Me.cmdNodeStartMonitoring)
+        Me.rpgNodeMonitoring.ItemLinks.Add(Me.cmdNodeStopMonitoring)
+        Me.rpgNodeMonitoring.ItemLinks.Add(Me.cmdManageProcessKeys)
+        Me.rpgNodeMonitoring.Name = "rpgNodeMonitoring"
+        Me.rpgNodeMonitoring.Text = "Monitoring"
+        'pgActions
+        Me.pgActions.ItemLinks.Add(Me.cmdPingNode)
+        Me.pgActions.ItemLinks.Add(Me.cmdRebootNode)
+        Me.pgActions.ItemLinks.Add(Me.cmdNodeServices)
+        Me.pgActions.ItemLinks.Add(Me.cmdNodeProcesses)
+        Me.pgActions.ItemLinks.Add(Me.cmdControlNode)
+        Me.pgActions.Name = "pgActions"
+        Me.pgActions.Text = "Actions"
+        'rpgNodeOutput
+        Me.rpgNodeOutput.ItemLinks.Add(Me.cmdNodeHTML)
+        Me.rpgNodeOutput.ItemLinks.Add(Me.cmdExportData)
+        Me.rpgNodeOutput.Name = "rpgNodeOutput"
+        Me.rpgNodeOutput.Text = "Output"
+        'rpNotifications
+        Me.rpNotifications.Groups.AddRange(New DevExpress.XtraBars.Ribbon.RibbonPageGroup() {Me.rpgAlertManagement, Me.rpgAlertActions})
+        Me.rpNotifications.Name = "rpNotifications"
+        Me.rpNotifications.Text = "Notifications"
+        'rpgAlertManagement
+        Me.rpgAlertManagement.ItemLinks.Add(Me.cmdManageContacts)
+        Me.rpgAlertManagement.ItemLinks.Add(Me.cmdManageAlertProfiles)
+        Me.rpgAlertManagement.ItemLinks.Add(Me.cmdManageThresholdSets)
+        Me.rpgAlertManagement.ItemLinks.Add(Me.cmdEventTriggers)
+        Me.rpgAlertManagement.Name = "rpgAlertManagement"
+        Me.rpgAlertManagement.Text = "Management"
+        'rpgAlertActions
+        Me.rpgAlertActions.ItemLinks.Add(Me.cmdClearAlerts)
+        Me.rpgAlertActions.ItemLinks.Add(Me.cmdPurgeClearedAlerts)
+        Me.rpgAlertActions.ItemLinks.Add(Me.cmdAlertsToExternal)
+        Me.rpgAlertActions.Name = "rpgAlertActions"
+        Me.rpgAlertActions.Text = "Actions"
+        'rsbMain
+        Me.rsbMain.ItemLinks.Add(Me.labSelection)
+        Me.rsbMain.ItemLinks.Add(Me.labProgAvailability)
+        Me.rsbMain.ItemLinks.Add(Me.labProgMonitoring)
+        Me.rsbMain.ItemLinks.Add(Me.labProgEvents)
+        Me.rsbMain.ItemLinks.Add(Me.labProgDiscovery)
+        Me.rsbMain.ItemLinks.Add(Me.labProgCleanup)
+        Me.rsbMain.ItemLinks.Add(Me.labProgReporting)
+        Me.rsbMain.Name = "rsbMain"
+        Me.rsbMain.Ribbon = Me.rcMain
         'SplitContainerControl1
         Me.SplitContainerControl1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.SplitContainerControl1.Name = "SplitContainerControl1"
@@ -651,7 +651,6 @@ Partial Class frmMain
         'tabCtrlMain
         Me.tabCtrlMain.Dock = System.Windows.Forms.DockStyle.Fill
         Me.tabCtrlMain.Name = "tabCtrlMain"
-        Me.tabCtrlMain.SelectedTabPage = Me.tabNode
         Me.tabCtrlMain.TabPages.AddRange(New DevExpress.XtraTab.XtraTabPage() {Me.tabNode, Me.tabGroup, Me.tabNotifications, Me.tabReporting, Me.tabBrowser})
         'tabNode
         Me.tabNode.Controls.Add(Me.tabCtrlNode)
@@ -676,7 +675,6 @@ Partial Class frmMain
         'tabCtrlNode
         Me.tabCtrlNode.Dock = System.Windows.Forms.DockStyle.Fill
         Me.tabCtrlNode.Name = "tabCtrlNode"
-        Me.tabCtrlNode.SelectedTabPage = Me.tabNodeExplorer
         Me.tabCtrlNode.TabPages.AddRange(New DevExpress.XtraTab.XtraTabPage() {Me.tabNodeExplorer, Me.tabNodeAtAGlance, Me.tabNodeEvents, Me.tabNodeEventSummary})
         'tabNodeExplorer
         Me.tabNodeExplorer.Controls.Add(Me.lcNodeExplorer)
@@ -697,7 +695,6 @@ Partial Class frmMain
         'tabCtrlGroup
         Me.tabCtrlGroup.Dock = System.Windows.Forms.DockStyle.Fill
         Me.tabCtrlGroup.Name = "tabCtrlGroup"
-        Me.tabCtrlGroup.SelectedTabPage = Me.tabGroupExplorer
         Me.tabCtrlGroup.TabPages.AddRange(New DevExpress.XtraTab.XtraTabPage() {Me.tabGroupExplorer, Me.tabGroupAtAGlance})
         'tabGroupExplorer
         Me.tabGroupExplorer.Controls.Add(Me.gcGroupExplorer)
@@ -710,7 +707,6 @@ Partial Class frmMain
         'tabCtrlNotifications
         Me.tabCtrlNotifications.Dock = System.Windows.Forms.DockStyle.Fill
         Me.tabCtrlNotifications.Name = "tabCtrlNotifications"
-        Me.tabCtrlNotifications.SelectedTabPage = Me.tabNotificationsActive
         Me.tabCtrlNotifications.TabPages.AddRange(New DevExpress.XtraTab.XtraTabPage() {Me.tabNotificationsActive, Me.tabNotificationsRecent})
         'tabNotificationsActive
         Me.tabNotificationsActive.Controls.Add(Me.TableLayoutPanel3)
@@ -723,7 +719,6 @@ Partial Class frmMain
         'tabCtrlReporting
         Me.tabCtrlReporting.Dock = System.Windows.Forms.DockStyle.Fill
         Me.tabCtrlReporting.Name = "tabCtrlReporting"
-        Me.tabCtrlReporting.SelectedTabPage = Me.tabReportingDefinitions
         Me.tabCtrlReporting.TabPages.AddRange(New DevExpress.XtraTab.XtraTabPage() {Me.tabReportingDefinitions, Me.tabReportingSchedule})
         'tabReportingDefinitions
         Me.tabReportingDefinitions.Controls.Add(Me.lcRunReports)
@@ -1196,8 +1191,6 @@ Partial Class frmMain
         Me.TreeListColumn3.Caption = "Schedule ID"
         Me.TreeListColumn3.FieldName = "ScheduleID"
         Me.TreeListColumn3.Name = "TreeListColumn3"
-        Me.TreeListColumn3.Visible = True
-        Me.TreeListColumn3.VisibleIndex = 2
         'wbMain
         Me.wbMain.ContextMenuStrip = Me.cmBrowser
         Me.wbMain.IsWebBrowserContextMenuEnabled = False

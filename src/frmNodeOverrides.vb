@@ -131,9 +131,9 @@ Public Class frmNodeOverrides
 
         'clean & validate everything before executing save
         With Me
-            .txtDomain.Text = Replace(.txtDomain.Text, "'", "")
-            .txtUsername.Text = Replace(.txtUsername.Text, "'", "")
-            .txtPassword.Text = Replace(.txtPassword.Text, "'", "")
+            .txtDomain.Text = Strings.Replace(.txtDomain.Text, "'", "")
+            .txtUsername.Text = Strings.Replace(.txtUsername.Text, "'", "")
+            .txtPassword.Text = Strings.Replace(.txtPassword.Text, "'", "")
         End With
 
         Dim strErrors As String = ValidateForm()

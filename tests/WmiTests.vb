@@ -51,7 +51,9 @@ Public Class WmiTests
         Dim Record As New clsNode
         Record.GetRecordByName(CStr(Node("Node_DisplayName")))
         BuildNodeExplorer(Record)
-        Assert.Equal(Node("Node_DisplayName"), Main.tlNodeExplorer.Nodes(0).GetValue("Object"))
+        Dim Root As Object = Main.tlNodeExplorer.Nodes(0)
+        Assert.Equal(Node("Node_DisplayName"), Root.GetValue("Object"))
+        Assert.Contains(CType(Root.Nodes, IEnumerable).Cast(Of Object)(), Function(Child) CStr(Child.GetValue("Object")) = "Operating System")
     End Sub
 
     <Fact>

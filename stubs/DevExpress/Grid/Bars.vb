@@ -157,23 +157,36 @@ End Namespace
 
 Namespace DevExpress.XtraBars.Ribbon
 
-    ' A group of buttons on a ribbon page, one per item link.
+    ' A group of buttons on a ribbon page, one per item link, in columns of two.
     Public Class RibbonPageGroup
         Inherits GroupBox
-        Private ReadOnly fButtons As New FlowLayoutPanel With {.AutoSize = True, .WrapContents = False, .Location = New Point(4, 16)}
         Public ReadOnly Property ItemLinks As BarItemLinkCollection
 
         Public Sub New()
-            AutoSize = True : AutoSizeMode = AutoSizeMode.GrowAndShrink
-            Controls.Add(fButtons)
             ItemLinks = New BarItemLinkCollection(AddressOf ShowLink)
+            Fit()
         End Sub
 
         Private Sub ShowLink(link As BarItemLink)
-            Dim b As New Button With {.AutoSize = True, .Name = link.Item.Name}
+            Dim b As New Button With {.Name = link.Item.Name}
             AddHandler b.Click, Sub() link.Item.OnClick(link)
-            link.Item.Watch(Function() b, Sub() b.Text = link.Item.Caption)
-            fButtons.Controls.Add(b)
+            Controls.Add(b)
+            link.Item.Watch(Function() b, Sub()
+                                              b.Text = link.Item.Caption : Fit()
+                                          End Sub)
+        End Sub
+
+        Private Sub Fit()
+            Dim buttons = Controls.OfType(Of Button)().ToList(), x = 6
+            For i = 0 To buttons.Count - 1 Step 2
+                Dim column = buttons.Skip(i).Take(2).ToList(), w = column.Max(Function(b) TextRenderer.MeasureText(b.Text, b.Font).Width + 16)
+                For j = 0 To column.Count - 1 : column(j).SetBounds(x, 18 + 27 * j, w, 25) : Next
+                x += w + 4
+            Next
+            Size = New Size(Math.Max(x + 2, TextRenderer.MeasureText(Text, Font).Width + 12), 18 + 2 * 27 + 4)
+        End Sub
+        Protected Overrides Sub OnTextChanged(e As EventArgs)
+            MyBase.OnTextChanged(e) : Fit()
         End Sub
     End Class
 
@@ -249,7 +262,7 @@ Namespace DevExpress.XtraBars.Ribbon
         Public Property StatusBar As RibbonStatusBar
 
         Public Sub New()
-            Dock = DockStyle.Top : Height = 100
+            Dock = DockStyle.Top : Height = 115
             Controls.Add(fTabs)
             Pages = New RibbonPageCollection(fTabs) : Toolbar = New RibbonQuickAccessToolbar(Me)
         End Sub

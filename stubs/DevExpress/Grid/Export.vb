@@ -31,7 +31,7 @@ Namespace DevExpress.XtraPrinting
             For Each r In TextRows()
                 sb.Append(String.Join(vbTab, r.Select(Function(c) c.Replace(vbCr, " ").Replace(vbLf, " ").Replace(vbTab, " "))) & vbCrLf)
             Next
-            File.WriteAllText(path, sb.ToString(), Encoding.UTF8)
+            File.WriteAllText(path, sb.ToString(), New UTF8Encoding(False))
         End Sub
 
         Public Sub WriteHtml(path As String)
@@ -41,7 +41,7 @@ Namespace DevExpress.XtraPrinting
             For Each r In TextRows()
                 sb.Append("<tr>" & String.Concat(r.Select(Function(c) "<td>" & WebUtility.HtmlEncode(c) & "</td>")) & "</tr>" & vbCrLf)
             Next
-            File.WriteAllText(path, sb.Append("</table></body></html>").ToString(), Encoding.UTF8)
+            File.WriteAllText(path, sb.Append("</table></body></html>").ToString(), New UTF8Encoding(False))
         End Sub
 
         ' An Excel 2003 XML workbook (SpreadsheetML): one sheet, the header row, then the rows; numbers as numbers.
@@ -56,7 +56,7 @@ Namespace DevExpress.XtraPrinting
                 "<Worksheet ss:Name=""Sheet1""><Table>" & vbCrLf)
             sb.Append("<Row>" & String.Concat(Headers.Select(Function(h) cell(h))) & "</Row>" & vbCrLf)
             For Each r In Rows : sb.Append("<Row>" & String.Concat(r.Select(cell)) & "</Row>" & vbCrLf) : Next
-            File.WriteAllText(path, sb.Append("</Table></Worksheet></Workbook>" & vbCrLf).ToString(), Encoding.UTF8)
+            File.WriteAllText(path, sb.Append("</Table></Worksheet></Workbook>" & vbCrLf).ToString(), New UTF8Encoding(False))
         End Sub
 
         ' The table as fixed-width lines: columns padded to their widest cell (at most MaxWidth), longer cells
