@@ -14,7 +14,7 @@ fi
 export MONO_IOMAP=all
 for p in stubs/*/*.vbproj tests/DaldaNia.Tests.vbproj; do
   [ -f "$p" ] || continue
-  dotnet build "$p" -nologo -v q 2>&1 | grep -E "error|rror\(s\)" | sort -u | tail -30
+  dotnet build "$p" -nologo -v q 2>&1 | grep -E " error |[1-9][0-9]* Error\(s\)" | sort -u | tail -30
   [ "${PIPESTATUS[0]}" = 0 ] || { echo "build of $p failed"; echo "0 passed, 1 failed"; exit 1; }
 done
 OUT="$ROOT/tests/bin/Debug/net48"

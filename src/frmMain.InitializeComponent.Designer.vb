@@ -639,9 +639,11 @@ Partial Class frmMain
         Me.rsbMain.Ribbon = Me.rcMain
         'SplitContainerControl1
         Me.SplitContainerControl1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.SplitContainerControl1.FixedPanel = System.Windows.Forms.FixedPanel.Panel1
         Me.SplitContainerControl1.Name = "SplitContainerControl1"
         Me.SplitContainerControl1.Panel1.Controls.Add(Me.navMain)
         Me.SplitContainerControl1.Panel2.Controls.Add(Me.tabCtrlMain)
+        Me.SplitContainerControl1.Size = New System.Drawing.Size(1280, 670)
         Me.SplitContainerControl1.SplitterPosition = 220
         'navMain
         Me.navMain.Dock = System.Windows.Forms.DockStyle.Fill

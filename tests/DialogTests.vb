@@ -110,8 +110,9 @@ Public Class DialogTests
         Contact.PutRecord()
         Dim f As frmAlertProfiles = Global.DaldaNia.My.MyProject.Forms.frmAlertProfiles
         Dim Rule As frmAlertProfileRule = Global.DaldaNia.My.MyProject.Forms.frmAlertProfileRule
+        Dim Tag As String = "Dialog test " & Now.Ticks
         Open(f)
-        f.lstName.Text = "Dialog Test Profile"
+        f.lstName.Text = Tag
         f.txtEmailSubject.Text = "$SUMMARY for $CONTACTNAME"
         ' The rule dialog is modal, so a timer fills it in and accepts it once it is open.
         Dim Filler As New System.Windows.Forms.Timer With {.Interval = 200}
@@ -131,12 +132,13 @@ Public Class DialogTests
         f.cmdAddRule.PerformClick()
         Assert.Equal(1, f.GridView1.RowCount)
         f.cmdSave.PerformClick()
+        f.lstName.Text = Tag
+        Assert.Equal("Dialog Test Contact", f.GridView1.GetRowCellValue(0, "Contact"))
         f.Close()
 
         Dim Profile As New clsAlertProfile
-        Profile.GetRecordByName("Dialog Test Profile")
+        Profile.GetRecordByName(Tag)
         Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM AlertProfileRules WHERE AlertProfileID = @p0 AND SendEmail = 1", Profile.AlertProfileID)))
-        Dim Tag As String = "Dialog test " & Now.Ticks
         Sql("INSERT INTO Groups (Name) VALUES (@p0)", Tag)
         Dim GroupID As Object = Sql("SELECT GroupID FROM Groups WHERE Name = @p0", Tag)
         Sql("INSERT INTO Nodes (GroupID,AlertProfileID,Node_DisplayName,Node_Host,Node_Added,Node_Updated) VALUES (@p0,@p1,@p2,'localhost',@p3,@p4)", GroupID, Profile.AlertProfileID, Tag, Now, Now)

@@ -87,24 +87,21 @@ Public Class MailTests
     ''' sending from rank&lt;n&gt;@daldania.test, so the envelope sender tells which rank sent a message. "" leaves a rank out.
     ''' </summary>
     Private Sub SaveMailServers(ByVal PrimaryPort As String, ByVal SecondaryPort As String, ByVal TertiaryPort As String)
+        Dialogs.Reset()
         Using Form As New DaldaNia.frmMailServers
             If PrimaryPort <> "" Then Form.txtPrimaryServer.Text = "127.0.0.1" : Form.txtPrimaryPort.Text = PrimaryPort : Form.txtPrimaryFromAddress.Text = "rank1@daldania.test"
             If SecondaryPort <> "" Then Form.txtSecondaryServer.Text = "127.0.0.1" : Form.txtSecondaryPort.Text = SecondaryPort : Form.txtSecondaryFromAddress.Text = "rank2@daldania.test"
             If TertiaryPort <> "" Then Form.txtTertiaryServer.Text = "127.0.0.1" : Form.txtTertiaryPort.Text = TertiaryPort : Form.txtTertiaryFromAddress.Text = "rank3@daldania.test"
             Form.AcceptButtonPressed()
         End Using
+        Assert.Empty(Dialogs.Seen)
     End Sub
 
     ''' <summary>Fires frmMain's tmPostbox tick, whose handler starts bwPostbox as the timer does, and waits for the worker.</summary>
     Private Sub RunPostBox()
         Dim Main As DaldaNia.frmMain = DaldaNia.My.Forms.frmMain
         GetType(System.Windows.Forms.Timer).GetMethod("OnTick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Main.tmPostbox, New Object() {EventArgs.Empty})
-        Dim Deadline As DateTime = DateTime.Now.AddSeconds(60)
-        Do While Main.bwPostbox.IsBusy AndAlso DateTime.Now < Deadline
-            System.Windows.Forms.Application.DoEvents()
-            Threading.Thread.Sleep(50)
-        Loop
-        Assert.False(Main.bwPostbox.IsBusy, "the PostBox worker did not finish")
+        Assert.True(Dialogs.WaitFor(Function() Not Main.bwPostbox.IsBusy, 60), "the PostBox worker did not finish")
     End Sub
 
     ''' <summary>A port on 127.0.0.1 that nothing listens on.</summary>
