@@ -226,6 +226,8 @@ Public Class frmThresholdSets
                 Else
                     c_Con = New SqlClient.SqlConnection("Data Source=" & My.Settings.Connect_Server & "\" & My.Settings.Connect_Instance & ";AttachDbFilename=" & My.Application.Info.DirectoryPath & "\Data\srdb2.mdf;Integrated Security=True;User Instance=True;Initial Catalog=srdb2;")
                 End If
+                v_ThresholdSet = New clsThresholdSet
+                v_ThresholdSet.GetRecordByName(Me.lstThresholdSet.Text)
 
                 Try
                     lngDeleted = 0
@@ -241,9 +243,6 @@ Public Class frmThresholdSets
                 Catch ex As Exception
                     Call SRError(ex.Message)
                 End Try
-
-                v_ThresholdSet = New clsThresholdSet
-                v_ThresholdSet.GetRecordByName(Me.lstThresholdSet.Text)
 
                 Try
 

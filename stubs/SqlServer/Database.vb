@@ -15,6 +15,7 @@ End Class
 Class Database
     Shared ReadOnly Attached As New Dictionary(Of String, Database)
     ReadOnly Connection As SqliteConnection
+    ReadOnly Inode As Long
     ReadOnly ColumnTypes As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
 
     Shared Sub New()
@@ -23,12 +24,12 @@ Class Database
         Next
     End Sub
 
-    ''' <summary>The database in this file, opened once and shared by every connection; a file deleted meanwhile is made anew.</summary>
+    ''' <summary>The database in this file, opened once and shared by every connection; a file deleted or replaced meanwhile is opened anew.</summary>
     Shared Function Attach(file As String) As Database
         file = Path.GetFullPath(file)
         SyncLock Attached
             Dim db As Database = Nothing
-            If Attached.TryGetValue(file, db) AndAlso IO.File.Exists(file) Then Return db
+            If Attached.TryGetValue(file, db) AndAlso IO.File.Exists(file) AndAlso New Mono.Unix.UnixFileInfo(file).Inode = db.Inode Then Return db
             If db IsNot Nothing Then
                 SyncLock db.Connection
                     db.Connection.Close()
@@ -45,6 +46,7 @@ Class Database
         If create AndAlso Not IO.File.Exists(script) Then Throw New Exception("Unable to open the physical file """ & file & """: it does not exist and there is no " & script & " to create it from.")
         Connection = New SqliteConnection("Data Source=" & file)
         Connection.Open()
+        Inode = New Mono.Unix.UnixFileInfo(file).Inode
         Run("PRAGMA foreign_keys = ON; PRAGMA synchronous = OFF", New Dictionary(Of String, Object))
         If create Then
             Dim failed = Run(IO.File.ReadAllText(script), New Dictionary(Of String, Object)).Find(Function(r) r.ErrorText IsNot Nothing)
