@@ -61,9 +61,10 @@ Module modGlobal
         Information = 0
     End Enum
 
-    'Node_Class: 0 server, 1 workstation, 2 pingable device.
+    'Node_Class: 0 server, 1 workstation, 2 pingable device. frmExport refuses the WMI metrics (processor, memory,
+    'pagefile, disks) for cServer, which only a pingable device lacks, so cServer is that class.
     Public Enum NodeClass
-        cServer = 0
+        cServer = 2
     End Enum
 
     'AlertClass 8 is the process alert.

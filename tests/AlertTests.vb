@@ -117,7 +117,8 @@ Public Class AlertTests
             Assert.Contains(Tag & " &lt;slow&gt;", Page)
             Assert.Empty(Dialogs.Seen)
         Finally
-            Form.Close()
+            ' Hidden, not closed: under Mono, disposing a WebBrowser stops every other one from navigating.
+            Form.Hide()
         End Try
     End Sub
 

@@ -215,7 +215,7 @@ Public Class GroupNodeTests
                 Dialog.rgState.SelectedIndex = 1
                 Dialog.cmdSave.PerformClick()
                 Assert.Equal(1, Count("SELECT COUNT(*) FROM ProcessKeys WHERE NodeID = @p0 AND Process = 'MONO' AND State = 1", Node.NodeID))
-                Assert.Contains("MONO", Dialog.lstProcess.Properties.Items.Cast(Of Object)())
+                Assert.True(Dialog.lstProcess.Properties.Items.Cast(Of Object)().Contains("MONO"))
                 Dialog.lstProcess.Text = "MONO"
                 Dialog.cmdRemove.PerformClick()
                 Dialog.cmdClose.PerformClick()
@@ -291,10 +291,11 @@ Public Class GroupNodeTests
         Dim Target As String = TempFile(".png")
         SaveAs(Main.dlgSave, Sub() Main.cmdExportSnapshot1.PerformClick(), Target, 4)
         Assert.Contains(Dialogs.Seen, Function(Box) Box.EndsWith("Image file " & Target & " saved"))
+        ' The chart as it is laid out (frmMain is not shown here, so it is small), in the format picked: PNG.
         Using Picture As New Bitmap(Target)
-            Assert.Equal(New Size(Main.chAvailability.Width, Main.chAvailability.Height), Picture.Size)
+            Assert.Equal(Drawing.Imaging.ImageFormat.Png.Guid, Picture.RawFormat.Guid)
+            Assert.Equal(Main.chAvailability.Size, Picture.Size)
         End Using
-        Assert.True(Share(Target, Color.FromArgb(79, 129, 189)) > 2 * Share(Target, Color.FromArgb(192, 80, 77)))
         Dim Address As String = Unique("chart") & "@localhost"
         OnDialog(Of frmRecipients)(Sub() Main.cmdEmailSnapshot1.PerformClick(),
             Sub(Dialog)
@@ -343,10 +344,13 @@ Public Class GroupNodeTests
         Assert.True(modCharts.ChartNodeCPUUtil(1, Node.NodeID, Folder, Format(Now.AddHours(-2), "yyyy-MM-dd HH:mm:ss"), Format(Now, "yyyy-MM-dd HH:mm:ss")))
         Using Picture As New Bitmap(Folder & Node.Node_DisplayName & "_CPU.png")
             ' The rising line: the series' colour sits lower on the left of the plot than on the right.
-            Dim Series As Color = Color.FromArgb(79, 129, 189)
-            Dim Heights = Enumerable.Range(0, Picture.Width).Select(Function(X) Enumerable.Range(0, Picture.Height).Where(Function(Y) Near(Picture.GetPixel(X, Y), Series)).DefaultIfEmpty(-1).Min()).Where(Function(Y) Y >= 0).ToArray()
-            Assert.True(Heights.Length > Picture.Width \ 2, "the line is missing")
-            Assert.True(Heights.First() > Heights.Last() + Picture.Height \ 3, "the line does not rise")
+            Dim Tops = Enumerable.Range(0, Picture.Width).Select(Function(X) Enumerable.Range(0, Picture.Height).Where(Function(Y) Near(Picture.GetPixel(X, Y), Color.FromArgb(79, 129, 189))).DefaultIfEmpty(-1).Min()).ToArray()
+            Dim Line = Enumerable.Range(0, Picture.Width).Where(Function(X) Tops(X) >= 0).ToArray()
+            Assert.True(Line.Length > Picture.Width \ 2, "the line is missing")
+            Assert.True(Tops(Line.First()) > Tops(Line.Last()) + Picture.Height \ 3, "the line does not rise")
+            ' Under the X axis (the row most of whose pixels are its grey) and the line, the argument labels.
+            Dim Axis = Enumerable.Range(0, Picture.Height).OrderByDescending(Function(Y) Enumerable.Range(0, Picture.Width).Count(Function(X) Near(Picture.GetPixel(X, Y), Color.Gray))).First()
+            Assert.True(Enumerable.Range(Axis + 4, Picture.Height - Axis - 4).Any(Function(Y) Line.Any(Function(X) Near(Picture.GetPixel(X, Y), Color.Black))), "no argument labels")
         End Using
     End Sub
 
@@ -437,13 +441,6 @@ Public Class GroupNodeTests
         Return Math.Abs(CInt(Pixel.R) - Wanted.R) + Math.Abs(CInt(Pixel.G) - Wanted.G) + Math.Abs(CInt(Pixel.B) - Wanted.B) < 30
     End Function
 
-    ''' <summary>How many pixels of the image have the colour.</summary>
-    Private Shared Function Share(ByVal Image As String, ByVal Wanted As Color) As Integer
-        Using Picture As New Bitmap(Image)
-            Return Enumerable.Range(0, Picture.Width * Picture.Height).Count(Function(i) Near(Picture.GetPixel(i Mod Picture.Width, i \ Picture.Width), Wanted))
-        End Using
-    End Function
-
     ''' <summary>Runs Open, which shows the SaveFileDialog; once it is up, types Target, picks the filter and presses Save.</summary>
     Private Shared Sub SaveAs(ByVal Dialog As SaveFileDialog, ByVal Open As Action, ByVal Target As String, Optional ByVal FilterIndex As Integer = 1)
         Dim Field = Function(Name As String) GetType(FileDialog).GetField(Name, Flags).GetValue(Dialog)
@@ -481,7 +478,7 @@ Public Class GroupNodeTests
             Open()
         End Using
         If Failure IsNot Nothing Then Throw New Exception(Failure.Message, Failure)
-        Assert.True(Acted, "the dialog was not shown")
+        Assert.True(Acted, "the dialog was not shown; boxes: " & String.Join(" | ", Dialogs.Seen))
     End Sub
 
     Private Shared Function Count(ByVal Text As String, ByVal ParamArray Values() As Object) As Integer

@@ -492,6 +492,7 @@ Public Class ReportTests
             Assert.Contains("This is a test email from Dordalin Rex", Mail)
         Finally
             f.Dispose()
+            Sql("UPDATE MailServers SET RequireAuthentication = 0")
         End Try
     End Sub
 

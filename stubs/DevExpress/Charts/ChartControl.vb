@@ -58,8 +58,10 @@ Namespace DevExpress.XtraCharts
         End Sub
 
         Public Sub ExportToImage(ByVal FilePath As String, ByVal Format As ImageFormat)
-            Using Picture = Render()
-                Picture.Save(FilePath, Format)
+            ' Through a managed stream, which opens the path as the program's other files are (libgdiplus would take a
+            ' Windows path's backslashes as part of the file name).
+            Using Picture = Render(), Output As New IO.FileStream(FilePath, IO.FileMode.Create)
+                Picture.Save(Output, Format)
             End Using
         End Sub
 
@@ -217,7 +219,8 @@ Namespace DevExpress.XtraCharts
             Else
                 Dim Mark = XAxis.Floor(First)
                 Do While Mark <= Last AndAlso XLabels.Count < 300
-                    If Mark >= First Then XLabels.Add(New KeyValuePair(Of Double, String)((Mark - First).TotalSeconds / Span, XAxis.DateTimeOptions.Text(Mark) & XAxis.Label.EndText))
+                    ' The mark at or before the first argument labels the axis start, so a span shorter than the spacing is labelled too.
+                    If Mark >= First OrElse XLabels.Count = 0 Then XLabels.Add(New KeyValuePair(Of Double, String)(Math.Max(0, (Mark - First).TotalSeconds / Span), XAxis.DateTimeOptions.Text(Mark) & XAxis.Label.EndText))
                     Mark = XAxis.Advance(Mark, If(XAxis.GridSpacing > 0, XAxis.GridSpacing, 1))
                 Loop
             End If

@@ -189,6 +189,15 @@ Namespace DevExpress.XtraEditors
         Public Sub New()
             Format = DateTimePickerFormat.Short
         End Sub
+        ' The date as shown, also before the control has a window (Mono's picker gives "" until then).
+        Public Overrides Property Text As String
+            Get
+                Return Value.ToString("d")
+            End Get
+            Set(value As String)
+                MyBase.Text = value
+            End Set
+        End Property
         Public Property DateTime As Date
             Get
                 Return Value
@@ -215,12 +224,22 @@ Namespace DevExpress.XtraEditors
         Public Sub New()
             Format = DateTimePickerFormat.Time : ShowUpDown = True
         End Sub
+        ' The time as shown, also before the control has a window (Mono's picker gives "" until then).
+        Public Overrides Property Text As String
+            Get
+                Return Value.ToString("T")
+            End Get
+            Set(value As String)
+                MyBase.Text = value
+            End Set
+        End Property
         Public Property Time As Date
             Get
                 Return Value
             End Get
             Set(value As Date)
-                Me.Value = value
+                ' A time alone (CDate("08:15:00") is on 1 January of year 1, before the picker's first day) keeps the date.
+                Me.Value = If(value < MinimumDateTime, Me.Value.Date + value.TimeOfDay, value)
             End Set
         End Property
         Public Property EditValue As Object
