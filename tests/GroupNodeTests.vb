@@ -325,6 +325,9 @@ Public Class GroupNodeTests
             Dim Text As String = File.ReadAllText(Target)
             Assert.True(Text.Contains(First.Node_DisplayName) AndAlso Text.Contains(Second.Node_DisplayName), Export.Value & " export lacks a node")
         Next
+        ' There is no printer here, so printing the grid ends on the program's own error message.
+        Main.cmdGroupExplorerPrint.PerformClick()
+        Assert.Contains(Dialogs.Seen, Function(Box) Box.EndsWith("An error occurred printing the document."))
         ChooseNode(Group, First)
         Dim TreeFile As String = TempFile(".txt")
         SaveAs(Main.dlgSave, Sub() Main.cmdNEExportTXT.PerformClick(), TreeFile)
