@@ -61,10 +61,9 @@ Module modGlobal
         Information = 0
     End Enum
 
-    'Node_Class: 0 server, 1 workstation, 2 pingable device. frmExport refuses the WMI metrics (processor, memory,
-    'pagefile, disks) for cServer, which only a pingable device lacks, so cServer is that class.
+    'Node_Class: 0 server, 1 workstation, 2 pingable device.
     Public Enum NodeClass
-        cServer = 2
+        cServer = 0
     End Enum
 
     'AlertClass 8 is the process alert.

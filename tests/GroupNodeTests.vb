@@ -240,16 +240,16 @@ Public Class GroupNodeTests
     <Fact>
     Public Sub ExportWritesTheNodesReadingsForThePeriod()
         Dim Group As clsGroup = NewGroup()
-        Dim Server As clsNode = NewNode(Group, 0), Device As clsNode = NewNode(Group, 2)
-        Reading("PerfProcessor", Server, 2, "LoadPer", 37)
-        Reading("PerfProcessor", Server, 1, "LoadPer", 41)
-        Sql("INSERT INTO PerfProcessor (NodeID, Reading, LoadPer) VALUES (@p0, @p1, 99)", Server.NodeID, Today.AddDays(-1).AddHours(12))
+        Dim Workstation As clsNode = NewNode(Group, 1), Server As clsNode = NewNode(Group, 0)
+        Reading("PerfProcessor", Workstation, 2, "LoadPer", 37)
+        Reading("PerfProcessor", Workstation, 1, "LoadPer", 41)
+        Sql("INSERT INTO PerfProcessor (NodeID, Reading, LoadPer) VALUES (@p0, @p1, 99)", Workstation.NodeID, Today.AddDays(-1).AddHours(12))
         Dim Target As String = TempFile(".txt")
-        ChooseNode(Group, Server)
+        ChooseNode(Group, Workstation)
         ExportData("CPU Utilization (Total)", Target)
         Assert.Equal({"37", "41"}, File.ReadAllLines(Target).Select(Function(Line) Line.Split(","c)(1)).ToArray())
-        ' A ping-only device has no processor readings to give.
-        ChooseNode(Group, Device)
+        ' A server-class node may export only availability and round-trip time (frmExport.vb:86).
+        ChooseNode(Group, Server)
         Dialogs.Reset()
         ExportData("CPU Utilization (Total)", Nothing)
         Assert.Contains(Dialogs.Seen, Function(Box) Box.EndsWith("Metric not available for selected target"))
