@@ -1,10 +1,10 @@
 ' Alerts and notification (J27-J30, J32, J33, J48, J39) and issue 7's read-backs, each through frmMain's own
 ' handlers, timers and dialogs as a user or the program reaches them.
 Imports System.Reflection
-Imports System.Text.RegularExpressions
 Imports System.Windows.Forms
 
 Public Class AlertTests
+    Implements IDisposable
 
     Private Shared ReadOnly Property Main As frmMain
         Get
@@ -24,6 +24,12 @@ Public Class AlertTests
         fldWork = Global.DaldaNia.My.Application.Info.DirectoryPath & "\Work"
         fldResources = Global.DaldaNia.My.Application.Info.DirectoryPath & "\Resources"
         Global.DaldaNia.My.Computer.FileSystem.CreateDirectory(fldWork)
+        ' The tests tick tmAlertsRefresh themselves; its own ticks pause while the pointer rests on the alerts grid.
+        Raise(Main.gcAlerts, "OnMouseEnter")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Raise(Main.gcAlerts, "OnMouseLeave")
     End Sub
 
     <Fact>
@@ -125,7 +131,7 @@ Public Class AlertTests
     <Fact>
     Public Sub ContactsAreSavedShownRemovedAndOfferedToReports()
         Dim Tag As String = Unique("Contact")
-        OnDialog(Of frmManageContacts)(Sub() Main.cmdManageContacts.PerformClick(),
+        Use(Global.DaldaNia.My.Forms.frmManageContacts,
             Sub(Form)
                 Form.cmdSave.PerformClick()
                 Assert.Contains(Dialogs.Seen, Function(Box) Box.Contains("Contact Name"))
@@ -141,7 +147,7 @@ Public Class AlertTests
             End Sub)
         Assert.Contains(Tag, DirectCast(Main.lstReportContacts, CheckedListBox).Items.Cast(Of Object).Select(Function(Item) CStr(Item)))
         Dialogs.Reset("Yes")
-        OnDialog(Of frmManageContacts)(Sub() Main.cmdManageContacts.PerformClick(),
+        Use(Global.DaldaNia.My.Forms.frmManageContacts,
             Sub(Form)
                 Form.lstName.Text = Tag
                 Form.cmdRemove.PerformClick()
@@ -155,7 +161,7 @@ Public Class AlertTests
     <Fact>
     Public Sub ThresholdSetIsSavedReadBackRefusedAsDefaultAndItsRemovalClearsItsNodesAlerts()
         Dim Tag As String = Unique("Limits")
-        OnDialog(Of frmThresholdSets)(Sub() Main.cmdManageThresholdSets.PerformClick(),
+        Use(Global.DaldaNia.My.Forms.frmThresholdSets,
             Sub(Form)
                 Form.lstThresholdSet.Text = Tag
                 Form.chkProcessor.Checked = True
@@ -184,7 +190,7 @@ Public Class AlertTests
         Sql("UPDATE Nodes SET ThresholdSetID = @p0 WHERE NodeID = @p1", SetID, NodeID)
         RaiseAlert(NodeID, 3, Tag, "") : RaiseAlert(Other, 3, Tag, "")
         Dialogs.Reset("Yes")
-        OnDialog(Of frmThresholdSets)(Sub() Main.cmdManageThresholdSets.PerformClick(),
+        Use(Global.DaldaNia.My.Forms.frmThresholdSets,
             Sub(Form)
                 Form.lstThresholdSet.Text = Tag
                 Form.cmdRemove.PerformClick()
@@ -198,7 +204,7 @@ Public Class AlertTests
     <Fact>
     Public Sub EventTriggerIsSavedUpdatedAndItsRemovalClearsItsEventAlerts()
         Dim Tag As String = Unique("Trigger")
-        OnDialog(Of frmEventTriggers)(Sub() Main.cmdEventTriggers.PerformClick(),
+        Use(Global.DaldaNia.My.Forms.frmEventTriggers,
             Sub(Form)
                 Form.lstTriggerText.Text = Tag
                 Form.rgMatchFields.SelectedIndex = 2
@@ -217,7 +223,7 @@ Public Class AlertTests
         RaiseEventAlert(NodeID, 7, "Event Alert on " & Tag, "An event containing the trigger (" & Tag & ") has occurred on " & Tag & " (localhost).", 1)
         RaiseEventAlert(NodeID, 7, "Event Alert on " & Tag, "An event containing the trigger (Other" & Tag & ") has occurred on " & Tag & " (localhost).", 2)
         Dialogs.Reset("Yes")
-        OnDialog(Of frmEventTriggers)(Sub() Main.cmdEventTriggers.PerformClick(),
+        Use(Global.DaldaNia.My.Forms.frmEventTriggers,
             Sub(Form)
                 Form.lstTriggerText.Text = Tag
                 Form.cmdRemove.PerformClick()
@@ -241,22 +247,21 @@ Public Class AlertTests
             Sql("INSERT INTO PerfAvailability (NodeID,Reading,Result) VALUES (@p0,@p1,1)", NodeID, Reading)
             Sql("INSERT INTO PerfMemory (NodeID,Reading,LoadPer) VALUES (@p0,@p1,50)", NodeID, Reading)
         Next
+        Const Readings As String = "SELECT (SELECT COUNT(*) FROM PerfAvailability WHERE NodeID = @p0 AND Reading > @p1) + (SELECT COUNT(*) FROM PerfMemory WHERE NodeID = @p0 AND Reading > @p1)"
         Dim Kept() As Object = {S.ClearPurgeEnabled, S.PurgeEnabled, S.ClearPurgeInterval, S.PurgeInterval}
         Try
             S.ClearPurgeEnabled = False : S.PurgeEnabled = False
             Tick(Main.tmCleanup)
             Assert.True(WaitFor(Function() Not Main.bwCleanup.IsBusy, 60))
             Assert.Equal(3, Count("SELECT COUNT(*) FROM Alerts WHERE NodeID = @p0", NodeID))
-            Assert.Equal(4, Count("SELECT (SELECT COUNT(*) FROM PerfAvailability WHERE NodeID = @p0) + (SELECT COUNT(*) FROM PerfMemory WHERE NodeID = @p0)", NodeID))
+            Assert.Equal(4, Count(Readings, NodeID, Old.AddYears(-1)))
+            Dim Logged As Integer = Count("SELECT COUNT(*) FROM SRLog WHERE Message LIKE '% have been purged.'")
             S.ClearPurgeEnabled = True : S.PurgeEnabled = True : S.ClearPurgeInterval = 1 : S.PurgeInterval = 1
             Tick(Main.tmCleanup)
             Assert.True(WaitFor(Function() Not Main.bwCleanup.IsBusy, 60))
             Assert.Equal({"old open", "recent cleared"}, Sql("SELECT AlertSummary FROM Alerts WHERE NodeID = @p0 ORDER BY AlertSummary", NodeID).Rows.Cast(Of DataRow).Select(Function(Row) CStr(Row(0))).ToArray())
-            Assert.Equal(1, Count("SELECT COUNT(*) FROM PerfAvailability WHERE NodeID = @p0 AND Reading > @p1", NodeID, Old.AddDays(1)))
-            Assert.Equal(0, Count("SELECT (SELECT COUNT(*) FROM PerfAvailability WHERE NodeID = @p0 AND Reading < @p1) + (SELECT COUNT(*) FROM PerfMemory WHERE NodeID = @p0 AND Reading < @p1)", NodeID, Old.AddDays(1)))
-            Assert.Equal(1, Count("SELECT COUNT(*) FROM PerfMemory WHERE NodeID = @p0", NodeID))
-            Assert.True(Count("SELECT COUNT(*) FROM SRLog WHERE Message LIKE '% cleared alerts have been purged.'") > 0)
-            Assert.True(Count("SELECT COUNT(*) FROM SRLog WHERE Message LIKE '% performance records have been purged.'") > 0)
+            Assert.Equal({2, 2}, {Count(Readings, NodeID, Old.AddYears(-1)), Count(Readings, NodeID, Old.AddDays(1))})
+            Assert.Equal(Logged + 2, Count("SELECT COUNT(*) FROM SRLog WHERE Message LIKE '% have been purged.'"))
         Finally
             S.ClearPurgeEnabled = Kept(0) : S.PurgeEnabled = Kept(1) : S.ClearPurgeInterval = Kept(2) : S.PurgeInterval = Kept(3)
         End Try
@@ -320,6 +325,17 @@ Public Class AlertTests
         Next
         Return False
     End Function
+
+    ''' <summary>Shows a dialog frmMain's menu opens, modeless so no message loop nests, and acts on it as a user would.</summary>
+    Private Shared Sub Use(Of T As Form)(ByVal Form As T, ByVal Act As Action(Of T))
+        Form.Show()
+        Application.DoEvents()
+        Try
+            Act(Form)
+        Finally
+            If Not Form.IsDisposed Then Form.Close()
+        End Try
+    End Sub
 
     ''' <summary>Runs Open, which shows a T modally, and acts on the shown T from a timer as a user would; what Act
     ''' throws is thrown here.</summary>

@@ -265,6 +265,19 @@ Public Class StartTests
         Assert.EndsWith("mstsc.exe /v:" & Host & " /f /console", Found.Value)
     End Sub
 
+    <Fact>
+    Public Sub ProbeDispose()
+        Dim Main As frmMain = Start()
+        Dim C = CType(GetType(frmMain).GetField("components", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Main), System.ComponentModel.IContainer)
+        Console.WriteLine("components: " & C.Components.Count & " has icon " & C.Components.Cast(Of Object).Contains(Main.niMain) & " site " & (Main.niMain.Site IsNot Nothing))
+        Try
+            Main.Dispose()
+        Catch ex As Exception
+            Console.WriteLine("DISPOSE THREW: " & ex.ToString())
+        End Try
+        Console.WriteLine("icon active after: " & GetType(NotifyIcon).GetField("systray_active", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Main.niMain) & " disposed form " & Main.IsDisposed & " comps " & C.Components.Count)
+    End Sub
+
     ' ---- helpers ----
 
     Private Shared Function Unique(ByVal Prefix As String) As String
