@@ -28,6 +28,7 @@ Partial Class frmMain
         Me.labSelection = New DevExpress.XtraBars.BarStaticItem()
         Me.progMain = New DevExpress.XtraEditors.Repository.RepositoryItemProgressBar()
         Me.niMain = New System.Windows.Forms.NotifyIcon(Me.components)
+        Me.components.Add(Me.niMain)
         Me.rpGroups = New DevExpress.XtraBars.Ribbon.RibbonPage()
         Me.rpNotifications = New DevExpress.XtraBars.Ribbon.RibbonPage()
         Me.img_rcSmall = New DevExpress.Utils.ImageCollection(Me.components)

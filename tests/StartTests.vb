@@ -18,17 +18,22 @@ Public Class StartTests
         End Get
     End Property
 
+    Private Started As frmMain
+
     ''' <summary>Shows a new frmMain, the default instance the program's own code uses, so frmMain_Load runs.</summary>
-    Private Shared Function Start() As frmMain
+    Private Function Start() As frmMain
         Global.DaldaNia.My.Forms.frmMain = Nothing
         Dialogs.Reset("Yes")
-        Dim Main As frmMain = Global.DaldaNia.My.Forms.frmMain
-        Main.Show()
+        Started = Global.DaldaNia.My.Forms.frmMain
+        Started.Show()
         Application.DoEvents()
-        Return Main
+        Return Started
     End Function
 
+    ''' <summary>Disposes the window started. Mono's NotifyIcon does not join the container it is made with, so the
+    ''' tray icon, which only frmMain_FormClosing disposes, is disposed here too (left, its finalizer fails the run).</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
+        If Started IsNot Nothing Then Started.niMain.Dispose()
         Global.DaldaNia.My.Forms.frmMain = Nothing
         Dialogs.Reset()
     End Sub
@@ -217,7 +222,8 @@ Public Class StartTests
         Tick(Main.tmAvailability)
         Assert.True(WaitFor(Function() Not Main.bwAvailability.IsBusy, 60), "the availability worker did not finish")
 
-        Assert.Equal("1 True", Sql("SELECT CAST(MIN(Result) AS varchar) + ' ' + CASE WHEN MIN(RoundTripTime) >= 1 THEN 'True' ELSE 'False' END FROM PerfAvailability WHERE NodeID = @p0", Up))
+        Assert.Equal(1, CInt(Sql("SELECT MIN(Result) FROM PerfAvailability WHERE NodeID = @p0", Up)))
+        Assert.True(CInt(Sql("SELECT MIN(RoundTripTime) FROM PerfAvailability WHERE NodeID = @p0", Up)) >= 1)
         Assert.Equal(0, CInt(Sql("SELECT MAX(Result) FROM PerfAvailability WHERE NodeID = @p0", DownID)))
         Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM Alerts WHERE NodeID = @p0 AND AlertClass = 0 AND Cleared = 0 AND AlertSummary = @p1", DownID, "Availability Alert on " & Down)))
         Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM Alerts WHERE NodeID = @p0 AND Cleared = 0", Up)))
@@ -242,10 +248,15 @@ Public Class StartTests
         Dim Main As frmMain = Start()
         SetActiveNode(Node)
         Main.cmdPingNode.PerformClick()
-        Assert.True(WaitFor(Function() ReadShared(Log).Contains("bytes from 127.0.0.1"), 20), "ping log: " & ReadShared(Log))
+        Assert.True(WaitFor(Function() ReadShared(Log).Contains(ControlChars.Lf), 20), "no ping log")
+        ' The first line names the ping the stand-in runs and its pid; it pings until stopped, as -t asks.
         Dim First As String = ReadShared(Log).Split(ControlChars.Lf)(0)
-        Process.GetProcessById(CInt(First.Substring(First.LastIndexOf("pid ") + 4).TrimEnd(")"c, ControlChars.Cr))).Kill()
-        Assert.Contains("""127.0.0.1""", First)
+        Try
+            Assert.Contains("""127.0.0.1""", First)
+            Assert.True(WaitFor(Function() ReadShared(Log).Contains("bytes from 127.0.0.1"), 20), "ping log: " & ReadShared(Log))
+        Finally
+            Process.GetProcessById(CInt(First.Substring(First.LastIndexOf("pid ") + 4).TrimEnd(")"c, ControlChars.Cr))).Kill()
+        End Try
     End Sub
 
     <Fact>
@@ -263,19 +274,6 @@ Public Class StartTests
                             End Function, 20), "no mstsc.exe for " & Host)
         Process.GetProcessById(Found.Key).Kill()
         Assert.EndsWith("mstsc.exe /v:" & Host & " /f /console", Found.Value)
-    End Sub
-
-    <Fact>
-    Public Sub ProbeDispose()
-        Dim Main As frmMain = Start()
-        Dim C = CType(GetType(frmMain).GetField("components", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Main), System.ComponentModel.IContainer)
-        Console.WriteLine("components: " & C.Components.Count & " has icon " & C.Components.Cast(Of Object).Contains(Main.niMain) & " site " & (Main.niMain.Site IsNot Nothing))
-        Try
-            Main.Dispose()
-        Catch ex As Exception
-            Console.WriteLine("DISPOSE THREW: " & ex.ToString())
-        End Try
-        Console.WriteLine("icon active after: " & GetType(NotifyIcon).GetField("systray_active", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Main.niMain) & " disposed form " & Main.IsDisposed & " comps " & C.Components.Count)
     End Sub
 
     ' ---- helpers ----
