@@ -3,6 +3,21 @@
 Imports System.Windows.Forms
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+<Assembly: ReleaseMainWindow>
+
+''' <summary>
+''' After each test the main window that the program's code reached as frmMain is disposed, with
+''' its tray icon: Mono's tray icon left to the finalizer at the end of the run brings the runner
+''' down before it writes its results. The next use of frmMain makes a new one.
+''' </summary>
+Public Class ReleaseMainWindowAttribute
+    Inherits Xunit.Sdk.BeforeAfterTestAttribute
+
+    Public Overrides Sub After(ByVal methodUnderTest As Reflection.MethodInfo)
+        Dim Main As DaldaNia.frmMain = DaldaNia.My.MyProject.Forms.m_frmMain
+        If Main IsNot Nothing AndAlso Not Main.IsDisposed Then Main.Dispose()
+    End Sub
+End Class
 
 Public Module Dialogs
     ''' <summary>The button a message box is answered with ("OK", "Yes", "No", ...).</summary>
