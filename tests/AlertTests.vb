@@ -1,7 +1,5 @@
 ' Alerts and notification (J27-J30, J32, J33, J48, J39) and issue 7's read-backs, each through frmMain's own
 ' handlers, timers and dialogs as a user or the program reaches them.
-Imports System.Reflection
-Imports System.Windows.Forms
 
 Public Class AlertTests
     Implements IDisposable

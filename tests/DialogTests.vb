@@ -1,5 +1,4 @@
 ' The four dialogs frmMain opens (issue 8), each driven through its own buttons.
-Imports System.Windows.Forms
 
 Public Class DialogTests
 

@@ -1,10 +1,6 @@
 ' Groups, nodes, their pages, charts and grids (jobs J4-J9, J12-J17, J19-J21; issues 4 and 5), each driven through
 ' frmMain's ribbon buttons, nav bar and menus and the dialogs they open, on groups and nodes added by the program's
 ' own classes (clsGroup, clsNode PutRecord) with the host localhost.
-Imports System.Drawing
-Imports System.Reflection
-Imports System.Windows.Forms
-Imports DevExpress.XtraNavBar
 
 Public Class GroupNodeTests
 

@@ -1,10 +1,5 @@
 ' Mail through the program's own code (PostBox worker, rank filter and fallback, SendImmediateEmail) to the served
 ' SMTP server of stubs/services.sh (aiosmtpd on 127.0.0.1:$DALDANIA_SMTP_PORT, keeping each message in $DALDANIA_MAILDIR).
-Imports System.Net
-Imports System.Net.Sockets
-Imports System.Reflection
-Imports System.Text
-Imports System.Text.RegularExpressions
 
 Public Class MailTests
 

@@ -1,8 +1,5 @@
 ' Reports (definitions, run now, schedules, the reporting worker), the browser's toolbar and menus, and the
 ' system dialogs (database console, options, mail servers, registration, About), each driven as a user drives it.
-Imports System.Reflection
-Imports System.Windows.Forms
-Imports DevExpress.XtraTreeList.Nodes
 
 Public Class ReportTests
 

@@ -1,7 +1,5 @@
 ' The start, the shell and the workers (J1-J3, J18, J25, J26, J38, J44, J51 and the ribbon), each run in a main
 ' window started as the program starts it; the window is disposed after each test, which stops its workers' timers.
-Imports System.Reflection
-Imports System.Windows.Forms
 
 Public Class StartTests
     Implements IDisposable
@@ -123,6 +121,23 @@ Public Class StartTests
             Assert.True(OnRibbon.Contains(Item), Button.Name & " is on no ribbon page")
             Dim Handler As [Delegate] = GetType(DevExpress.XtraBars.BarItem).GetField("ItemClickEvent", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Item)
             Assert.True(Handler IsNot Nothing AndAlso Handler.Target Is Main, Button.Name & " reaches no handler of frmMain")
+        Next
+        ' So does every menu item, in a menu that a control of the window opens.
+        Dim Opened As New List(Of ContextMenuStrip)
+        Dim Walk As Action(Of Control) = Sub(Parent)
+                                             For Each Child As Control In Parent.Controls
+                                                 If Child.ContextMenuStrip IsNot Nothing Then Opened.Add(Child.ContextMenuStrip)
+                                                 Walk(Child)
+                                             Next
+                                         End Sub
+        Walk(Main)
+        Dim ClickKey As Object = GetType(ToolStripItem).GetField("ClickEvent", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
+        Dim Events As PropertyInfo = GetType(System.ComponentModel.Component).GetProperty("Events", BindingFlags.Instance Or BindingFlags.NonPublic)
+        For Each MenuItem In GetType(frmMain).GetProperties(BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Where(Function(p) p.PropertyType Is GetType(ToolStripMenuItem))
+            Dim Item As ToolStripMenuItem = MenuItem.GetValue(Main)
+            Assert.True(TypeOf Item.Owner Is ContextMenuStrip AndAlso Opened.Contains(Item.Owner), MenuItem.Name & " is in no menu a control opens")
+            Dim Handler = CType(Events.GetValue(Item), System.ComponentModel.EventHandlerList)(ClickKey)
+            Assert.True(Handler IsNot Nothing AndAlso Handler.Target Is Main, MenuItem.Name & " reaches no handler of frmMain")
         Next
     End Sub
 

@@ -1,6 +1,5 @@
 ' Shared by the tests: message boxes are answered and recorded (a modal box would block the run
 ' under Xvfb), and tests run one at a time since they share the program's forms and database.
-Imports System.Windows.Forms
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 <Assembly: ReleaseMainWindow>

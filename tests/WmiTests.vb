@@ -1,7 +1,5 @@
 ' Tests of the jobs that read and act on a host over WMI (issue 9), each through the program's own code, with this
 ' machine as the host "localhost" answered by the WMI stand-in (stubs/Wbem).
-Imports System.Globalization
-Imports System.Windows.Forms
 
 Public Class WmiTests
     Implements IClassFixture(Of WmiTests.HostFolder)

@@ -1,6 +1,4 @@
 ' Stands in for SQL Server Express: an attached database, kept as a SQLite file at the AttachDbFilename path and created from the .sql script beside it.
-Imports System.Globalization
-Imports Mono.Data.Sqlite
 
 ''' <summary>What one statement gave back: rows with their column names and SQL Server types, a row count, or an error.</summary>
 Class Result

@@ -1,7 +1,4 @@
 ' Stands in for SQL Server Express: the SQL Server Browser (UDP 1434) and the TDS listener, on 127.0.0.1 only. Usage: mono SqlServer.exe [port]
-Imports System.Net
-Imports System.Net.Sockets
-Imports System.Threading
 
 Module Program
     Public Port As Integer = 1433

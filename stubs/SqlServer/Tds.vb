@@ -1,5 +1,4 @@
 ' Stands in for SQL Server Express: one client connection speaking TDS as SqlClient does (pre-login without encryption, LOGIN7, SQL batches, sp_executesql RPCs, attention).
-Imports System.Globalization
 
 Class TdsSession
     ReadOnly Net As Stream

@@ -1,5 +1,4 @@
 ' Stands in for SQL Server Express: turns the T-SQL the program sends into SQLite SQL (TOP, GETDATE, DATEDIFF, DATEADD, CONVERT, + on strings, dates sent as text).
-Imports System.Globalization
 
 ''' <summary>One statement ready for SQLite: its text, the parameters it uses and the TDS command code of its DONE token.</summary>
 Class Statement

@@ -1,6 +1,4 @@
 ' Stands in for the Win32 classes of a Windows host's WMI, read live from this Linux machine (/proc, /sys, /etc, dpkg).
-Imports System.Globalization
-Imports System.Net.NetworkInformation
 
 Namespace WbemScripting
 

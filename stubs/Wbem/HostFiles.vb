@@ -1,5 +1,4 @@
 ' Stands in for what a Windows host's WMI has and this machine doesn't (services, event logs, printers, ...): plain text files in the host folder.
-Imports System.Globalization
 
 Namespace WbemScripting
 

@@ -1,7 +1,4 @@
 ' Stands in for the WMI scripting API of a Windows host (WbemScripting.SWbemLocator, SWbemServices); the host is this machine.
-Imports System.Net
-Imports System.Net.NetworkInformation
-Imports System.Runtime.InteropServices
 
 Namespace WbemScripting
 

@@ -1,6 +1,4 @@
 ' Stands in for SWbemObject of a Windows host's WMI: one instance, its properties read late-bound by name, and the methods the program calls.
-Imports System.Dynamic
-Imports System.Runtime.CompilerServices
 
 Namespace WbemScripting
 

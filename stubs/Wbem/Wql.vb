@@ -1,7 +1,4 @@
 ' Stands in for the WQL engine of a Windows host's WMI: SELECT * or named properties FROM a class, WHERE comparisons joined by AND.
-Imports System.Globalization
-Imports System.Runtime.InteropServices
-Imports System.Text.RegularExpressions
 
 Namespace WbemScripting
 

@@ -1,7 +1,4 @@
 ' Stand-in for DevExpress.XtraCharts.ChartControl (DevExpress WinForms charts): draws its series with System.Drawing on screen, to image files and to the printer.
-Imports System.Drawing.Drawing2D
-Imports System.Drawing.Imaging
-Imports System.Drawing.Text
 
 Namespace DevExpress.XtraCharts.Printing
     Public Enum PrintSizeMode

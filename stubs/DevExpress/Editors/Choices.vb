@@ -1,9 +1,5 @@
 ' Stand-in for DevExpress WinForms (DevExpress.XtraEditors: check box, radio group, labels, track bar,
 ' picture, list boxes, split container), written from the program's calls.
-Imports System.ComponentModel
-Imports DevExpress.Utils
-Imports DevExpress.XtraEditors.Controls
-Imports DevExpress.XtraEditors.Repository
 
 Namespace DevExpress.XtraEditors
 

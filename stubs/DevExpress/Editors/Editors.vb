@@ -1,9 +1,5 @@
 ' Stand-in for DevExpress WinForms (DevExpress.XtraEditors: forms, buttons, text, combo, spin, date and
 ' time editors), written from the program's calls. Each editor is the WinForms control doing the same work.
-Imports System.ComponentModel
-Imports DevExpress.Utils
-Imports DevExpress.XtraEditors.Controls
-Imports DevExpress.XtraEditors.Repository
 
 Namespace DevExpress.XtraEditors
 

@@ -1,8 +1,6 @@
 ' Stand-in for DevExpress WinForms (DevExpress.XtraLayout), written from the program's calls.
 ' A LayoutControl places each item's control in the rectangle the designer gave the item (scaled to the
 ' control's present size) and shows the item's caption to the left of it.
-Imports System.ComponentModel
-Imports DevExpress.Utils
 
 Namespace DevExpress.XtraLayout
 

@@ -1,7 +1,5 @@
 ' Stand-in for DevExpress WinForms (DevExpress.XtraEditors.Repository), written from the program's calls.
 ' Repository items hold an editor's settings (its .Properties); the editor applies them when they change.
-Imports System.ComponentModel
-Imports DevExpress.XtraEditors.Controls
 
 Namespace DevExpress.XtraEditors.Repository
 

@@ -1,5 +1,4 @@
 ' Stand-in for DevExpress WinForms (DevExpress.XtraTab), written from the program's calls.
-Imports System.ComponentModel
 
 Namespace DevExpress.XtraTab
 

@@ -1,6 +1,4 @@
 ' Stand-in for DevExpress WinForms (DevExpress.Utils, .LookAndFeel, .Skins), written from the program's calls.
-Imports System.ComponentModel
-Imports System.Globalization
 
 Namespace DevExpress.Utils
 

@@ -1,10 +1,6 @@
 ' Stand-in for DevExpress WinForms bars and ribbon (DevExpress.XtraBars, DevExpress.XtraBars.Ribbon), written from the
 ' program's calls. Bar items are commands and captions; a ribbon page group shows them as buttons, the status bar as
 ' labels and progress bars.
-Imports System.ComponentModel
-Imports System.Globalization
-Imports System.Xml.Linq
-Imports DevExpress.XtraEditors.Repository
 
 Namespace DevExpress.XtraBars
 

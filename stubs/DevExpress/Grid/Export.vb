@@ -1,9 +1,5 @@
 ' Stand-in for DevExpress WinForms exports and printing (DevExpress.XtraPrinting), written from the program's calls.
 ' The rows a grid or tree list shows, written as text, HTML, an Excel (SpreadsheetML) sheet or a PDF, or printed.
-Imports System.Drawing.Printing
-Imports System.IO
-Imports System.Net
-Imports System.Text
 
 Namespace DevExpress.XtraPrinting
 

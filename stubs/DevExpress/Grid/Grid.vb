@@ -1,10 +1,5 @@
 ' Stand-in for DevExpress WinForms grids (DevExpress.XtraGrid and its views), written from the program's calls.
 ' GridControl is a DataGridView showing its DataSource (a DataTable or a list of objects); its MainView reads rows back.
-Imports System.ComponentModel
-Imports System.Xml.Linq
-Imports DevExpress.XtraGrid.Columns
-Imports DevExpress.XtraGrid.Views.Base
-Imports DevExpress.XtraPrinting
 
 Namespace DevExpress.XtraGrid
 

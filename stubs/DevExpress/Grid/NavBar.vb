@@ -1,6 +1,5 @@
 ' Stand-in for the DevExpress WinForms navigation bar (DevExpress.XtraNavBar), written from the program's calls.
 ' NavBarControl is a TreeView: each group a top node, each of its item links a node under it.
-Imports System.ComponentModel
 
 Namespace DevExpress.XtraNavBar
 

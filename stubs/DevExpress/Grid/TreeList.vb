@@ -1,9 +1,5 @@
 ' Stand-in for DevExpress WinForms tree lists (DevExpress.XtraTreeList), written from the program's calls.
 ' TreeList is a TreeView whose nodes hold one value per column; a node shows its values side by side.
-Imports DevExpress.Utils
-Imports DevExpress.XtraPrinting
-Imports DevExpress.XtraTreeList.Columns
-Imports DevExpress.XtraTreeList.Nodes
 
 Namespace DevExpress.XtraTreeList.Columns
 
