@@ -97,6 +97,33 @@ Public Class StartTests
         End Try
     End Sub
 
+    ' Issue 13: what the user never changed is saved on exit as it is, and what a dialog changed as changed.
+    <Fact>
+    Public Sub SettingsSavedOnCloseComeBackAtTheNextStart()
+        Dim Kept() As Object = {S.ChartMarkerDefault, S.ChartMarkerFrequency}
+        Dim SaveOnExit As MethodInfo = GetType(Global.DaldaNia.My.MySettings).GetMethod("AutoSaveSettings", BindingFlags.Static Or BindingFlags.NonPublic)
+        Dim Main As frmMain = Start()
+        Try
+            Dim Charting As New frmChartingOptions
+            Charting.Show()
+            Application.DoEvents()
+            Charting.chkUseDefaults.Checked = False
+            Charting.seMarkerFrequency.Value = CInt(Kept(1)) + 3
+            Charting.cmdAccept.PerformClick()
+            Dialogs.Reset("Yes")
+            Main.Close()
+            Assert.True(Main.IsDisposed)
+            ' The save that SaveMySettingsOnExit does when the program ends, then the load of a new start.
+            SaveOnExit.Invoke(Nothing, {Main, EventArgs.Empty})
+            Dim Loaded As New Global.DaldaNia.My.MySettings
+            Assert.Equal({"localhost", "SQLEXPRESS", "30", (CInt(Kept(1)) + 3).ToString()},
+                         {Loaded.Connect_Server, Loaded.Connect_Instance, Loaded.IntervalAvailability.ToString(), Loaded.ChartMarkerFrequency.ToString()})
+        Finally
+            S.ChartMarkerDefault = Kept(0) : S.ChartMarkerFrequency = Kept(1)
+            SaveOnExit.Invoke(Nothing, {Main, EventArgs.Empty})
+        End Try
+    End Sub
+
     <Fact>
     Public Sub TrayBalloonClickAndDoubleClickBringTheWindowBack()
         Dim Main As frmMain = Start()

@@ -20,6 +20,10 @@ Namespace My
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)> _
         Private Shared Sub AutoSaveSettings(ByVal sender As Global.System.Object, ByVal e As Global.System.EventArgs)
             If My.Application.SaveMySettingsOnExit Then
+                'Mono writes a setting that still holds its default as an empty value, so each is given its own value again.
+                For Each Setting As Global.System.Configuration.SettingsProperty In My.Settings.Properties
+                    My.Settings(Setting.Name) = My.Settings(Setting.Name)
+                Next
                 My.Settings.Save()
             End If
         End Sub
