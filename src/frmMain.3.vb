@@ -83,12 +83,12 @@ Partial Public Class frmMain
             ' single quotes before storage.
             For Each objSRS In objWMIQuery
                 objDBCommand = New SqlCommand("INSERT INTO TempServices (Caption,Description,PathName,StartMode,State,Status) VALUES (@Caption,@Description,@PathName,@StartMode,@State,@Status)", objDB)
-                objDBCommand.Parameters.AddWithValue("@Caption", Replace(Trim(objSRS.Caption.ToString), "'", ""))
-                objDBCommand.Parameters.AddWithValue("@Description", Replace(Trim(objSRS.Description.ToString), "'", ""))
-                objDBCommand.Parameters.AddWithValue("@PathName", Replace(Trim(objSRS.PathName.ToString), "'", ""))
-                objDBCommand.Parameters.AddWithValue("@StartMode", Replace(Trim(objSRS.StartMode.ToString), "'", ""))
-                objDBCommand.Parameters.AddWithValue("@State", Replace(Trim(objSRS.State.ToString), "'", ""))
-                objDBCommand.Parameters.AddWithValue("@Status", Replace(Trim(objSRS.Status.ToString), "'", ""))
+                objDBCommand.Parameters.AddWithValue("@Caption", Replace(Trim(objSRS.Caption.ToString), "'", "") & "")
+                objDBCommand.Parameters.AddWithValue("@Description", Replace(Trim(objSRS.Description.ToString), "'", "") & "")
+                objDBCommand.Parameters.AddWithValue("@PathName", Replace(Trim(objSRS.PathName.ToString), "'", "") & "")
+                objDBCommand.Parameters.AddWithValue("@StartMode", Replace(Trim(objSRS.StartMode.ToString), "'", "") & "")
+                objDBCommand.Parameters.AddWithValue("@State", Replace(Trim(objSRS.State.ToString), "'", "") & "")
+                objDBCommand.Parameters.AddWithValue("@Status", Replace(Trim(objSRS.Status.ToString), "'", "") & "")
                 objDBCommand.ExecuteNonQuery()
                 objDBCommand.Dispose()
             Next
@@ -291,11 +291,11 @@ Partial Public Class frmMain
             Dim objSRS As Object
             For Each objSRS In objWMIQuery
                 objDBCommand = New SqlCommand("INSERT INTO TempProcesses (Caption,ProcessID,ParentProcessID,ExecutablePath,CommandLine,MemoryUsage) VALUES (@Caption,@ProcessID,@ParentProcessID,@ExecutablePath,@CommandLine,@MemoryUsage)", objDB)
-                objDBCommand.Parameters.AddWithValue("@Caption", Replace(Trim(objSRS.Caption.ToString), "'", ""))
+                objDBCommand.Parameters.AddWithValue("@Caption", Replace(Trim(objSRS.Caption.ToString), "'", "") & "")
                 objDBCommand.Parameters.AddWithValue("@ProcessID", Replace(Trim(objSRS.ProcessId.ToString), "'", ""))
                 objDBCommand.Parameters.AddWithValue("@ParentProcessID", Replace(Trim(objSRS.ParentProcessId.ToString), "'", ""))
-                objDBCommand.Parameters.AddWithValue("@ExecutablePath", Replace(Trim(objSRS.ExecutablePath.ToString), "'", ""))
-                objDBCommand.Parameters.AddWithValue("@CommandLine", Replace(Trim(objSRS.CommandLine.ToString), "'", ""))
+                objDBCommand.Parameters.AddWithValue("@ExecutablePath", Replace(Trim(objSRS.ExecutablePath.ToString), "'", "") & "")
+                objDBCommand.Parameters.AddWithValue("@CommandLine", Replace(Trim(objSRS.CommandLine.ToString), "'", "") & "")
                 ' The MemoryUsage column is filled from the process's WorkingSetSize.
                 objDBCommand.Parameters.AddWithValue("@MemoryUsage", Replace(Trim(objSRS.WorkingSetSize.ToString), "'", ""))
                 objDBCommand.ExecuteNonQuery()

@@ -87,18 +87,24 @@ Public Class WmiTests
         Assert.Equal(1, Count("SELECT COUNT(*) FROM Alerts WHERE NodeID = @p0 AND RecordNumber = @p1 AND AlertClass = 7 AND Cleared = 0", ID, Record))
     End Sub
 
+    ' J22 from Nodes > Services; a service with no description is listed too (issue 14).
     <Fact>
     Public Sub ServiceStartedAndStoppedFromTheServicesWindowChangesState()
-        Dim Form As frmViewServices = OpenServices()
-        Assert.True(Focus(Form.viewServices, "Caption", "Windows Time"))
-        Form.cmdStart.PerformClick()
-        Assert.Equal("Running", Cell(Form.viewServices, "Windows Time", "State"))
-        Assert.True(Focus(Form.viewServices, "Caption", "Windows Time"))
-        Form.cmdStop.PerformClick()
-        Assert.Equal("Stopped", Cell(Form.viewServices, "Windows Time", "State"))
+        File.AppendAllText(Path.Combine(Host.Folder, "Win32_Service.txt"), vbLf & "Quiet | Quiet Service |  | C:\quiet.exe | Manual | Stopped | OK" & vbLf)
+        ActiveNode = CStr(NodeRow(True)("Node_DisplayName"))
+        OnDialog(Of frmViewServices)(Sub() Main.cmdNodeServices.PerformClick(),
+            Sub(Form)
+                Assert.Equal("", Cell(Form.viewServices, "Quiet Service", "Description"))
+                Assert.True(Focus(Form.viewServices, "Caption", "Windows Time"))
+                Form.cmdStart.PerformClick()
+                Assert.Equal("Running", Cell(Form.viewServices, "Windows Time", "State"))
+                Assert.True(Focus(Form.viewServices, "Caption", "Windows Time"))
+                Form.cmdStop.PerformClick()
+                Assert.Equal("Stopped", Cell(Form.viewServices, "Windows Time", "State"))
+                Form.Close()
+            End Sub)
         Assert.Contains(Dialogs.Seen, Function(Box) Box.EndsWith("Service start request returned: The request was accepted."))
         Assert.Contains(Dialogs.Seen, Function(Box) Box.EndsWith("Service stop request returned: The request was accepted."))
-        Form.Close()
     End Sub
 
     <Fact>
@@ -115,20 +121,23 @@ Public Class WmiTests
         Form.Close()
     End Sub
 
+    ' J23 from Nodes > Processes, on this machine's processes, some of which have no executable path (issue 14).
     <Fact>
     Public Sub ProcessEndedFromTheProcessesWindow()
         Dim Sleeper As Process = Process.Start(New ProcessStartInfo("sleep", "300") With {.UseShellExecute = False})
         Try
             ActiveNode = CStr(NodeRow(True)("Node_DisplayName"))
-            Dim Form As frmViewProcesses = Global.DaldaNia.My.Forms.frmViewProcesses
-            Form.Show()
-            Form.RefreshProcesses()
-            Assert.True(Focus(Form.viewProcesses, "ProcessID", Sleeper.Id.ToString()))
             Dialogs.Reset("Yes")
-            Form.cmdTerminate.PerformClick()
-            Assert.True(Sleeper.WaitForExit(10000))
+            OnDialog(Of frmViewProcesses)(Sub() Main.cmdNodeProcesses.PerformClick(),
+                Sub(Form)
+                    Assert.True(Focus(Form.viewProcesses, "ProcessID", Sleeper.Id.ToString()))
+                    Form.cmdTerminate.PerformClick()
+                    Assert.True(Sleeper.WaitForExit(10000))
+                    Form.cmdRefresh.PerformClick()
+                    Assert.False(Focus(Form.viewProcesses, "ProcessID", Sleeper.Id.ToString()))
+                    Form.Close()
+                End Sub)
             Assert.Contains(Dialogs.Seen, Function(Box) Box.EndsWith("Process terminate request returned: Successful completion."))
-            Form.Close()
         Finally
             If Not Sleeper.HasExited Then Sleeper.Kill()
         End Try
