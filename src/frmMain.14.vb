@@ -30,18 +30,18 @@ Partial Public Class frmMain
                     ' every send.
                     chNodeEventSummary.ExportToImage(fldWork & "\EventRangeAnalysis.png", System.Drawing.Imaging.ImageFormat.Png)
                     If AddComment = "" Then
-                        submitEmail(Recipients, "Dordalin Rex Performance Chart", "Event Range Analysis chart for " & ActiveGroup & "<BR><HR><BR><IMG SRC=EventRangeAnalysis.png />", fldWork & "\EventRangeAnalysis.png", "Any")
+                        submitEmail(Recipients, "Dordalin Rex Performance Chart", "Event Range Analysis chart for " & ActiveNode & "<BR><HR><BR><IMG SRC=EventRangeAnalysis.png />", fldWork & "\EventRangeAnalysis.png", "Any")
                     Else
                         ' Line breaks in the comment become <BR> because the body is HTML. The
                         ' comment comes first, separated from the chart text by a rule.
-                        submitEmail(Recipients, "Dordalin Rex Performance Chart", Replace(AddComment, vbCrLf, "<BR>") & "<BR><HR><BR>Event Range Analysis chart for " & ActiveGroup & "<BR><HR><BR><IMG SRC=EventRangeAnalysis.png />", fldWork & "\EventRangeAnalysis.png", "Any")
+                        submitEmail(Recipients, "Dordalin Rex Performance Chart", Replace(AddComment, vbCrLf, "<BR>") & "<BR><HR><BR>Event Range Analysis chart for " & ActiveNode & "<BR><HR><BR><IMG SRC=EventRangeAnalysis.png />", fldWork & "\EventRangeAnalysis.png", "Any")
                     End If
                 Else
                     chNodeEventSummary.ExportToImage(fldWork & "\EventRangeAnalysis.jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
                     If AddComment = "" Then
-                        submitEmail(Recipients, "Dordalin Rex Performance Chart", "Event Range Analysis chart for " & ActiveGroup & "<BR><HR><BR><IMG SRC=EventRangeAnalysis.jpg />", fldWork & "\EventRangeAnalysis.jpg", "Any")
+                        submitEmail(Recipients, "Dordalin Rex Performance Chart", "Event Range Analysis chart for " & ActiveNode & "<BR><HR><BR><IMG SRC=EventRangeAnalysis.jpg />", fldWork & "\EventRangeAnalysis.jpg", "Any")
                     Else
-                        submitEmail(Recipients, "Dordalin Rex Performance Chart", Replace(AddComment, vbCrLf, "<BR>") & "<BR><HR><BR>Event Range Analysis chart for " & ActiveGroup & "<BR><HR><BR><IMG SRC=EventRangeAnalysis.jpg />", fldWork & "\EventRangeAnalysis.jpg", "Any")
+                        submitEmail(Recipients, "Dordalin Rex Performance Chart", Replace(AddComment, vbCrLf, "<BR>") & "<BR><HR><BR>Event Range Analysis chart for " & ActiveNode & "<BR><HR><BR><IMG SRC=EventRangeAnalysis.jpg />", fldWork & "\EventRangeAnalysis.jpg", "Any")
                     End If
                 End If
                 ' This reports submission only: reaching this line means submitEmail returned
@@ -148,6 +148,10 @@ Partial Public Class frmMain
             chkReportSaveAs.Checked = RText.SaveAs
             txtReportSaveTo.Text = RText.SaveTo
             chkReportEmail.Checked = RText.Email
+            Dim BText As clsBranding
+            BText = New clsBranding
+            BText.GetRecordByID(RText.BrandingID)
+            lstReportBranding.Text = BText.Name
             ' EmailContacts holds contact IDs separated by commas. Each ID is looked up, and a
             ' ContactID of 0 means nothing was found, so that ID is skipped.
             aEmails = Split(RText.EmailContacts, ",")
@@ -155,7 +159,7 @@ Partial Public Class frmMain
             For i = 0 To UBound(aEmails)
                 Dim CText As clsContact
                 CText = New clsContact
-                CText.GetRecordByID(aEmails(i))
+                If aEmails(i) <> "" Then CText.GetRecordByID(aEmails(i))
                 If Not CText.ContactID = 0 Then
                     Dim intItem As Integer
                     ' Matching is by contact name and ignores case, so every list item with that

@@ -303,6 +303,14 @@ Public Class GroupNodeTests
         Assert.Equal(fldWork & "\Availability.png", Mail("AttachmentList"))
         Assert.StartsWith("Look<BR><HR><BR>Availability chart for " & Node.Node_DisplayName, CStr(Mail("Body")))
         Assert.True(File.Exists(fldWork & "\Availability.png"))
+        ' The event summary chart is the node's too, and its mail names the node (issue 15).
+        Address = Unique("events") & "@localhost"
+        OnDialog(Of frmRecipients)(Sub() Main.cmdEvSummEmImage.PerformClick(), 
+            Sub(Dialog)
+                Dialog.txtManual.Text = Address
+                Dialog.cmdAccept.PerformClick()
+            End Sub)
+        Assert.Contains("Event Range Analysis chart for " & Node.Node_DisplayName & "<BR>", CStr(Sql("SELECT Body FROM PostBox WHERE ToAddress = @p0", Address).Rows(0)("Body")))
         ' There is no printer here, so printing ends on the program's own error message.
         Dialogs.Reset()
         Main.cmdAvailabilityPrint.PerformClick()

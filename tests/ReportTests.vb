@@ -150,6 +150,31 @@ Public Class ReportTests
         End With
     End Sub
 
+    ' J34: a definition loaded after another comes back with its own subject, comment and branding (issues 15, 16).
+    <Fact>
+    Public Sub LoadedDefinitionShowsItsOwnSubjectCommentAndBranding()
+        Dim Group As String = MonitoredGroup()
+        Dim Brand As New clsBranding With {.Name = Unique("Brand "), .HTMLHeader = "BLUE HEADER", .LargeHeadingColor = "0000FF"}
+        Brand.PutRecord()
+        Dim First As String = Unique("Definition "), Second As String = Unique("Definition ")
+        FillReport(First, Group, 0, 0, "", NewContact("week@localhost"))
+        Main.txtReportSubject.Text = "Node week report"
+        Click(Main.cmdReportSave)
+        FillReport(Second, Group, 0, 0, "/tmp/reports")
+        Main.lstReportBranding.Text = Brand.Name
+        Main.txtReportComment.Text = "first definition"
+        Click(Main.cmdReportSave)
+        With Main
+            .lstReportName.Text = First
+            Assert.Equal({"Default", "Node week report"}, {.lstReportBranding.Text, .txtReportSubject.Text})
+            .lstReportName.Text = Second
+            Assert.Equal({Brand.Name, "", "first definition"}, {.lstReportBranding.Text, .txtReportSubject.Text, .txtReportComment.Text})
+            Click(.cmdReportSave)
+        End With
+        Assert.Equal(Sql("SELECT BrandingID FROM Brandings WHERE Name = @p0", Brand.Name), Sql("SELECT BrandingID FROM Reports WHERE Name = @p0", Second))
+        Assert.Equal("first definition", Sql("SELECT Comment FROM Reports WHERE Name = @p0", Second))
+    End Sub
+
     <Fact>
     Public Sub SaveAndRunRefuseAnIncompleteDefinition()
         Dim Group As String = MonitoredGroup()
