@@ -168,9 +168,12 @@ Namespace DevExpress.XtraGrid.Views.Base
                 If Grid Is Nothing OrElse value < 0 OrElse value >= Grid.Rows.Count Then Return
                 Dim col = Grid.Columns.Cast(Of DataGridViewColumn)().Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).FirstOrDefault()
                 If col Is Nothing Then Return
-                ' Mono's DataGridView fails to scroll to a row when it shows none (a grid too small, as on a hidden window).
-                If Grid.DisplayedRowCount(False) = 0 Then Grid.FirstDisplayedScrollingRowIndex = value
-                Grid.CurrentCell = Grid.Rows(value).Cells(col.Index)
+                ' Mono's DataGridView fails to scroll to a row when it shows none (a grid too small, as on a hidden
+                ' window), once the row is already current.
+                Try
+                    Grid.CurrentCell = Grid.Rows(value).Cells(col.Index)
+                Catch ex As ArgumentOutOfRangeException When Grid.DisplayedRowCount(False) = 0
+                End Try
             End Set
         End Property
 
