@@ -20,10 +20,10 @@ done
 OUT="$ROOT/tests/bin/Debug/net48"
 . "$ROOT/stubs/services.sh"
 start_services "$OUT"
-trap stop_services EXIT
-rm -f "$OUT/results.xml" "$OUT/Data/srdb2.mdf"
 # The settings the tests save on exit go to a fresh folder, so each run starts from the defaults.
 export XDG_DATA_HOME="$(mktemp -d)"
+trap 'stop_services; rm -rf "$XDG_DATA_HOME"' EXIT
+rm -f "$OUT/results.xml" "$OUT/Data/srdb2.mdf"
 ( cd "$OUT" && xvfb-run -a -s "-screen 0 1600x1000x24" mono xunit.console.exe DaldaNia.Tests.dll -parallel none -noshadow -xml results.xml )
 python3 - "$OUT/results.xml" <<'PY'
 import sys, xml.etree.ElementTree as ET
