@@ -355,9 +355,11 @@ Public Class GroupNodeTests
             Dim Line = Enumerable.Range(0, Picture.Width).Where(Function(X) Tops(X) >= 0).ToArray()
             Assert.True(Line.Length > Picture.Width \ 2, "the line is missing")
             Assert.True(Tops(Line.First()) > Tops(Line.Last()) + Picture.Height \ 3, "the line does not rise")
-            ' Under the X axis (the row most of whose pixels are its grey) and the line, the argument labels.
+            ' Under the X axis (the row most of whose pixels are its grey) and the line, the argument labels (the first is
+            ' centred on the line's start, so its left half stands before the line).
             Dim Axis = Enumerable.Range(0, Picture.Height).OrderByDescending(Function(Y) Enumerable.Range(0, Picture.Width).Count(Function(X) Near(Picture.GetPixel(X, Y), Color.Gray))).First()
-            Assert.True(Enumerable.Range(Axis + 4, Picture.Height - Axis - 4).Any(Function(Y) Line.Any(Function(X) Near(Picture.GetPixel(X, Y), Color.Black))), "no argument labels")
+            Dim Under = Enumerable.Range(Line.First() - 10, Line.Last() - Line.First() + 11).ToArray()
+            Assert.True(Enumerable.Range(Axis + 4, Picture.Height - Axis - 4).Any(Function(Y) Under.Any(Function(X) Near(Picture.GetPixel(X, Y), Color.Black))), "no argument labels")
         End Using
     End Sub
 
