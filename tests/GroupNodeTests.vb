@@ -463,7 +463,7 @@ Public Class GroupNodeTests
     End Sub
 
     ''' <summary>Runs Open, which shows a T modally, and acts on the shown T from a timer; what Act throws is thrown here.</summary>
-    Private Shared Sub OnDialog(Of T As Form)(ByVal Open As Action, ByVal Act As Action(Of T))
+    Friend Shared Sub OnDialog(Of T As Form)(ByVal Open As Action, ByVal Act As Action(Of T))
         OnShown(Function() Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(Shown) Shown.Visible), Sub(Shown) Act(CType(Shown, T)), Open)
     End Sub
 

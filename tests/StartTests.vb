@@ -104,19 +104,25 @@ Public Class StartTests
         Dim SaveOnExit As MethodInfo = GetType(Global.DaldaNia.My.MySettings).GetMethod("AutoSaveSettings", BindingFlags.Static Or BindingFlags.NonPublic)
         Dim Main As frmMain = Start()
         Try
-            Dim Charting As New frmChartingOptions
-            Charting.Show()
-            Application.DoEvents()
-            Charting.chkUseDefaults.Checked = False
-            Charting.seMarkerFrequency.Value = CInt(Kept(1)) + 3
-            Charting.cmdAccept.PerformClick()
+            ' Issue 19: a one-digit value typed into the spin edit (its text box's text changes as a keystroke changes it).
+            GroupNodeTests.OnDialog(Of frmChartingOptions)(Sub() Main.cmdChartingOptions.PerformClick(),
+                Sub(Charting)
+                    Charting.chkUseDefaults.Checked = False
+                    Dim Typed As TextBox = Charting.seMarkerFrequency.Controls.OfType(Of TextBox)().Single()
+                    Typed.Focus()
+                    Typed.SelectAll()
+                    Typed.SelectedText = (CInt(Kept(1)) Mod 9 + 1).ToString()
+                    Charting.cmdAccept.Focus()
+                    Charting.cmdAccept.PerformClick()
+                End Sub)
+            Assert.Equal(CInt(Kept(1)) Mod 9 + 1, S.ChartMarkerFrequency)
             Dialogs.Reset("Yes")
             Main.Close()
             Assert.True(Main.IsDisposed)
             ' The save that SaveMySettingsOnExit does when the program ends, then the load of a new start.
             SaveOnExit.Invoke(Nothing, {Main, EventArgs.Empty})
             Dim Loaded As New Global.DaldaNia.My.MySettings
-            Assert.Equal({"localhost", "SQLEXPRESS", "30", (CInt(Kept(1)) + 3).ToString()},
+            Assert.Equal({"localhost", "SQLEXPRESS", "30", (CInt(Kept(1)) Mod 9 + 1).ToString()},
                          {Loaded.Connect_Server, Loaded.Connect_Instance, Loaded.IntervalAvailability.ToString(), Loaded.ChartMarkerFrequency.ToString()})
         Finally
             S.ChartMarkerDefault = Kept(0) : S.ChartMarkerFrequency = Kept(1)

@@ -168,6 +168,11 @@ Namespace DevExpress.XtraEditors
         Private Sub SpinEdit_ValueChanged(sender As Object, e As EventArgs) Handles MyBase.ValueChanged
             fWanted = MyBase.Value
         End Sub
+        ' Mono marks the text as its own until the text box reports a change; a same text reports none, and the mark
+        ' would take the user's first keystroke as its own, so that one-keystroke edit was never committed.
+        Protected Overrides Sub UpdateEditText()
+            MyBase.UpdateEditText() : ChangingText = False
+        End Sub
         Public Property SuperTip As SuperToolTip
             Get
                 Return fSuperTip
