@@ -45,6 +45,7 @@ Public Class clsAlertProfile
 		Catch excpt As Exception
 			' Errors are reported through SRError and not rethrown, so the call returns normally
 			' either way.
+			conn.Close()
 			SRError(excpt.Message)
 		End Try
 	End Sub
@@ -130,6 +131,8 @@ Public Class clsAlertProfile
 			End If
 		Catch excpt As Exception
 			Return excpt.Message
+		Finally
+			conn.Close()
 		End Try
 	End Function
 
