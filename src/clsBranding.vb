@@ -63,6 +63,7 @@ Public Class clsBranding
                     Me.TableHeadingTextColor = reader.Item("TableHeadingTextColor")
                 End While
             Else
+                reader.Close()
                 Return "Fail"
             End If
             sqlCmd.Dispose()
@@ -71,6 +72,7 @@ Public Class clsBranding
         Catch ex As Exception
             ' The message goes to SRError, and the caller only sees "Fail".
             SRError(ex.Message)
+            sqlConnect.Close()
             Return "Fail"
         End Try
     End Function
@@ -109,6 +111,7 @@ Public Class clsBranding
                     Me.TableHeadingTextColor = reader.Item("TableHeadingTextColor")
                 End While
             Else
+                reader.Close()
                 Return "Fail"
             End If
             sqlCmd.Dispose()
@@ -116,6 +119,7 @@ Public Class clsBranding
             Return "Success"
         Catch ex As Exception
             SRError(ex.Message)
+            sqlConnect.Close()
             Return "Fail"
         End Try
     End Function
@@ -206,6 +210,8 @@ Public Class clsBranding
             End Try
         Catch ex As Exception
             Return ex.Message
+        Finally
+            sqlConnect.Close()
         End Try
     End Function
 #End Region
