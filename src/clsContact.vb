@@ -47,6 +47,7 @@ Public Class clsContact
             sqlCmd.Dispose()
             reader.Close()
         Catch ex As Exception
+            sqlConnect.Close()
             SRError(ex.Message)
         End Try
     End Sub
@@ -115,6 +116,8 @@ Public Class clsContact
             End Try
         Catch ex As Exception
             Return ex.Message
+        Finally
+            sqlConnect.Close()
         End Try
     End Function
 #End Region
@@ -150,6 +153,7 @@ Public Class clsContact
             sqlCmd.Dispose()
             reader.Close()
         Catch ex As Exception
+            sqlConnect.Close()
             SRError(ex.Message)
         End Try
     End Sub
