@@ -420,6 +420,8 @@ Public Class clsGroup
                 myReader.Close()
             Catch myException As Exception
                 SRError(myException.Message)
+            Finally
+                mySQLConnection.Close()
             End Try
             ' Shows the generated file and brings the browser tab to the front.
             frmMain.wbMain.Navigate(myOutput.HTMLFilename)
@@ -470,6 +472,8 @@ Public Class clsGroup
             myReader.Close()
         Catch myException As Exception
             SRError(myException.Message)
+        Finally
+            mySQLConnection.Close()
         End Try
     End Sub
 
@@ -508,6 +512,8 @@ Public Class clsGroup
             myReader.Close()
         Catch myException As Exception
             SRError(myException.Message)
+        Finally
+            mySQLConnection.Close()
         End Try
     End Sub
 
@@ -557,7 +563,7 @@ Public Class clsGroup
             ' "Cancel" at once, and the member nodes are not offered for update.
             If Exists = True Then
                 Dim DialogResult As Integer = 0
-                DialogResult = MsgBox("Overwrite existing group properties?", MsgBoxStyle.Critical Or MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Confirm")
+                DialogResult = MsgBox("Overwrite existing group properties?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Confirm")
                 If DialogResult = vbYes Then
                     Try
                         ' The IDs are Longs, so CStr gives plain digits; the text fields go in as
@@ -576,7 +582,7 @@ Public Class clsGroup
                 End If
                 ' This second prompt runs only after the group row has already been updated.
                 ' Answering No still returns "Update", with the nodes left unchanged.
-                DialogResult = MsgBox("Overwrite child node properties?", MsgBoxStyle.Critical Or MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Confirm")
+                DialogResult = MsgBox("Overwrite child node properties?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Confirm")
                 If DialogResult = vbYes Then
                     ' Copies the group's domain, credentials, alert profile and threshold set to
                     ' every node with this GroupID. BrandingID is not copied to nodes. This
@@ -610,6 +616,8 @@ Public Class clsGroup
             End If
         Catch SQLException As Exception
             Return SQLException.Message
+        Finally
+            mySQLConnection.Close()
         End Try
     End Function
 
