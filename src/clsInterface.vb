@@ -43,22 +43,23 @@ Public Class clsInterface
     ''' </summary>
     Public Function InterfaceUp() As Boolean
         'Use ICMP ping to ascertain that the interface is at least up.
-        Dim objPing As New System.Net.NetworkInformation.Ping
-        Dim objReply As System.Net.NetworkInformation.PingReply
-        objReply = objPing.Send(Me.IPAddress, My.Settings.Ping_PingTimeout)
-        ' Comparing the status name text is equivalent to checking for IPStatus.Success.
-        If objReply.Status.ToString = "Success" Then
-            InterfaceUp = True
-        Else
-            If My.Settings.Ping_SecondKnockEnabled = True Then
-                objReply = objPing.Send(Me.IPAddress, My.Settings.Ping_SecondKnockTimeout)
-                If objReply.Status.ToString = "Success" Then
-                    InterfaceUp = True
-                End If
+        Using objPing As New System.Net.NetworkInformation.Ping
+            Dim objReply As System.Net.NetworkInformation.PingReply
+            objReply = objPing.Send(Me.IPAddress, My.Settings.Ping_PingTimeout)
+            ' Comparing the status name text is equivalent to checking for IPStatus.Success.
+            If objReply.Status.ToString = "Success" Then
+                InterfaceUp = True
             Else
-                InterfaceUp = False
+                If My.Settings.Ping_SecondKnockEnabled = True Then
+                    objReply = objPing.Send(Me.IPAddress, My.Settings.Ping_SecondKnockTimeout)
+                    If objReply.Status.ToString = "Success" Then
+                        InterfaceUp = True
+                    End If
+                Else
+                    InterfaceUp = False
+                End If
             End If
-        End If
+        End Using
     End Function
 
 
