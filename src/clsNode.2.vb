@@ -73,6 +73,8 @@ Partial Public Class clsNode
 
                         .EndTable()
 
+                        .CreateHTMLFooter()
+
                     End With
 
                 Case Else
