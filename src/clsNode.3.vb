@@ -5,27 +5,33 @@ Partial Public Class clsNode
 
     End Sub
     Public Function NodeUp() As Boolean
-        Dim pngMachine As New System.Net.NetworkInformation.Ping
-        Dim pngReply As System.Net.NetworkInformation.PingReply
+        Using pngMachine As New System.Net.NetworkInformation.Ping
+            Dim pngReply As System.Net.NetworkInformation.PingReply
 
-        ' An unresolvable host throws PingException here rather than returning a failed status.
-        pngReply = pngMachine.Send(Node_Host, My.Settings.Ping_PingTimeout)
-        If pngReply.Status.ToString() = "Success" Then
-            Return True
-        Else
-            If My.Settings.Ping_SecondKnockEnabled = True Then
-
-                ' A failed second try falls through to End Function, returning Boolean's default,
-                ' False.
-                pngReply = pngMachine.Send(Node_Host, My.Settings.Ping_SecondKnockTimeout)
-                If pngReply.Status.ToString = "Success" Then
+            Try
+                ' An unresolvable host throws PingException here rather than returning a failed
+                ' status, and counts as down.
+                pngReply = pngMachine.Send(Node_Host, My.Settings.Ping_PingTimeout)
+                If pngReply.Status.ToString() = "Success" Then
                     Return True
                 Else
+                    If My.Settings.Ping_SecondKnockEnabled = True Then
+
+                        ' A failed second try falls through to End Function, returning Boolean's default,
+                        ' False.
+                        pngReply = pngMachine.Send(Node_Host, My.Settings.Ping_SecondKnockTimeout)
+                        If pngReply.Status.ToString = "Success" Then
+                            Return True
+                        Else
+                        End If
+                    Else
+                        Return False
+                    End If
                 End If
-            Else
+            Catch ex As System.Net.NetworkInformation.PingException
                 Return False
-            End If
-        End If
+            End Try
+        End Using
 
     End Function
 #End Region
