@@ -176,27 +176,29 @@ Partial Public Class clsNode
                     ' caption, ignoring case, the label is added as another list item. Only the
                     ' first two comma fields are used.
                     If My.Computer.FileSystem.FileExists(My.Application.Info.DirectoryPath & "\Resources\roles.pat") Then
-                        Dim fs As New System.IO.FileStream(My.Application.Info.DirectoryPath & "\Resources\roles.pat", IO.FileMode.Open)
-                        Dim fr As New System.IO.StreamReader(fs)
-                        Do While fr.EndOfStream = False                         'Cycle through every line in the file
-                            Dim strLine As String
-                            Dim aryServiceName As Array
+                        Using fs As New System.IO.FileStream(My.Application.Info.DirectoryPath & "\Resources\roles.pat", IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read)
+                            Using fr As New System.IO.StreamReader(fs)
+                                Do While fr.EndOfStream = False                         'Cycle through every line in the file
+                                    Dim strLine As String
+                                    Dim aryServiceName As Array
 
-                            strLine = fr.ReadLine
+                                    strLine = fr.ReadLine
 
-                            aryServiceName = Split(strLine, ",")                'Parse out the buffer into an array
+                                    aryServiceName = Split(strLine, ",")                'Parse out the buffer into an array
 
-                            If InStr(objItem.Caption.ToString, aryServiceName(0), CompareMethod.Text) Then
-                                'we found a match!
-                                If InStr(Me.Node_Roles, aryServiceName(1), CompareMethod.Text) = 0 Then
-                                    Me.Node_Roles += "<LI>" & aryServiceName(1)
-                                End If
-                            End If
-                        Loop
+                                    If InStr(objItem.Caption.ToString, aryServiceName(0), CompareMethod.Text) Then
+                                        'we found a match!
+                                        If InStr(Me.Node_Roles, aryServiceName(1), CompareMethod.Text) = 0 Then
+                                            Me.Node_Roles += "<LI>" & aryServiceName(1)
+                                        End If
+                                    End If
+                                Loop
 
-                        'Kill file handles open
-                        fr.Close()
-                        fs.Close()
+                                'Kill file handles open
+                                fr.Close()
+                                fs.Close()
+                            End Using
+                        End Using
                     End If
 
                 Next
@@ -375,9 +377,9 @@ Partial Public Class clsNode
                     End Try
 
                     Try
-                        ' The AddressWidth property, e.g. 32 or 64, is what is stored as the data
+                        ' The DataWidth property, e.g. 32 or 64, is what is stored as the data
                         ' width.
-                        System_ProcessorDataWidth = IIf(Trim(objItem.AddressWidth.ToString) = "", 0, objItem.AddressWidth)
+                        System_ProcessorDataWidth = IIf(Trim(objItem.DataWidth.ToString) = "", 0, objItem.DataWidth)
                     Catch ex As Exception
                         System_ProcessorDataWidth = 0
                         intBIOSQueryFailures += 1

@@ -40,7 +40,7 @@ Namespace WbemScripting
                         Dim maxKHz As String = ReadText("/sys/devices/system/cpu/cpu0/cpufreq/cpuinfo_max_freq")
                         list.Add(New SWbemObject("Win32_Processor", "DeviceID", "CPU" & list.Count, "Name", Field(cpu, "model name"),
                             "Caption", If(Field(cpu, "vendor_id") = "AuthenticAMD", "AMD64", "Intel64") & " Family " & Field(cpu, "cpu family") & " Model " & Field(cpu, "model") & " Stepping " & Field(cpu, "stepping"),
-                            "Manufacturer", Field(cpu, "vendor_id"), "AddressWidth", If(Environment.Is64BitOperatingSystem, 64, 32),
+                            "Manufacturer", Field(cpu, "vendor_id"), "DataWidth", If((" " & Field(cpu, "flags") & " ").Contains(" lm "), 64, 32),
                             "MaxClockSpeed", CInt(If(maxKHz Is Nothing, Val(Field(cpu, "cpu MHz")), Val(maxKHz) / 1000)), "LoadPercentage", load))
                     Next
                 Case "win32_perfrawdata_perfos_memory", "win32_perfformatteddata_perfos_memory"
