@@ -267,33 +267,35 @@ Partial Public Class clsNode
 
                         Dim fstrMyRole As String
                         Dim fastrMyRoles() As String
-                        Dim FStream As New System.IO.FileStream(My.Application.Info.DirectoryPath & "\Resources\roles.pat", IO.FileMode.Open)
-                        Dim FReader As New System.IO.StreamReader(FStream)
+                        Using FStream As New System.IO.FileStream(My.Application.Info.DirectoryPath & "\Resources\roles.pat", IO.FileMode.Open, IO.FileAccess.Read)
+                            Using FReader As New System.IO.StreamReader(FStream)
 
-                        'read a line from the stream
-                        While FReader.EndOfStream = False
+                                'read a line from the stream
+                                While FReader.EndOfStream = False
 
-                            fstrMyRole = FReader.ReadLine()
-                            fastrMyRoles = Split(fstrMyRole, ",")
+                                    fstrMyRole = FReader.ReadLine()
+                                    fastrMyRoles = Split(fstrMyRole, ",")
 
-                            ' VB evaluates the comparison before Not, so this is true when the
-                            ' service caption contains the pattern, ignoring case.
-                            If (Not InStr(oWMIItem.Caption.ToString, fastrMyRoles(0), vbTextCompare) = 0) Then
-                                ' The duplicate check is a substring search over the whole role
-                                ' text. A role whose name is contained in one already listed is
-                                ' therefore not added: with "<LI>Member Server" present, a role
-                                ' named "Server" is skipped.
-                                If InStr(Me.Node_Roles, fastrMyRoles(1), vbTextCompare) = 0 Then
+                                    ' VB evaluates the comparison before Not, so this is true when the
+                                    ' service caption contains the pattern, ignoring case.
+                                    If (Not InStr(oWMIItem.Caption.ToString, fastrMyRoles(0), vbTextCompare) = 0) Then
+                                        ' The duplicate check is a substring search over the whole role
+                                        ' text. A role whose name is contained in one already listed is
+                                        ' therefore not added: with "<LI>Member Server" present, a role
+                                        ' named "Server" is skipped.
+                                        If InStr(Me.Node_Roles, fastrMyRoles(1), vbTextCompare) = 0 Then
 
-                                    Me.Node_Roles &= "<LI>" & fastrMyRoles(1)
+                                            Me.Node_Roles &= "<LI>" & fastrMyRoles(1)
 
-                                End If
-                            End If
+                                        End If
+                                    End If
 
-                        End While
+                                End While
 
-                        FReader.Close()
-                        FStream.Close()
+                                FReader.Close()
+                                FStream.Close()
+                            End Using
+                        End Using
 
                     End If
 
@@ -578,10 +580,10 @@ Partial Public Class clsNode
 
 
                     Try
-                        ' The data width is read from AddressWidth. As with every field in this
+                        ' The data width is read from DataWidth. As with every field in this
                         ' loop, a host with several processors keeps the values of the last row
                         ' returned.
-                        Me.System_ProcessorDataWidth = IIf(Trim(oWMIItem.AddressWidth.ToString()) = "", 0, oWMIItem.AddressWidth)
+                        Me.System_ProcessorDataWidth = IIf(Trim(oWMIItem.DataWidth.ToString()) = "", 0, oWMIItem.DataWidth)
                     Catch ex As Exception
                         Me.System_ProcessorDataWidth = 0
                         fintBIOSErrorCount = fintBIOSErrorCount + 1
