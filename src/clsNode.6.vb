@@ -27,8 +27,8 @@ Partial Public Class clsNode
         Try
             ' The connection is reopened for every section because each earlier reader was opened
             ' with CloseConnection, so closing that reader closed the connection. Each section
-            ' must reach its Close call before the next Open runs, since Open on a connection that
-            ' is still open throws.
+            ' closes the connection, normally or in its Catch, before the next Open runs, since
+            ' Open on a connection that is still open throws.
             sqlConnection1.Open()
 
             cmd = New SqlCommand("SELECT * FROM Nodes WHERE NodeID = @NodeID", sqlConnection1)
@@ -108,6 +108,7 @@ Partial Public Class clsNode
 
         Catch ex As Exception
             SRLog(ex.Message, 0)
+            sqlConnection1.Close()
         End Try
 
 
@@ -148,6 +149,7 @@ Partial Public Class clsNode
             ' Only the message is logged. Records appended before the failure stay in Interfaces,
             ' so the list can be partial.
             SRLog(ex.Message, 0)
+            sqlConnection1.Close()
         End Try
 
         Try
@@ -178,6 +180,7 @@ Partial Public Class clsNode
 
         Catch ex As Exception
             SRLog(ex.Message, 0)
+            sqlConnection1.Close()
         End Try
 
         Try
@@ -208,6 +211,7 @@ Partial Public Class clsNode
 
         Catch ex As Exception
             SRLog(ex.Message, 0)
+            sqlConnection1.Close()
         End Try
 
         Try
@@ -238,6 +242,7 @@ Partial Public Class clsNode
 
         Catch ex As Exception
             SRLog(ex.Message, 0)
+            sqlConnection1.Close()
         End Try
 
         Try
@@ -268,6 +273,7 @@ Partial Public Class clsNode
 
         Catch ex As Exception
             SRLog(ex.Message, 0)
+            sqlConnection1.Close()
         End Try
 
         Try
@@ -298,6 +304,7 @@ Partial Public Class clsNode
 
         Catch ex As Exception
             SRLog(ex.Message, 0)
+            sqlConnection1.Close()
         End Try
 
         Try
@@ -327,6 +334,7 @@ Partial Public Class clsNode
 
         Catch ex As Exception
             SRLog(ex.Message, 0)
+            sqlConnection1.Close()
         End Try
 
         Try
@@ -357,6 +365,7 @@ Partial Public Class clsNode
 
         Catch ex As Exception
             SRLog(ex.Message, 0)
+            sqlConnection1.Close()
         End Try
 
     End Sub
