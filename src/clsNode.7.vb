@@ -114,6 +114,7 @@ Partial Public Class clsNode
             ' On failure only the message is logged, and loading carries on with the next list.
             ' Fields already read in this block keep their new values.
             SRLog(ex.Message, 0)
+            SR_Connection.Close()
         End Try
 
         'gets interfaces
