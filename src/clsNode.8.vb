@@ -9,7 +9,7 @@ Partial Public Class clsNode
     ''' </summary>
     Sub UpdateBreach(BreachID As Integer)
         Try
-            Dim sqlcmd As SqlCommand
+            Dim sqlcmd As SqlCommand = Nothing
             Dim sqlconn As SqlConnection
 
             ' When Connect_Auth is True, the saved SQL username and password are used; otherwise
@@ -22,22 +22,25 @@ Partial Public Class clsNode
             End If
 
             sqlconn.Open()
-            ' A BreachID other than 1 to 4 leaves sqlcmd unset, so ExecuteNonQuery throws, the
-            ' catch block logs it, and nothing is written.
-            Select Case BreachID
-                Case 1
-                    ' A NodeID that matches no row updates zero rows and reports no error.
-                    sqlcmd = New SqlCommand("UPDATE Nodes SET Node_Breach1 = " & Me.Node_Breach1 & " WHERE NodeID = " & Me.NodeID, sqlconn)
-                Case 2
-                    sqlcmd = New SqlCommand("UPDATE Nodes SET Node_Breach2 = " & Me.Node_Breach2 & " WHERE NodeID = " & Me.NodeID, sqlconn)
-                Case 3
-                    sqlcmd = New SqlCommand("UPDATE Nodes SET Node_Breach3 = " & Me.Node_Breach3 & " WHERE NodeID = " & Me.NodeID, sqlconn)
-                Case 4
-                    sqlcmd = New SqlCommand("UPDATE Nodes SET Node_Breach4 = " & Me.Node_Breach4 & " WHERE NodeID = " & Me.NodeID, sqlconn)
-            End Select
-            sqlcmd.ExecuteNonQuery()
-            sqlcmd.Dispose()
-            sqlconn.Close()
+            Try
+                ' A BreachID other than 1 to 4 leaves sqlcmd unset, so ExecuteNonQuery throws, the
+                ' catch block logs it, and nothing is written.
+                Select Case BreachID
+                    Case 1
+                        ' A NodeID that matches no row updates zero rows and reports no error.
+                        sqlcmd = New SqlCommand("UPDATE Nodes SET Node_Breach1 = " & Me.Node_Breach1 & " WHERE NodeID = " & Me.NodeID, sqlconn)
+                    Case 2
+                        sqlcmd = New SqlCommand("UPDATE Nodes SET Node_Breach2 = " & Me.Node_Breach2 & " WHERE NodeID = " & Me.NodeID, sqlconn)
+                    Case 3
+                        sqlcmd = New SqlCommand("UPDATE Nodes SET Node_Breach3 = " & Me.Node_Breach3 & " WHERE NodeID = " & Me.NodeID, sqlconn)
+                    Case 4
+                        sqlcmd = New SqlCommand("UPDATE Nodes SET Node_Breach4 = " & Me.Node_Breach4 & " WHERE NodeID = " & Me.NodeID, sqlconn)
+                End Select
+                sqlcmd.ExecuteNonQuery()
+            Finally
+                If sqlcmd IsNot Nothing Then sqlcmd.Dispose()
+                sqlconn.Close()
+            End Try
 
         Catch ex As Exception
             SRLog(ex.Message, 0)
