@@ -102,6 +102,8 @@ Partial Public Class clsNode
             ' Database errors end here and are logged, not raised. Callers see no difference
             ' between a failed write and a successful one.
             SRLog(ex.Message, 0)
+        Finally
+            dbConn.Close()
         End Try
     End Sub
 
@@ -138,6 +140,8 @@ Partial Public Class clsNode
             dbDR.Close()
         Catch ex As Exception
             SRLog(ex.Message, 0)
+        Finally
+            dbConn.Close()
         End Try
     End Function
 
@@ -161,6 +165,8 @@ Partial Public Class clsNode
             dbConn.Close()
         Catch ex As Exception
             SRLog(ex.Message, 0)
+        Finally
+            dbConn.Close()
         End Try
     End Sub
 
@@ -193,6 +199,8 @@ Partial Public Class clsNode
             dbDR.Close()
         Catch ex As Exception
             SRLog(ex.Message, 0)
+        Finally
+            dbConn.Close()
         End Try
     End Function
 
@@ -216,6 +224,8 @@ Partial Public Class clsNode
             dbConn.Close()
         Catch ex As Exception
             SRLog(ex.Message, 0)
+        Finally
+            dbConn.Close()
         End Try
     End Sub
 
@@ -238,6 +248,8 @@ Partial Public Class clsNode
             dbConn.Close()
         Catch ex As Exception
             SRLog(ex.Message, 0)
+        Finally
+            dbConn.Close()
         End Try
     End Sub
 
@@ -271,6 +283,8 @@ Partial Public Class clsNode
             dbDR.Close()
         Catch ex As Exception
             SRLog(ex.Message, 0)
+        Finally
+            dbConn.Close()
         End Try
     End Function
 
@@ -294,6 +308,8 @@ Partial Public Class clsNode
             dbConn.Close()
         Catch ex As Exception
             SRLog(ex.Message, 0)
+        Finally
+            dbConn.Close()
         End Try
     End Sub
 
@@ -316,6 +332,8 @@ Partial Public Class clsNode
             dbConn.Close()
         Catch ex As Exception
             SRLog(ex.Message, 0)
+        Finally
+            dbConn.Close()
         End Try
     End Sub
 
