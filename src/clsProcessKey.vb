@@ -149,6 +149,8 @@ Public Class clsProcessKey
 
         Catch ex As Exception
             Return ex.Message
+        Finally
+            SRDB.Close()
         End Try
 
     End Function
