@@ -170,6 +170,8 @@ Public Class clsReport
 
         Catch ex As Exception
             Return ex.Message
+        Finally
+            mySQLConn.Dispose()
         End Try
 
     End Function
