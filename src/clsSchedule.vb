@@ -41,6 +41,8 @@ Public Class clsSchedule
             mySQLDR.Close()
         Catch ex As Exception
             SRError(ex.Message)
+        Finally
+            mySQLConn.Close()
         End Try
     End Sub
 
@@ -80,6 +82,7 @@ Public Class clsSchedule
             ' Closing the reader also closes the connection, so the second Open below can succeed.
             mySQLDR.Close()
         Catch ex As Exception
+            mySQLConn.Close()
             Return ex.Message
         End Try
 
@@ -112,6 +115,8 @@ Public Class clsSchedule
 
         Catch ex As Exception
             Return ex.Message
+        Finally
+            mySQLConn.Close()
         End Try
 
     End Function
