@@ -66,6 +66,8 @@ Public Class clsThresholdSet
             objdatareader.Close()
         Catch ex As Exception
             SRError(ex.Message)
+        Finally
+            objcon.Close()
         End Try
     End Sub
 
@@ -136,6 +138,8 @@ Public Class clsThresholdSet
             End If '1
         Catch ex As Exception
             Return ex.Message
+        Finally
+            objcon.Close()
         End Try
     End Function
 
@@ -181,6 +185,8 @@ Public Class clsThresholdSet
             objdatareader.Close()
         Catch ex As Exception
             SRError(ex.Message)
+        Finally
+            objcon.Close()
         End Try
     End Sub
 
