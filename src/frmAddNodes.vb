@@ -91,14 +91,10 @@ Public Class frmAddNodes
 
                         ' Test if nothing has been read
                         If Not strData = Nothing Then
-                            ' Test if the read line is a list
-                            If Not InStr(strData, ",", CompareMethod.Text) = 0 Then
-                                txtNodes.Text = txtNodes.Text & strData 'Add list to txtNodes textbox
-                            Else
-                                strList = strList & strData & "," ' Add lines to make list
-                            End If
+                            ' A line holding a list and a line holding one node both add to the list
+                            strList = strList & strData & ","
                         End If
-                    Loop Until strData = Nothing
+                    Loop Until strData Is Nothing
 
                     If Not strList = "" Then
                         ' Drops the trailing comma, e.g. "a,b," becomes "a,b".
