@@ -94,6 +94,8 @@ Public Class frmAlertProfileRule
             Reader.Close()
         Catch MyError As Exception
             SRError(MyError.Message)
+        Finally
+            Connection.Close()
         End Try
     End Sub
 
