@@ -34,11 +34,14 @@ Public Class frmDatabaseConsole
                 gcResults.DataSource = dSet.Tables(0)
             Else
                 Dim numRecsAffected As Long = 0
-                sqlConn.Open()
                 Dim sqlComm As SqlCommand = New SqlCommand(txtCommand.Text, sqlConn)
-                numRecsAffected = sqlComm.ExecuteNonQuery
-                sqlComm.Dispose()
-                sqlConn.Close()
+                Try
+                    sqlConn.Open()
+                    numRecsAffected = sqlComm.ExecuteNonQuery
+                Finally
+                    sqlComm.Dispose()
+                    sqlConn.Close()
+                End Try
                 ' Statements that report no count give -1 here, for example "-1 record(s)
                 ' affected".
                 SRInfo(numRecsAffected & " record(s) affected")
