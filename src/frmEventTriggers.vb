@@ -67,6 +67,8 @@ Public Class frmEventTriggers
 
         Catch ex As Exception
             SRError(ex.Message)
+        Finally
+            myConnect.Close()
         End Try
     End Sub
 
@@ -131,6 +133,8 @@ Public Class frmEventTriggers
                 myReader.Close()
             Catch ex As Exception
                 SRError(ex.Message)
+            Finally
+                myConnect.Close()
             End Try
 
             ' The reader's CloseConnection closed this connection, so it is opened again here. If
@@ -223,16 +227,21 @@ Public Class frmEventTriggers
                 "Integrated Security=True;User Instance=True;Initial Catalog=srdb2;")
             End If
             ' A new connection is needed because the delete closed the first one.
-            myConnect.Open()
-            ' Only uncleared alerts of class 7 whose detail holds this exact phrase around the
-            ' trigger text are cleared. This runs whatever count the delete reported.
-            myCommand = New SqlCommand("UPDATE Alerts SET Cleared = 1, ClearedDateTime = '" & _
-                CurrentTime() & "', ClearedData = 'Cleared by event trigger removal.' WHERE AlertDetail " & _
-                "LIKE '%An event containing the trigger (' + @TriggerText + ') has occurred%' " & _
-                "AND Cleared = 0 AND AlertClass = 7", myConnect)
-            myCommand.Parameters.AddWithValue("@TriggerText", lstTriggerText.Text)
-            myCommand.ExecuteNonQuery()
-            myConnect.Close()
+            Try
+                myConnect.Open()
+                ' Only uncleared alerts of class 7 whose detail holds this exact phrase around the
+                ' trigger text are cleared. This runs whatever count the delete reported.
+                myCommand = New SqlCommand("UPDATE Alerts SET Cleared = 1, ClearedDateTime = '" & _
+                    CurrentTime() & "', ClearedData = 'Cleared by event trigger removal.' WHERE AlertDetail " & _
+                    "LIKE '%An event containing the trigger (' + @TriggerText + ') has occurred%' " & _
+                    "AND Cleared = 0 AND AlertClass = 7", myConnect)
+                myCommand.Parameters.AddWithValue("@TriggerText", lstTriggerText.Text)
+                myCommand.ExecuteNonQuery()
+            Catch ex As Exception
+                SRError(ex.Message)
+            Finally
+                myConnect.Close()
+            End Try
 
             ClearForm()
         End If
@@ -272,6 +281,8 @@ Public Class frmEventTriggers
             myReader.Close()
         Catch ex As Exception
             SRError(ex.Message)
+        Finally
+            myConnect.Close()
         End Try
     End Sub
 End Class
