@@ -145,7 +145,7 @@ Public Class frmExport
                             dtmEndingDate = Format(Date.Today.AddDays(-1), "yyyy-MM-dd 23:59:59")
                         Case "This Week"
                             'take today and back up to Monday @ 00:00:00
-                            Select Case Format(Date.Today, "ddd").ToLower
+                            Select Case Date.Today.ToString("ddd", Globalization.CultureInfo.InvariantCulture).ToLower
                                 Case "mon"
                                     dtmStartingDate = Format(Date.Today, "yyyy-MM-dd 00:00:00")
                                 Case "tue"
@@ -168,7 +168,7 @@ Public Class frmExport
                             ' Last Week runs Monday to Sunday of the week before this one. On a
                             ' Wednesday, start is 9 days back (the previous Monday) and end is 3
                             ' days back (the previous Sunday).
-                            Select Case Format(Date.Today, "ddd").ToLower
+                            Select Case Date.Today.ToString("ddd", Globalization.CultureInfo.InvariantCulture).ToLower
                                 Case "mon"
                                     dtmStartingDate = Format(Date.Today.AddDays(-7), "yyyy-MM-dd 00:00:00")
                                     dtmEndingDate = Format(Date.Today.AddDays(-1), "yyyy-MM-dd 23:59:59")
@@ -285,6 +285,7 @@ Public Class frmExport
                             nodeReader.Close()
 
                         Catch ex As Exception
+                            nodeConnection.Close()
                             SRError(ex.Message)
                         End Try
 
@@ -524,7 +525,7 @@ Public Class frmExport
             End If
 
         Catch ex As Exception
-
+            SRError(ex.Message)
         End Try
 
     End Sub
