@@ -37,6 +37,8 @@ Public Class frmGroupProperties
             SQLDataReader1.Close()
         Catch ex As Exception
             SRError(ex.Message)
+        Finally
+            SqlConnection1.Dispose()
         End Try
 
     End Sub
@@ -68,6 +70,8 @@ Public Class frmGroupProperties
             SQLDataReader1.Close()
         Catch ex As Exception
             SRError(ex.Message)
+        Finally
+            SqlConnection1.Dispose()
         End Try
 
     End Sub
@@ -99,6 +103,8 @@ Public Class frmGroupProperties
             SQLDataReader1.Close()
         Catch ex As Exception
             SRError(ex.Message)
+        Finally
+            SqlConnection1.Dispose()
         End Try
 
     End Sub
