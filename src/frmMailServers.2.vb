@@ -92,6 +92,8 @@ Partial Public Class frmMailServers
             myConn.Close()
         Catch ex As Exception
             SRError(ex.Message)
+        Finally
+            myConn.Close()
         End Try
 
 
@@ -118,6 +120,8 @@ Partial Public Class frmMailServers
                 myConn.Close()
             Catch ex As Exception
                 SRError(ex.Message)
+            Finally
+                myConn.Close()
             End Try
         End If
 
@@ -137,6 +141,8 @@ Partial Public Class frmMailServers
                 myConn.Close()
             Catch ex As Exception
                 SRError(ex.Message)
+            Finally
+                myConn.Close()
             End Try
         End If
 
@@ -156,6 +162,8 @@ Partial Public Class frmMailServers
                 myConn.Close()
             Catch ex As Exception
                 SRError(ex.Message)
+            Finally
+                myConn.Close()
             End Try
         End If
 
@@ -447,9 +455,9 @@ Partial Public Class frmMailServers
         Else
 
             ' Send it
-            Dim MySmtp As System.Net.Mail.SmtpClient
+            Dim MySmtp As System.Net.Mail.SmtpClient = Nothing
             Dim ErrorMessage As String
-            Dim EMessage As System.Net.Mail.MailMessage
+            Dim EMessage As System.Net.Mail.MailMessage = Nothing
 
             Try
 
@@ -480,6 +488,9 @@ Partial Public Class frmMailServers
 
             Catch ex As Exception
                 SRError("An error (" & ex.Message & ") occurred during mail send.")
+            Finally
+                If EMessage IsNot Nothing Then EMessage.Dispose()
+                If MySmtp IsNot Nothing Then MySmtp.Dispose()
             End Try
 
         End If
@@ -501,9 +512,9 @@ Partial Public Class frmMailServers
         Else
 
             ' Send it
-            Dim MySmtp As System.Net.Mail.SmtpClient
+            Dim MySmtp As System.Net.Mail.SmtpClient = Nothing
             Dim ErrorMessage As String
-            Dim EMessage As System.Net.Mail.MailMessage
+            Dim EMessage As System.Net.Mail.MailMessage = Nothing
 
             Try
 
@@ -529,6 +540,9 @@ Partial Public Class frmMailServers
 
             Catch ex As Exception
                 SRError("An error (" & ex.Message & ") occurred during mail send.")
+            Finally
+                If EMessage IsNot Nothing Then EMessage.Dispose()
+                If MySmtp IsNot Nothing Then MySmtp.Dispose()
             End Try
 
         End If
@@ -550,9 +564,9 @@ Partial Public Class frmMailServers
         Else
 
             ' Send it
-            Dim MySmtp As System.Net.Mail.SmtpClient
+            Dim MySmtp As System.Net.Mail.SmtpClient = Nothing
             Dim ErrorMessage As String
-            Dim EMessage As System.Net.Mail.MailMessage
+            Dim EMessage As System.Net.Mail.MailMessage = Nothing
 
             Try
 
@@ -578,6 +592,9 @@ Partial Public Class frmMailServers
 
             Catch ex As Exception
                 SRError("An error (" & ex.Message & ") occurred during mail send.")
+            Finally
+                If EMessage IsNot Nothing Then EMessage.Dispose()
+                If MySmtp IsNot Nothing Then MySmtp.Dispose()
             End Try
 
         End If
