@@ -57,12 +57,14 @@ Partial Public Class frmMain
                 SetActiveNode("")
             Catch ex As Exception
                 SRError(ex.Message)
+            Finally
+                conn.Close()
             End Try
             ' Resolve related alert
             Try
                 ' This update sits in its own Try, so the group's open alerts are still cleared
-                ' when the node update above failed. It reopens conn, which the block above closes
-                ' on success.
+                ' when the node update above failed. It reopens conn, which the block above always
+                ' closes.
                 conn.Open()
                 ' Only alerts still open are touched; alerts already cleared keep their own
                 ' ClearedDateTime and ClearedData.
@@ -84,7 +86,9 @@ Partial Public Class frmMain
 
     Private Sub gcGroupExplorer_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles gcGroupExplorer.DoubleClick
         ' This expects a focused row, whose DisplayName becomes the active node.
-        SetActiveNode(viewGroupExplorer.GetRowCellValue(viewGroupExplorer.FocusedRowHandle, "DisplayName").ToString)
+        Dim cellValue As Object = viewGroupExplorer.GetRowCellValue(viewGroupExplorer.FocusedRowHandle, "DisplayName")
+        If cellValue Is Nothing Then Exit Sub
+        SetActiveNode(cellValue.ToString)
     End Sub
 
     Private Sub chCPU_ObjectHotTracked(ByVal sender As Object, ByVal e As DevExpress.XtraCharts.HotTrackEventArgs)
