@@ -218,6 +218,7 @@ Partial Public Class frmMain
                 gcEvents.ExportToPdf(dlgSave.FileName)
             End If
         Catch Errs
+            SRError(Errs.Message)
         End Try
 
     End Sub
@@ -237,6 +238,7 @@ Partial Public Class frmMain
                 gcEvents.ExportToHtml(dlgSave.FileName)
             End If
         Catch Errs
+            SRError(Errs.Message)
         End Try
 
     End Sub
@@ -256,6 +258,7 @@ Partial Public Class frmMain
                 gcEvents.ExportToText(dlgSave.FileName)
             End If
         Catch Errs
+            SRError(Errs.Message)
         End Try
     End Sub
 
@@ -427,7 +430,7 @@ Partial Public Class frmMain
         Dim X As Integer = 0
         ' The database is changed only when the user answers Yes. Any other answer leaves every
         ' alert untouched.
-        X = MsgBox("Mark all active alerts as cleared?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Confirm")
+        X = MsgBox("Mark all active alerts as cleared?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Confirm")
         If X = MsgBoxResult.Yes Then
             Dim Connection As SqlClient.SqlConnection
             ' When Connect_Auth is True, the connection logs in with the stored SQL user name and
@@ -457,6 +460,8 @@ Partial Public Class frmMain
                 PreviousAlertCount = 0
             Catch Errs As Exception
                 SRError(Errs.Message)
+            Finally
+                Connection.Dispose()
             End Try
         End If
     End Sub
