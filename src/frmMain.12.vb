@@ -40,6 +40,9 @@ Partial Public Class frmMain
                 SRInfo("Cleared alerts have been purged")
             Catch ex As Exception
                 SRError(ex.Message)
+            Finally
+                If cmd IsNot Nothing Then cmd.Dispose()
+                cn.Dispose()
             End Try
         End If
     End Sub
@@ -234,6 +237,9 @@ Partial Public Class frmMain
             ' This runs on the worker thread. A failure is only logged, with the Information type,
             ' and every delete after the failing one is skipped until the next tick.
             SRLog(ex.Message, enumSvcType.Information)
+        Finally
+            If cmd IsNot Nothing Then cmd.Dispose()
+            If cn IsNot Nothing Then cn.Dispose()
         End Try
     End Sub
     Private Sub bwCleanup_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles bwCleanup.ProgressChanged
