@@ -100,6 +100,11 @@ Partial Public Class frmMain
         Catch ex As Exception
             SRLog(ex.Message, 4)
 
+        Finally
+            If rdrXML IsNot Nothing Then rdrXML.Close()
+            If rdrCount IsNot Nothing Then rdrCount.Close()
+            If cmdCount IsNot Nothing Then cmdCount.Dispose()
+            If cnXML IsNot Nothing Then cnXML.Close()
         End Try
 
     End Sub
