@@ -100,7 +100,7 @@ Partial Public Class frmMain
     'Reports
     Private Sub lstReportName_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstReportName.SelectedIndexChanged
         ' Fills the report form from the saved report whose name is selected. Any exception ends
-        ' the load silently, and fields set before it keep their new values.
+        ' the load and is reported through SRError, and fields set before it keep their new values.
         Try
             Dim aEmails() As String
             Dim RText As clsReport
@@ -156,6 +156,9 @@ Partial Public Class frmMain
             ' ContactID of 0 means nothing was found, so that ID is skipped.
             aEmails = Split(RText.EmailContacts, ",")
             Dim i As Integer
+            For i = 0 To lstReportContacts.Items.Count - 1
+                lstReportContacts.Items(i).CheckState = CheckState.Unchecked
+            Next i
             For i = 0 To UBound(aEmails)
                 Dim CText As clsContact
                 CText = New clsContact
@@ -163,7 +166,8 @@ Partial Public Class frmMain
                 If Not CText.ContactID = 0 Then
                     Dim intItem As Integer
                     ' Matching is by contact name and ignores case, so every list item with that
-                    ' name is checked. Items are only ever set to Checked here; none are cleared.
+                    ' name is checked. All items are cleared first, so only this report's contacts
+                    ' stay checked.
                     For intItem = 0 To lstReportContacts.Items.Count - 1
                         If StrComp(CText.Name, lstReportContacts.Items(intItem).ToString, vbTextCompare) = 0 Then
                             lstReportContacts.Items(intItem).CheckState = CheckState.Checked
@@ -174,6 +178,7 @@ Partial Public Class frmMain
             txtReportSubject.Text = RText.Subject
             txtReportComment.Text = RText.Comment
         Catch ex As Exception
+            SRError(ex.Message)
         End Try
     End Sub
 
@@ -213,6 +218,8 @@ Partial Public Class frmMain
                     BuildReportSchedule()
                 Catch ex As Exception
                     SRError(ex.Message)
+                Finally
+                    sqlCnnMain.Dispose()
                 End Try
                 ' This runs whether or not the delete succeeded, so the form is cleared even after
                 ' an error.
@@ -225,8 +232,8 @@ Partial Public Class frmMain
     Private Sub cmdExpAlertsPDF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdExpAlertsPDF.Click
         ' dlgSave is shared by every export, so Title, Filter and FileName are set each time.
         ' Clearing FileName stops the previous export's path from being offered. AddExtension
-        ' appends the filter's extension when the user types none. In this handler, as in the
-        ' other alert and recent-alert exports, a failed export ends with no message.
+        ' appends the filter's extension when the user types none. In the HTML, TXT and XLS
+        ' alert and recent-alert exports, a failed export ends with no message.
         Try
             With dlgSave
                 .Title = "Export PDF"
@@ -239,6 +246,7 @@ Partial Public Class frmMain
                 gcAlerts.ExportToPdf(dlgSave.FileName)
             End If
         Catch ex As Exception
+            SRError(ex.Message)
         End Try
     End Sub
 
@@ -284,6 +292,7 @@ Partial Public Class frmMain
                 gcRecentAlerts.ExportToPdf(dlgSave.FileName)
             End If
         Catch ex As Exception
+            SRError(ex.Message)
         End Try
     End Sub
 
@@ -363,7 +372,7 @@ Partial Public Class frmMain
                 gcGroupExplorer.ExportToXls(dlgSave.FileName)
             End If
         Catch ex As Exception
-            ' Unlike the alert and recent-alert exports above, failures here and in the exports
+            ' Unlike most alert and recent-alert exports above, failures here and in the exports
             ' below are reported through SRError.
             SRError(ex.Message)
         End Try

@@ -169,9 +169,11 @@ Public Class ReportTests
             Assert.Equal({"Default", "Node week report"}, {.lstReportBranding.Text, .txtReportSubject.Text})
             .lstReportName.Text = Second
             Assert.Equal({Brand.Name, "", "first definition"}, {.lstReportBranding.Text, .txtReportSubject.Text, .txtReportComment.Text})
+            Assert.Empty(.lstReportContacts.CheckedItems)
             Click(.cmdReportSave)
         End With
         Assert.Equal(Sql("SELECT BrandingID FROM Brandings WHERE Name = @p0", Brand.Name), Sql("SELECT BrandingID FROM Reports WHERE Name = @p0", Second))
+        Assert.Equal("", Sql("SELECT EmailContacts FROM Reports WHERE Name = @p0", Second))
         Assert.Equal("first definition", Sql("SELECT Comment FROM Reports WHERE Name = @p0", Second))
     End Sub
 
