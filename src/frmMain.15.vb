@@ -74,6 +74,7 @@ Partial Public Class frmMain
             ' A failed count is logged and the method still goes on to the second pass with a
             ' count of 0.
             SRLog(ex.Message, LogEntryType.Error)
+            cn.Close()
         End Try
 
         ' Report progress
@@ -125,9 +126,10 @@ Partial Public Class frmMain
                         ' Run time
                         strRuntime = CType(rs("Runtime"), String)
                     Catch ex As Exception
-                        ' A failed field read is logged and the row still goes through the
-                        ' schedule check with whatever values the variables hold.
+                        ' A failed field read is logged and the row is given the code that
+                        ' never runs.
                         SRLog(ex.Message, LogEntryType.Information)
+                        intScheduleCode = 80
                     End Try
 
                     ' Look to see if this scheduled report is scheduled for now
@@ -338,46 +340,44 @@ Partial Public Class frmMain
                                     End If
                                 End If
                             Case Is = 41 ' Mondays
-                                ' "ddd" gives the abbreviated day name for the current culture.
-                                ' These comparisons match only where that culture produces English
-                                ' names such as "Mon".
-                                If Format(Now, "ddd") = "Mon" Then
+                                ' DayOfWeek does not depend on the current culture.
+                                If Now.DayOfWeek = DayOfWeek.Monday Then
                                     If strCurrent = strRuntime Then
                                         blnExecute = True
                                     End If
                                 End If
                             Case Is = 42 ' Tuesdays
-                                If Format(Now, "ddd") = "Tue" Then
+                                If Now.DayOfWeek = DayOfWeek.Tuesday Then
                                     If strCurrent = strRuntime Then
                                         blnExecute = True
                                     End If
                                 End If
                             Case Is = 43 ' Wednesdays
-                                If Format(Now, "ddd") = "Wed" Then
+                                If Now.DayOfWeek = DayOfWeek.Wednesday Then
                                     If strCurrent = strRuntime Then
                                         blnExecute = True
                                     End If
                                 End If
                             Case Is = 44 ' Thursdays
-                                If Format(Now, "ddd") = "Thu" Then
+                                If Now.DayOfWeek = DayOfWeek.Thursday Then
                                     If strCurrent = strRuntime Then
                                         blnExecute = True
                                     End If
                                 End If
                             Case Is = 45 ' Fridays
-                                If Format(Now, "ddd") = "Fri" Then
+                                If Now.DayOfWeek = DayOfWeek.Friday Then
                                     If strCurrent = strRuntime Then
                                         blnExecute = True
                                     End If
                                 End If
                             Case Is = 46 ' Saturdays
-                                If Format(Now, "ddd") = "Sat" Then
+                                If Now.DayOfWeek = DayOfWeek.Saturday Then
                                     If strCurrent = strRuntime Then
                                         blnExecute = True
                                     End If
                                 End If
                             Case Is = 47 ' Sundays
-                                If Format(Now, "ddd") = "Sun" Then
+                                If Now.DayOfWeek = DayOfWeek.Sunday Then
                                     If strCurrent = strRuntime Then
                                         blnExecute = True
                                     End If
@@ -423,6 +423,8 @@ Partial Public Class frmMain
             ' Any failure outside the per-row Try ends this pass. Rows not yet checked wait for
             ' the next tick, by which time their minute may have passed.
             SRLog(ex.Message, LogEntryType.Error)
+            If rs IsNot Nothing Then rs.Close()
+            cn.Close()
         End Try
 
     End Sub
@@ -570,6 +572,7 @@ Partial Public Class frmMain
                 Catch ex As Exception
                     ' Database errors are shown to the user, and the tree is left as it was.
                     SRError(ex.Message)
+                    cn.Close()
                 End Try
             End If
         Catch ex As Exception
