@@ -232,8 +232,8 @@ Partial Public Class frmMain
                     SQLC = New SqlConnection("Data Source=" & My.Settings.Connect_Server & "\" & My.Settings.Connect_Instance & ";AttachDbFilename=" & My.Application.Info.DirectoryPath & "\Data\srdb2.mdf;Integrated Security=True;User Instance=True;Initial Catalog=srdb2;")
                 End If
 
+                Dim SqlC2 As SqlCommand = Nothing
                 Try
-                    Dim SqlC2 As SqlCommand = Nothing
                     Dim CCount As Int64 = 0
                     SQLC.Open()
 
@@ -252,6 +252,10 @@ Partial Public Class frmMain
 
                 Catch ex As Exception
                     SRError(ex.Message)
+                Finally
+                    If SqlC2 IsNot Nothing Then SqlC2.Dispose()
+                    SQLC.Close()
+                    SQLC.Dispose()
                 End Try
                 ' The sidebar is rebuilt after both success and failure, so it always reloads from
                 ' the database after a removal attempt.
@@ -310,8 +314,8 @@ Partial Public Class frmMain
                 SQLC = New SqlConnection("Data Source=" & My.Settings.Connect_Server & "\" & My.Settings.Connect_Instance & ";AttachDbFilename=" & My.Application.Info.DirectoryPath & "\Data\srdb2.mdf;Integrated Security=True;User Instance=True;Initial Catalog=srdb2;")
             End If
 
+            Dim SqlC2 As SqlCommand = Nothing
             Try
-                Dim SqlC2 As SqlCommand = Nothing
                 Dim CCount As Int64 = 0
                 SQLC.Open()
 
@@ -329,6 +333,10 @@ Partial Public Class frmMain
 
             Catch ex As Exception
                 SRError(ex.Message)
+            Finally
+                If SqlC2 IsNot Nothing Then SqlC2.Dispose()
+                SQLC.Close()
+                SQLC.Dispose()
             End Try
 
             ' Rebuilt whether or not the delete succeeded, so the tree reflects what the database
