@@ -96,6 +96,7 @@ Partial Public Class frmMain
             objDB.Close()
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            objDB.Close()
             Me.Cursor = Cursors.Default
             SRError(ex.Message)
             Exit Sub
@@ -305,6 +306,7 @@ Partial Public Class frmMain
             objDB.Close()
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            objDB.Close()
             Me.Cursor = Cursors.Default
             SRError(ex.Message)
             Exit Sub
