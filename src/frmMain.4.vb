@@ -41,7 +41,7 @@ Partial Public Class frmMain
     Private Sub cmdPurgeLogs_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles cmdPurgeLogs.ItemClick
         Dim PurgeResponse As Integer = 0
         ' MsgBox returns a MsgBoxResult, and Yes equals vbYes.
-        PurgeResponse = MsgBox("Are you sure you wish to purge ALL log entries?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, "Confirm")
+        PurgeResponse = MsgBox("Are you sure you wish to purge ALL log entries?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, "Confirm")
         If PurgeResponse = vbYes Then
             Dim SRConnection As SqlConnection
             If My.Settings.Connect_Auth = True Then
@@ -49,7 +49,7 @@ Partial Public Class frmMain
             Else
                 SRConnection = New SqlConnection("Data Source=" & My.Settings.Connect_Server & "\" & My.Settings.Connect_Instance & ";AttachDbFilename=" & My.Application.Info.DirectoryPath & "\Data\srdb2.mdf;Integrated Security=True;User Instance=True;Initial Catalog=srdb2;")
             End If
-            Dim SRCommand As SqlCommand
+            Dim SRCommand As SqlCommand = Nothing
             Dim RecordCount As Long
             Try
                 RecordCount = 0
@@ -64,6 +64,9 @@ Partial Public Class frmMain
                 SRInfo(RecordCount & " record(s) deleted")
             Catch ex As Exception
                 SRError(ex.Message)
+            Finally
+                If SRCommand IsNot Nothing Then SRCommand.Dispose()
+                SRConnection.Close()
             End Try
         End If
     End Sub
@@ -93,8 +96,8 @@ Partial Public Class frmMain
         Dim PingSuccess As Integer = 0
         Dim PingResult As PingReply
         Dim CurrentRoundTripTime As Integer = 0
+        Dim SRConnection As SqlConnection = Nothing
         Try
-            Dim SRConnection As SqlConnection
             If My.Settings.Connect_Auth = True Then
                 SRConnection = New SqlConnection("Data Source=" & My.Settings.Connect_Server & "\" & My.Settings.Connect_Instance & ";AttachDbFilename=" & My.Application.Info.DirectoryPath & "\Data\srdb2.mdf;User ID=" & My.Settings.Connect_Username & ";Password=" & My.Settings.Connect_Password & ";User Instance=True;Initial Catalog=srdb2;")
             Else
@@ -113,6 +116,7 @@ Partial Public Class frmMain
                 Loop
             Else
                 ' With no monitored nodes, no progress is reported and no rows are written.
+                SRReader.Close()
                 Exit Sub
             End If
             ' The counting reader must be closed before the second ExecuteReader, because
@@ -127,6 +131,7 @@ Partial Public Class frmMain
             If SRReader2.HasRows Then
                 Do While SRReader2.Read
                     PingSuccess = 0
+                    CurrentRoundTripTime = 0
                     Dim SRNode As New clsNode
                     ' Only NodeId is taken from the row. The node's other fields are reloaded
                     ' through GetRecordByID.
@@ -177,14 +182,17 @@ Partial Public Class frmMain
                     End If
                     ' A second connection is needed because SRConnection is still busy with the
                     ' open SRReader2.
-                    SRConnection2.Open()
-                    Dim SRPerfInsertCommand As New SqlCommand("INSERT INTO PerfAvailability (NodeID,Reading,Result,RoundTripTime) VALUES (@NodeID,@Reading,@Result,@RoundTripTime)", SRConnection2)
-                    SRPerfInsertCommand.Parameters.AddWithValue("@NodeID", SRNode.NodeID)
-                    SRPerfInsertCommand.Parameters.AddWithValue("@Reading", CurrentTime())
-                    SRPerfInsertCommand.Parameters.AddWithValue("@Result", PingSuccess)
-                    SRPerfInsertCommand.Parameters.AddWithValue("@RoundTripTime", CurrentRoundTripTime)
-                    SRPerfInsertCommand.ExecuteNonQuery()
-                    SRConnection2.Close()
+                    Try
+                        SRConnection2.Open()
+                        Dim SRPerfInsertCommand As New SqlCommand("INSERT INTO PerfAvailability (NodeID,Reading,Result,RoundTripTime) VALUES (@NodeID,@Reading,@Result,@RoundTripTime)", SRConnection2)
+                        SRPerfInsertCommand.Parameters.AddWithValue("@NodeID", SRNode.NodeID)
+                        SRPerfInsertCommand.Parameters.AddWithValue("@Reading", CurrentTime())
+                        SRPerfInsertCommand.Parameters.AddWithValue("@Result", PingSuccess)
+                        SRPerfInsertCommand.Parameters.AddWithValue("@RoundTripTime", CurrentRoundTripTime)
+                        SRPerfInsertCommand.ExecuteNonQuery()
+                    Finally
+                        SRConnection2.Close()
+                    End Try
                     ' Called only after the reading is stored.
                     TestAvailabilityResult(SRNode.NodeID, PingSuccess, CurrentRoundTripTime)
 
@@ -203,6 +211,9 @@ Partial Public Class frmMain
             ' Any failure outside the per-ping handlers ends the whole sweep, and the remaining
             ' nodes are skipped.
             SRLog(ex.Message, LogClass.Exception)
+        Finally
+            If SRConnection IsNot Nothing Then SRConnection.Close()
+            SRPing.Dispose()
         End Try
     End Sub
 
