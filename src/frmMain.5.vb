@@ -24,8 +24,8 @@ Partial Public Class frmMain
         Dim PingCheck = 0
         Dim PingResult = 0
 
+        Dim DBConn As SqlConnection = Nothing
         Try
-            Dim DBConn As SqlConnection
             If My.Settings.Connect_Auth = True Then
                 DBConn = New SqlConnection("Data Source=" & My.Settings.Connect_Server & "\" & My.Settings.Connect_Instance & ";AttachDbFilename=" & My.Application.Info.DirectoryPath & "\Data\srdb2.mdf;User ID=" & My.Settings.Connect_Username & ";Password=" & My.Settings.Connect_Password & ";User Instance=True;Initial Catalog=srdb2;")
             Else
@@ -228,15 +228,18 @@ Partial Public Class frmMain
                                     PerfConnect = New SqlConnection("Data Source=" & My.Settings.Connect_Server & "\" & My.Settings.Connect_Instance & ";AttachDbFilename=" & My.Application.Info.DirectoryPath & "\Data\srdb2.mdf;Integrated Security=True;User Instance=True;Initial Catalog=srdb2;")
                                 End If
                                 PerfConnect.Open()
-                                ' Every metric insert opens its own connection because DBConn
-                                ' stays busy with NodeReader for the whole node loop.
-                                Dim ProcComm As New SqlCommand("INSERT INTO PerfProcessor (NodeID,Reading,LoadPer,Instances) VALUES (@NodeID,@Reading,@LoadPer,@Instances)", PerfConnect)
-                                ProcComm.Parameters.AddWithValue("@NodeID", Node.NodeID)
-                                ProcComm.Parameters.AddWithValue("@Reading", CurrentTime())
-                                ProcComm.Parameters.AddWithValue("@LoadPer", ProcAvgPer)
-                                ProcComm.Parameters.AddWithValue("@Instances", ProcInstances)
-                                ProcComm.ExecuteNonQuery()
-                                PerfConnect.Close()
+                                Try
+                                    ' Every metric insert opens its own connection because DBConn
+                                    ' stays busy with NodeReader for the whole node loop.
+                                    Dim ProcComm As New SqlCommand("INSERT INTO PerfProcessor (NodeID,Reading,LoadPer,Instances) VALUES (@NodeID,@Reading,@LoadPer,@Instances)", PerfConnect)
+                                    ProcComm.Parameters.AddWithValue("@NodeID", Node.NodeID)
+                                    ProcComm.Parameters.AddWithValue("@Reading", CurrentTime())
+                                    ProcComm.Parameters.AddWithValue("@LoadPer", ProcAvgPer)
+                                    ProcComm.Parameters.AddWithValue("@Instances", ProcInstances)
+                                    ProcComm.ExecuteNonQuery()
+                                Finally
+                                    PerfConnect.Close()
+                                End Try
                                 TestProcessorResult(Node.NodeID, ProcAvgPer)
                             Catch cpux As Exception
                                 SRLog("Processor on " & Node.Node_DisplayName & " returned: " & cpux.Message, 2)
@@ -291,12 +294,15 @@ Partial Public Class frmMain
                                     PerfConnect = New SqlConnection("Data Source=" & My.Settings.Connect_Server & "\" & My.Settings.Connect_Instance & ";AttachDbFilename=" & My.Application.Info.DirectoryPath & "\Data\srdb2.mdf;Integrated Security=True;User Instance=True;Initial Catalog=srdb2;")
                                 End If
                                 PerfConnect.Open()
-                                Dim MemComm As New SqlCommand("INSERT INTO PerfMemory (NodeID,Reading,LoadPer) VALUES (@NodeID,@Reading,@LoadPer)", PerfConnect)
-                                MemComm.Parameters.AddWithValue("@NodeID", Node.NodeID)
-                                MemComm.Parameters.AddWithValue("@Reading", CurrentTime())
-                                MemComm.Parameters.AddWithValue("@LoadPer", MemPer)
-                                MemComm.ExecuteNonQuery()
-                                PerfConnect.Close()
+                                Try
+                                    Dim MemComm As New SqlCommand("INSERT INTO PerfMemory (NodeID,Reading,LoadPer) VALUES (@NodeID,@Reading,@LoadPer)", PerfConnect)
+                                    MemComm.Parameters.AddWithValue("@NodeID", Node.NodeID)
+                                    MemComm.Parameters.AddWithValue("@Reading", CurrentTime())
+                                    MemComm.Parameters.AddWithValue("@LoadPer", MemPer)
+                                    MemComm.ExecuteNonQuery()
+                                Finally
+                                    PerfConnect.Close()
+                                End Try
                                 TestMemoryResult(Node.NodeID, MemPer)
                             Catch memx As Exception
                                 SRLog("Memory on " & Node.Node_DisplayName & " returned: " & memx.Message, 2)
@@ -321,12 +327,15 @@ Partial Public Class frmMain
                                     PerfConnect = New SqlConnection("Data Source=" & My.Settings.Connect_Server & "\" & My.Settings.Connect_Instance & ";AttachDbFilename=" & My.Application.Info.DirectoryPath & "\Data\srdb2.mdf;Integrated Security=True;User Instance=True;Initial Catalog=srdb2;")
                                 End If
                                 PerfConnect.Open()
-                                Dim PageComm As New SqlCommand("INSERT INTO PerfPagefile (NodeID,Reading,LoadPer) VALUES (@NodeID,@Reading,@LoadPer)", PerfConnect)
-                                PageComm.Parameters.AddWithValue("@NodeID", Node.NodeID)
-                                PageComm.Parameters.AddWithValue("@Reading", CurrentTime())
-                                PageComm.Parameters.AddWithValue("@LoadPer", SwapPer)
-                                PageComm.ExecuteNonQuery()
-                                PerfConnect.Close()
+                                Try
+                                    Dim PageComm As New SqlCommand("INSERT INTO PerfPagefile (NodeID,Reading,LoadPer) VALUES (@NodeID,@Reading,@LoadPer)", PerfConnect)
+                                    PageComm.Parameters.AddWithValue("@NodeID", Node.NodeID)
+                                    PageComm.Parameters.AddWithValue("@Reading", CurrentTime())
+                                    PageComm.Parameters.AddWithValue("@LoadPer", SwapPer)
+                                    PageComm.ExecuteNonQuery()
+                                Finally
+                                    PerfConnect.Close()
+                                End Try
                                 TestPagefileResult(Node.NodeID, SwapPer)
                             Catch pgx As Exception
                                 SRLog("Pagefile on " & Node.Node_DisplayName & " returned: " & pgx.Message, 2)
@@ -389,11 +398,12 @@ Partial Public Class frmMain
                                                     TestDiskResult(Node.NodeID, ldreader("DriveLetter"), DiskLoad)
                                                 End If
                                             Catch dsx As Exception
-
+                                                ContextConnect.Close()
                                             End Try
                                         Next
                                     Loop
                                 End If
+                                ldreader.Close()
                                 ldcomm.Dispose()
                             Catch dxl As Exception
                                 SRLog("Logical Disks on " & Node.Node_DisplayName & " returned: " & dxl.Message, 2)
@@ -468,6 +478,7 @@ Partial Public Class frmMain
                                         ' CloseConnection.
                                         ProcReader.Close()
                                     Catch prcx As Exception
+                                        ProcConnect.Close()
                                         SRLog("Processes on " & Node.Node_DisplayName & " returned: " & prcx.Message, 2)
                                     End Try
                                 End If
@@ -527,6 +538,8 @@ Partial Public Class frmMain
             NodeReader.Close()
         Catch ex As Exception
             SRLog(ex.Message, 2)
+        Finally
+            If DBConn IsNot Nothing Then DBConn.Close()
         End Try
 
     End Sub
