@@ -52,6 +52,8 @@ Partial Public Class frmMain
                     hostCount += 1
                 End While
             Else
+                HostReader.Close()
+                sqlCon.Close()
                 Exit Sub
             End If
             HostReader.Close()
@@ -169,11 +171,12 @@ Partial Public Class frmMain
 
                                 ' Only the text before the first ", " is used, converted to
                                 ' Integer, as the offset suffix of the WMI datetime bounds. With
-                                ' OS_TZ = 60 the format becomes "yyyyMMddHHmmss.000000+60". A
+                                ' OS_TZ = 60 the bounds end in "+060", and with -300 in "-300". A
                                 ' value that does not start with an integer throws here, and the
                                 ' node's whole log pass is skipped and logged at level 3.
                                 Dim TZ As Array = Split(n.OS_CurrentTimezone, ", ")
                                 OS_TZ = TZ(0)
+                                Dim TZ_Suffix As String = If(OS_TZ < 0, "-", "+") + Math.Abs(OS_TZ).ToString("000")
 
                                 If My.Settings.EventLogApplication = True Then
                                     ' A checkpoint of zero means this log has no stored position
@@ -203,7 +206,7 @@ Partial Public Class frmMain
                                         ' exclusive. Both bounds are tagged with the node's offset
                                         ' from OS_CurrentTimezone. Each kept record opens and
                                         ' closes its own connection.
-                                        For Each i As Object In objWMIServiceC.ExecQuery("SELECT TimeWritten,EventType,EventCode,SourceName,Message,LogFile,RecordNumber FROM Win32_NTLogEvent WHERE Logfile = 'Application' AND TimeWritten >= '" + Format(DateAdd(DateInterval.Day, -My.Settings.EventLogMirroring, Date.Now), "yyyyMMddHHmmss.000000+" + OS_TZ.ToString) + "' AND TimeWritten < '" + Format(Date.Now, "yyyyMMddHHmmss.000000+" + OS_TZ.ToString) + "'")
+                                        For Each i As Object In objWMIServiceC.ExecQuery("SELECT TimeWritten,EventType,EventCode,SourceName,Message,LogFile,RecordNumber FROM Win32_NTLogEvent WHERE Logfile = 'Application' AND TimeWritten >= '" + Format(DateAdd(DateInterval.Day, -My.Settings.EventLogMirroring, Date.Now), "yyyyMMddHHmmss.000000") + TZ_Suffix + "' AND TimeWritten < '" + Format(Date.Now, "yyyyMMddHHmmss.000000") + TZ_Suffix + "'")
                                             ' Only error, warning and information entries
                                             ' (EventType 1, 2 and 3) are stored from the
                                             ' Application and System logs.
@@ -216,28 +219,33 @@ Partial Public Class frmMain
                                                 End If
 
                                                 cnU.Open()
+                                                Try
 
-                                                cnUC = New SqlCommand("INSERT INTO HostEvents (NodeID,Occurred,EventID,EventType,EventSource,EventLogFile,EventMessage,RecordNumber) VALUES (@NodeID,@Occurred,@EventID,@EventType,@EventSource,@EventLogFile,@EventMessage,@RecordNumber)", cnU)
-                                                cnUC.Parameters.AddWithValue("@NodeID", n.NodeID)
-                                                cnUC.Parameters.AddWithValue("@Occurred", ConvertDateTime(Trim(i.TimeWritten.ToString)))
-                                                cnUC.Parameters.AddWithValue("@EventID", CInt(i.EventCode))
-                                                cnUC.Parameters.AddWithValue("@EventType", CInt(i.EventType))
-                                                cnUC.Parameters.AddWithValue("@EventSource", Trim(i.SourceName.ToString))
-                                                cnUC.Parameters.AddWithValue("@EventLogFile", Trim(i.LogFile.ToString))
-                                                ' Apostrophes are stripped before storage, so the
-                                                ' stored message matches the text handed to
-                                                ' TestEvent.
-                                                cnUC.Parameters.AddWithValue("@EventMessage", Replace(Trim(i.Message.ToString), "'", ""))
-                                                cnUC.Parameters.AddWithValue("@RecordNumber", CLng(i.RecordNumber))
-                                                cnUC.ExecuteNonQuery()
-                                                cnU.Close()
+                                                    cnUC = New SqlCommand("INSERT INTO HostEvents (NodeID,Occurred,EventID,EventType,EventSource,EventLogFile,EventMessage,RecordNumber) VALUES (@NodeID,@Occurred,@EventID,@EventType,@EventSource,@EventLogFile,@EventMessage,@RecordNumber)", cnU)
+                                                    cnUC.Parameters.AddWithValue("@NodeID", n.NodeID)
+                                                    cnUC.Parameters.AddWithValue("@Occurred", ConvertDateTime(Trim(i.TimeWritten.ToString)))
+                                                    cnUC.Parameters.AddWithValue("@EventID", CInt(i.EventCode))
+                                                    cnUC.Parameters.AddWithValue("@EventType", CInt(i.EventType))
+                                                    cnUC.Parameters.AddWithValue("@EventSource", Trim(i.SourceName.ToString))
+                                                    cnUC.Parameters.AddWithValue("@EventLogFile", Trim(i.LogFile.ToString))
+                                                    ' Apostrophes are stripped before storage, so the
+                                                    ' stored message matches the text handed to
+                                                    ' TestEvent.
+                                                    cnUC.Parameters.AddWithValue("@EventMessage", Replace(Trim(i.Message.ToString), "'", ""))
+                                                    cnUC.Parameters.AddWithValue("@RecordNumber", CLng(i.RecordNumber))
+                                                    cnUC.ExecuteNonQuery()
+                                                Finally
+                                                    cnU.Close()
+                                                End Try
 
                                             End If
 
                                             ' The checkpoint advances past every record returned,
                                             ' including the ones the type filter skipped, so
                                             ' filtered entries are never read again.
-                                            n.LastAppID = i.RecordNumber
+                                            If CLng(i.RecordNumber) > n.LastAppID Then
+                                                n.LastAppID = i.RecordNumber
+                                            End If
 
                                         Next
 
@@ -263,17 +271,20 @@ Partial Public Class frmMain
                                                 End If
 
                                                 cnU.Open()
-                                                Dim cnUC As New SqlCommand("INSERT INTO HostEvents (NodeID,Occurred,EventID,EventType,EventSource,EventLogFile,EventMessage,RecordNumber) VALUES (@NodeID,@Occurred,@EventID,@EventType,@EventSource,@EventLogFile,@EventMessage,@RecordNumber)", cnU)
-                                                cnUC.Parameters.AddWithValue("@NodeID", n.NodeID)
-                                                cnUC.Parameters.AddWithValue("@Occurred", ConvertDateTime(Trim(i.TimeWritten.ToString)))
-                                                cnUC.Parameters.AddWithValue("@EventID", CInt(i.EventCode))
-                                                cnUC.Parameters.AddWithValue("@EventType", CInt(i.EventType))
-                                                cnUC.Parameters.AddWithValue("@EventSource", Trim(i.SourceName.ToString))
-                                                cnUC.Parameters.AddWithValue("@EventLogFile", Trim(i.LogFile.ToString))
-                                                cnUC.Parameters.AddWithValue("@EventMessage", Replace(Trim(i.Message.ToString), "'", ""))
-                                                cnUC.Parameters.AddWithValue("@RecordNumber", CLng(i.RecordNumber))
-                                                cnUC.ExecuteNonQuery()
-                                                cnU.Close()
+                                                Try
+                                                    Dim cnUC As New SqlCommand("INSERT INTO HostEvents (NodeID,Occurred,EventID,EventType,EventSource,EventLogFile,EventMessage,RecordNumber) VALUES (@NodeID,@Occurred,@EventID,@EventType,@EventSource,@EventLogFile,@EventMessage,@RecordNumber)", cnU)
+                                                    cnUC.Parameters.AddWithValue("@NodeID", n.NodeID)
+                                                    cnUC.Parameters.AddWithValue("@Occurred", ConvertDateTime(Trim(i.TimeWritten.ToString)))
+                                                    cnUC.Parameters.AddWithValue("@EventID", CInt(i.EventCode))
+                                                    cnUC.Parameters.AddWithValue("@EventType", CInt(i.EventType))
+                                                    cnUC.Parameters.AddWithValue("@EventSource", Trim(i.SourceName.ToString))
+                                                    cnUC.Parameters.AddWithValue("@EventLogFile", Trim(i.LogFile.ToString))
+                                                    cnUC.Parameters.AddWithValue("@EventMessage", Replace(Trim(i.Message.ToString), "'", ""))
+                                                    cnUC.Parameters.AddWithValue("@RecordNumber", CLng(i.RecordNumber))
+                                                    cnUC.ExecuteNonQuery()
+                                                Finally
+                                                    cnU.Close()
+                                                End Try
 
                                                 ' The source and message passed for testing have
                                                 ' single quotes removed. The stored EventSource
@@ -284,7 +295,9 @@ Partial Public Class frmMain
                                             End If
                                             ' The incremental pass also advances past filtered
                                             ' records, the same way the reload pass does.
-                                            n.LastAppID = i.RecordNumber
+                                            If CLng(i.RecordNumber) > n.LastAppID Then
+                                                n.LastAppID = i.RecordNumber
+                                            End If
                                         Next
                                         n.WriteAppID()
                                     End If
@@ -312,7 +325,7 @@ Partial Public Class frmMain
                                         cnUC.ExecuteNonQuery()
                                         cnU.Close()
 
-                                        For Each i As Object In objWMIServiceC.ExecQuery("SELECT TimeWritten,EventType,EventCode,SourceName,Message,LogFile,RecordNumber FROM Win32_NTLogEvent WHERE Logfile = 'System' AND TimeWritten >= '" + Format(DateAdd(DateInterval.Day, -My.Settings.EventLogMirroring, Date.Now), "yyyyMMddHHmmss.000000+" + OS_TZ.ToString) + "' AND TimeWritten < '" + Format(Date.Now, "yyyyMMddHHmmss.000000+" + OS_TZ.ToString) + "'")
+                                        For Each i As Object In objWMIServiceC.ExecQuery("SELECT TimeWritten,EventType,EventCode,SourceName,Message,LogFile,RecordNumber FROM Win32_NTLogEvent WHERE Logfile = 'System' AND TimeWritten >= '" + Format(DateAdd(DateInterval.Day, -My.Settings.EventLogMirroring, Date.Now), "yyyyMMddHHmmss.000000") + TZ_Suffix + "' AND TimeWritten < '" + Format(Date.Now, "yyyyMMddHHmmss.000000") + TZ_Suffix + "'")
                                             If i.EventType = 1 Or i.EventType = 2 Or i.EventType = 3 Then
 
                                                 If My.Settings.Connect_Auth = True Then
@@ -322,22 +335,27 @@ Partial Public Class frmMain
                                                 End If
 
                                                 cnU.Open()
+                                                Try
 
-                                                cnUC = New SqlCommand("INSERT INTO HostEvents (NodeID,Occurred,EventID,EventType,EventSource,EventLogFile,EventMessage,RecordNumber) VALUES (@NodeID,@Occurred,@EventID,@EventType,@EventSource,@EventLogFile,@EventMessage,@RecordNumber)", cnU)
-                                                cnUC.Parameters.AddWithValue("@NodeID", n.NodeID)
-                                                cnUC.Parameters.AddWithValue("@Occurred", ConvertDateTime(Trim(i.TimeWritten.ToString)))
-                                                cnUC.Parameters.AddWithValue("@EventID", CInt(i.EventCode))
-                                                cnUC.Parameters.AddWithValue("@EventType", CInt(i.EventType))
-                                                cnUC.Parameters.AddWithValue("@EventSource", Trim(i.SourceName.ToString))
-                                                cnUC.Parameters.AddWithValue("@EventLogFile", Trim(i.LogFile.ToString))
-                                                cnUC.Parameters.AddWithValue("@EventMessage", Replace(Trim(i.Message.ToString), "'", ""))
-                                                cnUC.Parameters.AddWithValue("@RecordNumber", CLng(i.RecordNumber))
-                                                cnUC.ExecuteNonQuery()
-                                                cnU.Close()
+                                                    cnUC = New SqlCommand("INSERT INTO HostEvents (NodeID,Occurred,EventID,EventType,EventSource,EventLogFile,EventMessage,RecordNumber) VALUES (@NodeID,@Occurred,@EventID,@EventType,@EventSource,@EventLogFile,@EventMessage,@RecordNumber)", cnU)
+                                                    cnUC.Parameters.AddWithValue("@NodeID", n.NodeID)
+                                                    cnUC.Parameters.AddWithValue("@Occurred", ConvertDateTime(Trim(i.TimeWritten.ToString)))
+                                                    cnUC.Parameters.AddWithValue("@EventID", CInt(i.EventCode))
+                                                    cnUC.Parameters.AddWithValue("@EventType", CInt(i.EventType))
+                                                    cnUC.Parameters.AddWithValue("@EventSource", Trim(i.SourceName.ToString))
+                                                    cnUC.Parameters.AddWithValue("@EventLogFile", Trim(i.LogFile.ToString))
+                                                    cnUC.Parameters.AddWithValue("@EventMessage", Replace(Trim(i.Message.ToString), "'", ""))
+                                                    cnUC.Parameters.AddWithValue("@RecordNumber", CLng(i.RecordNumber))
+                                                    cnUC.ExecuteNonQuery()
+                                                Finally
+                                                    cnU.Close()
+                                                End Try
 
                                             End If
 
-                                            n.LastSysID = i.RecordNumber
+                                            If CLng(i.RecordNumber) > n.LastSysID Then
+                                                n.LastSysID = i.RecordNumber
+                                            End If
 
                                         Next
 
@@ -355,22 +373,27 @@ Partial Public Class frmMain
                                                 End If
 
                                                 cnU.Open()
-                                                Dim cnUC As New SqlCommand("INSERT INTO HostEvents (NodeID,Occurred,EventID,EventType,EventSource,EventLogFile,EventMessage,RecordNumber) VALUES (@NodeID,@Occurred,@EventID,@EventType,@EventSource,@EventLogFile,@EventMessage,@RecordNumber)", cnU)
-                                                cnUC.Parameters.AddWithValue("@NodeID", n.NodeID)
-                                                cnUC.Parameters.AddWithValue("@Occurred", ConvertDateTime(Trim(i.TimeWritten.ToString)))
-                                                cnUC.Parameters.AddWithValue("@EventID", CInt(i.EventCode))
-                                                cnUC.Parameters.AddWithValue("@EventType", CInt(i.EventType))
-                                                cnUC.Parameters.AddWithValue("@EventSource", Trim(i.SourceName.ToString))
-                                                cnUC.Parameters.AddWithValue("@EventLogFile", Trim(i.LogFile.ToString))
-                                                cnUC.Parameters.AddWithValue("@EventMessage", Replace(Trim(i.Message.ToString), "'", ""))
-                                                cnUC.Parameters.AddWithValue("@RecordNumber", CLng(i.RecordNumber))
-                                                cnUC.ExecuteNonQuery()
-                                                cnU.Close()
+                                                Try
+                                                    Dim cnUC As New SqlCommand("INSERT INTO HostEvents (NodeID,Occurred,EventID,EventType,EventSource,EventLogFile,EventMessage,RecordNumber) VALUES (@NodeID,@Occurred,@EventID,@EventType,@EventSource,@EventLogFile,@EventMessage,@RecordNumber)", cnU)
+                                                    cnUC.Parameters.AddWithValue("@NodeID", n.NodeID)
+                                                    cnUC.Parameters.AddWithValue("@Occurred", ConvertDateTime(Trim(i.TimeWritten.ToString)))
+                                                    cnUC.Parameters.AddWithValue("@EventID", CInt(i.EventCode))
+                                                    cnUC.Parameters.AddWithValue("@EventType", CInt(i.EventType))
+                                                    cnUC.Parameters.AddWithValue("@EventSource", Trim(i.SourceName.ToString))
+                                                    cnUC.Parameters.AddWithValue("@EventLogFile", Trim(i.LogFile.ToString))
+                                                    cnUC.Parameters.AddWithValue("@EventMessage", Replace(Trim(i.Message.ToString), "'", ""))
+                                                    cnUC.Parameters.AddWithValue("@RecordNumber", CLng(i.RecordNumber))
+                                                    cnUC.ExecuteNonQuery()
+                                                Finally
+                                                    cnU.Close()
+                                                End Try
 
                                                 TestEvent(n.NodeID, i.RecordNumber.ToString, i.EventCode.ToString, i.LogFile.ToString, Replace(Trim(i.SourceName.ToString), "'", ""), Replace(Trim(i.Message.ToString), "'", ""))
 
                                             End If
-                                            n.LastSysID = i.RecordNumber
+                                            If CLng(i.RecordNumber) > n.LastSysID Then
+                                                n.LastSysID = i.RecordNumber
+                                            End If
                                         Next
                                         n.WriteSysID()
                                     End If
@@ -397,7 +420,7 @@ Partial Public Class frmMain
                                         cnUC.ExecuteNonQuery()
                                         cnU.Close()
 
-                                        For Each i As Object In objWMIServiceC.ExecQuery("SELECT TimeWritten,EventType,EventCode,SourceName,Message,LogFile,RecordNumber FROM Win32_NTLogEvent WHERE Logfile = 'Security' AND TimeWritten >= '" + Format(DateAdd(DateInterval.Day, -My.Settings.EventLogMirroring, Date.Now), "yyyyMMddHHmmss.000000+" + OS_TZ.ToString) + "' AND TimeWritten < '" + Format(Date.Now, "yyyyMMddHHmmss.000000+" + OS_TZ.ToString) + "'")
+                                        For Each i As Object In objWMIServiceC.ExecQuery("SELECT TimeWritten,EventType,EventCode,SourceName,Message,LogFile,RecordNumber FROM Win32_NTLogEvent WHERE Logfile = 'Security' AND TimeWritten >= '" + Format(DateAdd(DateInterval.Day, -My.Settings.EventLogMirroring, Date.Now), "yyyyMMddHHmmss.000000") + TZ_Suffix + "' AND TimeWritten < '" + Format(Date.Now, "yyyyMMddHHmmss.000000") + TZ_Suffix + "'")
                                             ' The Security log keeps only audit success and audit
                                             ' failure entries (EventType 4 and 5), not types 1 to
                                             ' 3 as the other logs do.
@@ -410,22 +433,27 @@ Partial Public Class frmMain
                                                 End If
 
                                                 cnU.Open()
+                                                Try
 
-                                                cnUC = New SqlCommand("INSERT INTO HostEvents (NodeID,Occurred,EventID,EventType,EventSource,EventLogFile,EventMessage,RecordNumber) VALUES (@NodeID,@Occurred,@EventID,@EventType,@EventSource,@EventLogFile,@EventMessage,@RecordNumber)", cnU)
-                                                cnUC.Parameters.AddWithValue("@NodeID", n.NodeID)
-                                                cnUC.Parameters.AddWithValue("@Occurred", ConvertDateTime(Trim(i.TimeWritten.ToString)))
-                                                cnUC.Parameters.AddWithValue("@EventID", CInt(i.EventCode))
-                                                cnUC.Parameters.AddWithValue("@EventType", CInt(i.EventType))
-                                                cnUC.Parameters.AddWithValue("@EventSource", Trim(i.SourceName.ToString))
-                                                cnUC.Parameters.AddWithValue("@EventLogFile", Trim(i.LogFile.ToString))
-                                                cnUC.Parameters.AddWithValue("@EventMessage", Replace(Trim(i.Message.ToString), "'", ""))
-                                                cnUC.Parameters.AddWithValue("@RecordNumber", CLng(i.RecordNumber))
-                                                cnUC.ExecuteNonQuery()
-                                                cnU.Close()
+                                                    cnUC = New SqlCommand("INSERT INTO HostEvents (NodeID,Occurred,EventID,EventType,EventSource,EventLogFile,EventMessage,RecordNumber) VALUES (@NodeID,@Occurred,@EventID,@EventType,@EventSource,@EventLogFile,@EventMessage,@RecordNumber)", cnU)
+                                                    cnUC.Parameters.AddWithValue("@NodeID", n.NodeID)
+                                                    cnUC.Parameters.AddWithValue("@Occurred", ConvertDateTime(Trim(i.TimeWritten.ToString)))
+                                                    cnUC.Parameters.AddWithValue("@EventID", CInt(i.EventCode))
+                                                    cnUC.Parameters.AddWithValue("@EventType", CInt(i.EventType))
+                                                    cnUC.Parameters.AddWithValue("@EventSource", Trim(i.SourceName.ToString))
+                                                    cnUC.Parameters.AddWithValue("@EventLogFile", Trim(i.LogFile.ToString))
+                                                    cnUC.Parameters.AddWithValue("@EventMessage", Replace(Trim(i.Message.ToString), "'", ""))
+                                                    cnUC.Parameters.AddWithValue("@RecordNumber", CLng(i.RecordNumber))
+                                                    cnUC.ExecuteNonQuery()
+                                                Finally
+                                                    cnU.Close()
+                                                End Try
 
                                             End If
 
-                                            n.LastSecID = i.RecordNumber
+                                            If CLng(i.RecordNumber) > n.LastSecID Then
+                                                n.LastSecID = i.RecordNumber
+                                            End If
 
                                         Next
 
@@ -443,22 +471,27 @@ Partial Public Class frmMain
                                                 End If
 
                                                 cnU.Open()
-                                                Dim cnUC As New SqlCommand("INSERT INTO HostEvents (NodeID,Occurred,EventID,EventType,EventSource,EventLogFile,EventMessage,RecordNumber) VALUES (@NodeID,@Occurred,@EventID,@EventType,@EventSource,@EventLogFile,@EventMessage,@RecordNumber)", cnU)
-                                                cnUC.Parameters.AddWithValue("@NodeID", n.NodeID)
-                                                cnUC.Parameters.AddWithValue("@Occurred", ConvertDateTime(Trim(i.TimeWritten.ToString)))
-                                                cnUC.Parameters.AddWithValue("@EventID", CInt(i.EventCode))
-                                                cnUC.Parameters.AddWithValue("@EventType", CInt(i.EventType))
-                                                cnUC.Parameters.AddWithValue("@EventSource", Trim(i.SourceName.ToString))
-                                                cnUC.Parameters.AddWithValue("@EventLogFile", Trim(i.LogFile.ToString))
-                                                cnUC.Parameters.AddWithValue("@EventMessage", Replace(Trim(i.Message.ToString), "'", ""))
-                                                cnUC.Parameters.AddWithValue("@RecordNumber", CLng(i.RecordNumber))
-                                                cnUC.ExecuteNonQuery()
-                                                cnU.Close()
+                                                Try
+                                                    Dim cnUC As New SqlCommand("INSERT INTO HostEvents (NodeID,Occurred,EventID,EventType,EventSource,EventLogFile,EventMessage,RecordNumber) VALUES (@NodeID,@Occurred,@EventID,@EventType,@EventSource,@EventLogFile,@EventMessage,@RecordNumber)", cnU)
+                                                    cnUC.Parameters.AddWithValue("@NodeID", n.NodeID)
+                                                    cnUC.Parameters.AddWithValue("@Occurred", ConvertDateTime(Trim(i.TimeWritten.ToString)))
+                                                    cnUC.Parameters.AddWithValue("@EventID", CInt(i.EventCode))
+                                                    cnUC.Parameters.AddWithValue("@EventType", CInt(i.EventType))
+                                                    cnUC.Parameters.AddWithValue("@EventSource", Trim(i.SourceName.ToString))
+                                                    cnUC.Parameters.AddWithValue("@EventLogFile", Trim(i.LogFile.ToString))
+                                                    cnUC.Parameters.AddWithValue("@EventMessage", Replace(Trim(i.Message.ToString), "'", ""))
+                                                    cnUC.Parameters.AddWithValue("@RecordNumber", CLng(i.RecordNumber))
+                                                    cnUC.ExecuteNonQuery()
+                                                Finally
+                                                    cnU.Close()
+                                                End Try
 
                                                 TestEvent(n.NodeID, i.RecordNumber.ToString, i.EventCode.ToString, i.LogFile.ToString, Replace(Trim(i.SourceName.ToString), "'", ""), Replace(Trim(i.Message.ToString), "'", ""))
 
                                             End If
-                                            n.LastSecID = i.RecordNumber
+                                            If CLng(i.RecordNumber) > n.LastSecID Then
+                                                n.LastSecID = i.RecordNumber
+                                            End If
                                         Next
                                         n.WriteSecID()
                                     End If

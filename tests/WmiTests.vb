@@ -80,9 +80,12 @@ Public Class WmiTests
         Sql("INSERT INTO EventTriggers (TriggerText, TriggerClass) VALUES (@p0, 2)", "NightlyBackup")
         ' The worker's first pass mirrors the log up to here; later passes take the events after it.
         LogEvent("Backup", 3, "The backup started.")
+        Dim Running As Long = LogEvent("Backup", 3, "The backup is running.")
         RunWorker(Main.bwEvents)
         Dim Record As Long = LogEvent("NightlyBackup", 1, "The backup failed.")
         RunWorker(Main.bwEvents)
+        ' The log answers newest first; the pass after still starts past the newest event, so none is stored twice.
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM HostEvents WHERE NodeID = @p0 AND RecordNumber = @p1 AND EventLogFile = 'Application'", ID, Running))
         Assert.Equal(1, Count("SELECT COUNT(*) FROM HostEvents WHERE NodeID = @p0 AND RecordNumber = @p1 AND EventSource = 'NightlyBackup' AND EventType = 1 AND EventLogFile = 'Application'", ID, Record))
         Assert.Equal(1, Count("SELECT COUNT(*) FROM Alerts WHERE NodeID = @p0 AND RecordNumber = @p1 AND AlertClass = 7 AND Cleared = 0", ID, Record))
     End Sub

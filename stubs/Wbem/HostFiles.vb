@@ -36,6 +36,8 @@ Namespace WbemScripting
                 Next
                 list.Add(instance)
             Next
+            ' An event log answers newest first, as on Windows.
+            If known = "Win32_NTLogEvent" Then list.Reverse()
             Return list
         End Function
 
