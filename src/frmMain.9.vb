@@ -53,11 +53,13 @@ Partial Public Class frmMain
                     PostboxMailServer = SRRecordset("MailServer")
                 Loop
             Else
+                SRRecordset.Close()
                 Return
             End If
             SQLCommand.Dispose()
             SRRecordset.Close()
         Catch ex As Exception
+            SQLObject.Close()
             SRError(ex.Message)
         End Try
 
@@ -119,12 +121,14 @@ Partial Public Class frmMain
                         ClientObject.Host = SRRecordset("ServerAddress")
                         ClientObject.Port = SRRecordset("ServerPort")
                         MailFrom = SRRecordset("FromAddress")
-                        ' Credentials are set only when RequireAuthentication is 1. Otherwise the
-                        ' client keeps whatever Credentials it already holds.
+                        ' Credentials are set only when RequireAuthentication is 1, and cleared
+                        ' otherwise, so an earlier rank's login is not sent to this server.
                         If SRRecordset("RequireAuthentication") = 1 Then
                             Dim MailCreds As NetworkCredential
                             MailCreds = New NetworkCredential(CStr(SRRecordset("Username")), CStr(SRRecordset("Password")))
                             ClientObject.Credentials = MailCreds
+                        Else
+                            ClientObject.Credentials = Nothing
                         End If
                     Loop
                 Else
@@ -133,8 +137,8 @@ Partial Public Class frmMain
                     If MailServerCounter = 1 Then
                         SRLog("Email failed as no primary mail server is configured.", LogType.ProgramMessage)
                     End If
-                    ' A fresh connection is needed here because the reader above is still open on
-                    ' SQLObject and holds it.
+                    SRRecordset.Close()
+                    ' A fresh connection object is used here for the delete.
                     If My.Settings.Connect_Auth = True Then
                         SQLObject = New SqlConnection("Data Source=" & My.Settings.Connect_Server & "\" & My.Settings.Connect_Instance & ";AttachDbFilename=" & My.Application.Info.DirectoryPath & "\Data\srdb2.mdf;User ID=" & My.Settings.Connect_Username & ";Password=" & My.Settings.Connect_Password & ";User Instance=True;Initial Catalog=srdb2;")
                     Else
@@ -159,8 +163,24 @@ Partial Public Class frmMain
                 SQLCommand.Dispose()
 
                 ' The To value goes straight into MailMessage, so it must be a valid address
-                ' string or the constructor throws outside any Try.
-                Dim MailObject As MailMessage = New MailMessage(MailFrom, PostboxMailTo, PostboxMailSubject, PostboxMailBody)
+                ' string or the constructor throws and the row is removed from the outbox.
+                Dim MailObject As MailMessage = Nothing
+                Try
+                    MailObject = New MailMessage(MailFrom, PostboxMailTo, PostboxMailSubject, PostboxMailBody)
+                Catch ex As Exception
+                    SRLog("Email failed to " & PostboxMailTo & " with subject: " & PostboxMailSubject & " (" & ex.Message & ")", LogType.ProgramMessage)
+                    Try
+                        SQLObject.Open()
+                        SQLCommand = New SqlCommand("DELETE FROM PostBox WHERE EmailID = @EmailID", SQLObject)
+                        SQLCommand.Parameters.AddWithValue("@EmailID", PostboxID)
+                        SQLCommand.ExecuteNonQuery()
+                        SQLCommand.Dispose()
+                        SQLObject.Close()
+                    Catch exN As Exception
+                        SRLog(exN.Message, LogType.ProgramMessage)
+                    End Try
+                    Exit For
+                End Try
 
                 ' AttachmentList holds file paths separated by "|", for example "a.log|b.log"
                 ' gives two attachments. If any attachment throws, the error is swallowed, later
@@ -236,6 +256,8 @@ Partial Public Class frmMain
                         End Try
                     End If
                     Continue For
+                Finally
+                    MailObject.Dispose()
                 End Try
                 ' Reached only after a send attempt that didn't fail, so no lower-ranked server is
                 ' tried.
