@@ -75,6 +75,8 @@ Partial Public Class frmMain
                     db_con.Close()
                 Catch ex As Exception
                     SRError(ex.Message)
+                Finally
+                    db_con.Close()
                 End Try
 
                 Try
@@ -87,6 +89,8 @@ Partial Public Class frmMain
                     db_con.Close()
                 Catch ex As Exception
                     SRError(ex.Message)
+                Finally
+                    db_con.Dispose()
                 End Try
 
             Catch ex As Exception
