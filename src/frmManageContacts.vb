@@ -59,6 +59,8 @@ Public Class frmManageContacts
             dbReader.Close()
         Catch ex As Exception
             SRError(ex.Message)
+        Finally
+            dbConnect.Close()
         End Try
 
     End Sub
@@ -166,7 +168,7 @@ Public Class frmManageContacts
         If lstName.Text <> "" Then
 
             Dim Result As Integer = 0
-            Result = MsgBox("Remove '" + lstName.Text + "'?", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.Critical, "Confirm")
+            Result = MsgBox("Remove '" + lstName.Text + "'?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Confirm")
             ' 6 is the value MsgBox returns for Yes, so No or closing the box leaves the record
             ' alone.
             If Result = 6 Then
@@ -192,6 +194,8 @@ Public Class frmManageContacts
                     SRInfo(Records & " record(s) deleted")
                 Catch ex As Exception
                     SRError(ex.Message)
+                Finally
+                    dbConnect.Close()
                 End Try
 
                 ClearForm()
