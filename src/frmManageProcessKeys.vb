@@ -55,6 +55,10 @@ Public Class frmManageProcessKeys
             dr.Close()
         Catch ex As Exception
             SRError(ex.Message)
+        Finally
+            If dr IsNot Nothing Then dr.Close()
+            If cm IsNot Nothing Then cm.Dispose()
+            cn.Close()
         End Try
 
     End Sub
@@ -198,6 +202,9 @@ Public Class frmManageProcessKeys
 
             Catch ex As Exception
                 SRError(ex.Message)
+            Finally
+                If cm IsNot Nothing Then cm.Dispose()
+                cn.Close()
             End Try
 
             ClearForm()
