@@ -34,6 +34,8 @@ Public Class frmNodeOverrides
             dr.Close()
         Catch ex As Exception
             SRError(ex.Message)
+        Finally
+            cnConnect.Close()
         End Try
 
     End Sub
@@ -64,6 +66,8 @@ Public Class frmNodeOverrides
             dr.Close()
         Catch ex As Exception
             SRError(ex.Message)
+        Finally
+            cnConnect.Close()
         End Try
 
     End Sub
@@ -171,6 +175,9 @@ Public Class frmNodeOverrides
             SRInfo("An existing record was updated")
         Catch ex As Exception
             SRError(ex.Message)
+            Exit Sub
+        Finally
+            cnConnect.Close()
         End Try
 
         Me.Close()
