@@ -62,8 +62,11 @@ Public Class frmRenameGroup
             GroupCommand.Dispose()
             GroupReader.Close()
         Catch ex As Exception
-            ' On failure the flag stays False, so the rename still goes on to the confirmation.
+            ' On failure the rename is abandoned, as no uniqueness check was made.
             SRError(ex.Message)
+            Exit Sub
+        Finally
+            srdbConn.Close()
         End Try
 
         'Stop if a group with the same name already exists
@@ -95,6 +98,8 @@ Public Class frmRenameGroup
                 SRLog("Group " & ActiveGroup & " renamed to " & txtNewName.Text, 0)
             Catch ex As Exception
                 SRError(ex.Message)
+            Finally
+                srdbConn.Dispose()
             End Try
         End If
         ' Reached after the update attempt whether or not it succeeded; answering No exits before
