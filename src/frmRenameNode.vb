@@ -49,9 +49,12 @@ Public Class frmRenameNode
             drCheck.Close()
         Catch ex As Exception
             SRError(ex.Message)
+            Exit Sub
+        Finally
+            Connect.Close()
         End Try
 
-        ' If the check query fails, dupeCheck stays False and the rename still goes ahead.
+        ' If the check query fails, the rename is abandoned above.
         If dupeCheck = True Then
             SRError("A node of that name already exists.")
             Exit Sub
@@ -76,6 +79,8 @@ Public Class frmRenameNode
             SRLog("Node " & ActiveNode & " renamed to " & txtNewName.Text, 0)
         Catch ex As Exception
             SRError(ex.Message)
+        Finally
+            Connect.Dispose()
         End Try
 
         ' Runs even when the update failed.
