@@ -28,20 +28,21 @@ Public Class frmRolePatternEditor
         lstDescription.Properties.Items.Clear()
         Try
             If My.Computer.FileSystem.FileExists(My.Application.Info.DirectoryPath & "\Resources\roles.pat") = True Then
-                Dim fsFile As New FileStream(My.Application.Info.DirectoryPath & "\Resources\roles.pat", FileMode.Open)
-                Dim sFile As New StreamReader(fsFile)
-                Dim tmpString As String = ""
-                Do Until sFile.EndOfStream
-                    tmpString = sFile.ReadLine
-                    ' Each line is expected to be "pattern,description". A line with no comma
-                    ' makes values(1) throw, and the catch then reports the error and ends the
-                    ' load early.
-                    Dim values As Array = Split(tmpString, ",")
-                    'Add role to list.
-                    lstDescription.Properties.Items.Add(values(1))
-                Loop
-                sFile.Close()
-                fsFile.Close()
+                Using fsFile As New FileStream(My.Application.Info.DirectoryPath & "\Resources\roles.pat", FileMode.Open)
+                    Dim sFile As New StreamReader(fsFile)
+                    Dim tmpString As String = ""
+                    Do Until sFile.EndOfStream
+                        tmpString = sFile.ReadLine
+                        ' Each line is expected to be "pattern,description". A line with no comma
+                        ' makes values(1) throw, and the catch then reports the error and ends the
+                        ' load early.
+                        Dim values As Array = Split(tmpString, ",")
+                        'Add role to list.
+                        lstDescription.Properties.Items.Add(values(1))
+                    Loop
+                    sFile.Close()
+                    fsFile.Close()
+                End Using
             End If
         Catch ex As Exception
             SRError(ex.Message)
@@ -59,18 +60,19 @@ Public Class frmRolePatternEditor
         'Load pattern record value into txtServicePattern.
         Try
             If My.Computer.FileSystem.FileExists(My.Application.Info.DirectoryPath & "\Resources\roles.pat") = True Then
-                Dim fsFile As New FileStream(My.Application.Info.DirectoryPath & "\Resources\roles.pat", FileMode.Open)
-                Dim sFile As New StreamReader(fsFile)
-                Dim tmpString As String = ""
-                Do Until sFile.EndOfStream
-                    tmpString = sFile.ReadLine
-                    Dim values As Array = Split(tmpString, ",")
-                    ' There is no early exit, so if several lines share a description, the last
-                    ' matching line sets the pattern. The comparison ignores case.
-                    If StrComp(values(1), lstDescription.Text, CompareMethod.Text) = 0 Then txtServicePattern.Text = values(0)
-                Loop
-                sFile.Close()
-                fsFile.Close()
+                Using fsFile As New FileStream(My.Application.Info.DirectoryPath & "\Resources\roles.pat", FileMode.Open)
+                    Dim sFile As New StreamReader(fsFile)
+                    Dim tmpString As String = ""
+                    Do Until sFile.EndOfStream
+                        tmpString = sFile.ReadLine
+                        Dim values As Array = Split(tmpString, ",")
+                        ' There is no early exit, so if several lines share a description, the last
+                        ' matching line sets the pattern. The comparison ignores case.
+                        If StrComp(values(1), lstDescription.Text, CompareMethod.Text) = 0 Then txtServicePattern.Text = values(0)
+                    Loop
+                    sFile.Close()
+                    fsFile.Close()
+                End Using
             End If
         Catch ex As Exception
             SRError(ex.Message)
@@ -85,24 +87,26 @@ Public Class frmRolePatternEditor
             If result = MsgBoxResult.Yes Then
                 Try
                     If My.Computer.FileSystem.FileExists(My.Application.Info.DirectoryPath & "\Resources\roles.pat") = True Then
-                        Dim fsFile As New FileStream(My.Application.Info.DirectoryPath & "\Resources\roles.pat", FileMode.Open)
-                        Dim sFile As New StreamReader(fsFile)
-                        Dim fsTemp As New FileStream(My.Application.Info.DirectoryPath & "\Resources\roles.pat1", FileMode.Create)
-                        Dim sTemp As New StreamWriter(fsTemp)
-                        Dim tmpString As String = ""
+                        Using fsFile As New FileStream(My.Application.Info.DirectoryPath & "\Resources\roles.pat", FileMode.Open)
+                            Dim sFile As New StreamReader(fsFile)
+                            Using fsTemp As New FileStream(My.Application.Info.DirectoryPath & "\Resources\roles.pat1", FileMode.Create)
+                                Dim sTemp As New StreamWriter(fsTemp)
+                                Dim tmpString As String = ""
 
-                        Do Until sFile.EndOfStream
-                            tmpString = sFile.ReadLine
-                            Dim values As Array = Split(tmpString, ",")
-                            'This record does not match; write it out to the file.
-                            If StrComp(values(1), lstDescription.Text, CompareMethod.Text) <> 0 Then
-                                sTemp.WriteLine(tmpString)
-                            End If
-                        Loop
-                        sFile.Close()
-                        fsFile.Close()
-                        sTemp.Close()
-                        fsTemp.Close()
+                                Do Until sFile.EndOfStream
+                                    tmpString = sFile.ReadLine
+                                    Dim values As Array = Split(tmpString, ",")
+                                    'This record does not match; write it out to the file.
+                                    If StrComp(values(1), lstDescription.Text, CompareMethod.Text) <> 0 Then
+                                        sTemp.WriteLine(tmpString)
+                                    End If
+                                Loop
+                                sFile.Close()
+                                fsFile.Close()
+                                sTemp.Close()
+                                fsTemp.Close()
+                            End Using
+                        End Using
                         My.Computer.FileSystem.DeleteFile(My.Application.Info.DirectoryPath & "\Resources\roles.pat")
                         My.Computer.FileSystem.RenameFile(My.Application.Info.DirectoryPath & "\Resources\roles.pat1", "roles.pat")
                     End If
@@ -132,27 +136,29 @@ Public Class frmRolePatternEditor
             lstDescription.Text = Replace(lstDescription.Text, ",", "", , , CompareMethod.Binary)
             txtServicePattern.Text = Replace(txtServicePattern.Text, ",", "", , , CompareMethod.Binary)
             If My.Computer.FileSystem.FileExists(My.Application.Info.DirectoryPath & "\Resources\roles.pat") = True Then
-                Dim fsFile As New FileStream(My.Application.Info.DirectoryPath & "\Resources\roles.pat", FileMode.Open)
-                Dim sFile As New StreamReader(fsFile)
-                Dim fsTemp As New FileStream(My.Application.Info.DirectoryPath & "\Resources\roles.pat1", FileMode.Create)
-                Dim sTemp As New StreamWriter(fsTemp)
-                Dim tmpString As String = ""
+                Using fsFile As New FileStream(My.Application.Info.DirectoryPath & "\Resources\roles.pat", FileMode.Open)
+                    Dim sFile As New StreamReader(fsFile)
+                    Using fsTemp As New FileStream(My.Application.Info.DirectoryPath & "\Resources\roles.pat1", FileMode.Create)
+                        Dim sTemp As New StreamWriter(fsTemp)
+                        Dim tmpString As String = ""
 
-                Do Until sFile.EndOfStream
-                    tmpString = sFile.ReadLine
-                    Dim values As Array = Split(tmpString, ",")
-                    'This record does not match; write it out to the file.
-                    If StrComp(values(1), lstDescription.Text, CompareMethod.Text) <> 0 Then
-                        sTemp.WriteLine(tmpString)
-                    End If
-                Loop
-                ' Written in the same order the readers split it: values(0) is the pattern and
-                ' values(1) the description. The new record always ends up as the last line.
-                sTemp.WriteLine(txtServicePattern.Text & "," & lstDescription.Text)
-                sFile.Close()
-                fsFile.Close()
-                sTemp.Close()
-                fsTemp.Close()
+                        Do Until sFile.EndOfStream
+                            tmpString = sFile.ReadLine
+                            Dim values As Array = Split(tmpString, ",")
+                            'This record does not match; write it out to the file.
+                            If StrComp(values(1), lstDescription.Text, CompareMethod.Text) <> 0 Then
+                                sTemp.WriteLine(tmpString)
+                            End If
+                        Loop
+                        ' Written in the same order the readers split it: values(0) is the pattern and
+                        ' values(1) the description. The new record always ends up as the last line.
+                        sTemp.WriteLine(txtServicePattern.Text & "," & lstDescription.Text)
+                        sFile.Close()
+                        fsFile.Close()
+                        sTemp.Close()
+                        fsTemp.Close()
+                    End Using
+                End Using
                 ' The reader and the writer are both closed above, because Windows will not delete
                 ' or rename a file that still has an open handle.
                 My.Computer.FileSystem.DeleteFile(My.Application.Info.DirectoryPath & "\Resources\roles.pat")
@@ -160,6 +166,8 @@ Public Class frmRolePatternEditor
                 ' the Resources folder.
                 My.Computer.FileSystem.RenameFile(My.Application.Info.DirectoryPath & "\Resources\roles.pat1", "roles.pat")
 
+            Else
+                File.WriteAllText(My.Application.Info.DirectoryPath & "\Resources\roles.pat", txtServicePattern.Text & "," & lstDescription.Text & Environment.NewLine)
             End If
             LoadPatterns()
             ClearForm()
