@@ -210,6 +210,7 @@ Public Class frmViewProcesses
 
             sqlConnection.Close()
         Catch x As Exception
+            sqlConnection.Dispose()
             Me.Cursor = Cursors.Default
             SRError(x.Message)
             Exit Sub
@@ -260,6 +261,7 @@ Public Class frmViewProcesses
 
         Catch x As Exception
             Me.Cursor = Cursors.Default
+            sqlConnection.Dispose()
             SRError(x.Message)
             Exit Sub
 
