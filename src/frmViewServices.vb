@@ -223,6 +223,7 @@ Public Class frmViewServices
 
             dbcTempServices.Close()
         Catch ex As Exception
+            dbcTempServices.Close()
             Me.Cursor = Cursors.Default
             SRError(ex.Message)
             Exit Sub
@@ -241,20 +242,22 @@ Public Class frmViewServices
             dbcTempServices.Open()
             For Each objItem In objItems2
                 dbcCmdTempServices = New SqlCommand("INSERT INTO TempServices (Caption,Description,PathName,StartMode,State,Status) VALUES (@Caption,@Description,@PathName,@StartMode,@State,@Status)", dbcTempServices)
-                ' Each field is read late-bound. A service whose value is Nothing raises here,
-                ' ending the load with only the rows inserted so far.
-                dbcCmdTempServices.Parameters.AddWithValue("@Caption", Trim(objItem.Caption.ToString))
-                dbcCmdTempServices.Parameters.AddWithValue("@Description", Trim(objItem.Description.ToString))
-                dbcCmdTempServices.Parameters.AddWithValue("@PathName", Trim(objItem.PathName.ToString))
-                dbcCmdTempServices.Parameters.AddWithValue("@StartMode", Trim(objItem.StartMode.ToString))
-                dbcCmdTempServices.Parameters.AddWithValue("@State", Trim(objItem.State.ToString))
-                dbcCmdTempServices.Parameters.AddWithValue("@Status", Trim(objItem.Status.ToString))
+                ' Each field is read late-bound. A service whose value is Nothing is stored as an
+                ' empty string.
+                dbcCmdTempServices.Parameters.AddWithValue("@Caption", Trim(objItem.Caption & ""))
+                dbcCmdTempServices.Parameters.AddWithValue("@Description", Trim(objItem.Description & ""))
+                dbcCmdTempServices.Parameters.AddWithValue("@PathName", Trim(objItem.PathName & ""))
+                dbcCmdTempServices.Parameters.AddWithValue("@StartMode", Trim(objItem.StartMode & ""))
+                dbcCmdTempServices.Parameters.AddWithValue("@State", Trim(objItem.State & ""))
+                dbcCmdTempServices.Parameters.AddWithValue("@Status", Trim(objItem.Status & ""))
                 dbcCmdTempServices.ExecuteNonQuery()
                 dbcCmdTempServices.Dispose()
 
             Next
             dbcTempServices.Close()
         Catch exc As Exception
+            If dbcCmdTempServices IsNot Nothing Then dbcCmdTempServices.Dispose()
+            dbcTempServices.Close()
             Me.Cursor = Cursors.Default
             SRError(exc.Message)
             Exit Sub
