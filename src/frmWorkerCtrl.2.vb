@@ -17,9 +17,9 @@ Partial Public Class frmWorkerCtrl
     ''' becomes 60, 80 becomes 90.
     ''' </summary>
     Private Sub tbAvailability_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbAvailability.EditValueChanged
-        ' Anything under 45, including 0, is raised to 30, the smallest interval this handler
+        ' Anything up to 45, including 0, becomes 30, the smallest interval this handler
         ' produces.
-        If (tbAvailability.Value < 45) Then
+        If (tbAvailability.Value <= 45) Then
             tbAvailability.Value = 30
         End If
 
@@ -104,7 +104,7 @@ Partial Public Class frmWorkerCtrl
     ''' any of them, since each job reads its own trackbar.
     ''' </summary>
     Private Sub tbMonitoring_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbMonitoring.EditValueChanged
-        If (tbMonitoring.Value < 45) Then
+        If (tbMonitoring.Value <= 45) Then
             tbMonitoring.Value = 30
         End If
 
@@ -183,7 +183,7 @@ Partial Public Class frmWorkerCtrl
     ''' Same 30-second snapping table as tbAvailability and tbMonitoring.
     ''' </summary>
     Private Sub tbEvents_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbEvents.EditValueChanged
-        If (tbEvents.Value < 45) Then
+        If (tbEvents.Value <= 45) Then
             tbEvents.Value = 30
         End If
 
