@@ -139,7 +139,7 @@ Partial Public Class frmWorkerCtrl
         msgBoxAnswer = MsgBox("Reset all nodes to 180 seconds?", MsgBoxStyle.Exclamation + MsgBoxStyle.YesNo, "Confirm")
         ' The database is touched only when the operator answers Yes.
         If msgBoxAnswer = MsgBoxResult.Yes Then
-            Dim mySQL As SqlCommand
+            Dim mySQL As SqlCommand = Nothing
             Dim myConnection As SqlConnection
             If My.Settings.Connect_Auth = True Then
                 ' Connect_Auth picks a SQL login from settings. Otherwise Windows authentication
@@ -164,6 +164,9 @@ Partial Public Class frmWorkerCtrl
 
             Catch ex As Exception
                 SRError(ex.Message)
+            Finally
+                If mySQL IsNot Nothing Then mySQL.Dispose()
+                myConnection.Dispose()
             End Try
 
         End If
