@@ -103,6 +103,7 @@ Module modCharts
                 End If
 
             Else
+                RS.Close()
                 Return False
             End If
 
@@ -390,7 +391,12 @@ Module modCharts
                         ' gives 40 for the series named CPU2. A row with fewer entries than
                         ' System_NumberOfProcessors throws; the outer Catch logs it and the
                         ' function returns False.
-                        sCPU.Points.Add(New DevExpress.XtraCharts.SeriesPoint(FormatDateTime(dtReading, DateFormat.GeneralDate), New Double() {arrInstances(intPulls)}))
+                        Try
+                            sCPU.Points.Add(New DevExpress.XtraCharts.SeriesPoint(FormatDateTime(dtReading, DateFormat.GeneralDate), New Double() {arrInstances(intPulls)}))
+                        Catch
+                            RS.Close()
+                            Throw
+                        End Try
 
                     Loop
 
@@ -419,6 +425,7 @@ Module modCharts
                     End If
 
                 Else
+                    RS.Close()
                     Return False
                 End If
 
@@ -873,6 +880,8 @@ Module modCharts
                         End If
 
                     Else
+                        RS2.Close()
+                        RS.Close()
                         Return False
                     End If
 
@@ -1115,7 +1124,9 @@ Module modCharts
                         Do While RS2.Read
 
                             ' Add data to the series
-                            sAvailability.Points.Add(New DevExpress.XtraCharts.SeriesPoint(strNodeName, New Double() {RS2.Item("AvgLoad")}))
+                            If Not IsDBNull(RS2.Item("AvgLoad")) Then
+                                sAvailability.Points.Add(New DevExpress.XtraCharts.SeriesPoint(strNodeName, New Double() {RS2.Item("AvgLoad")}))
+                            End If
 
                         Loop
 
@@ -1232,7 +1243,9 @@ Module modCharts
                         Do While RS2.Read
 
                             ' Add data to the series
-                            sCPU.Points.Add(New DevExpress.XtraCharts.SeriesPoint(strNodeName, New Double() {RS2.Item("AvgLoad")}))
+                            If Not IsDBNull(RS2.Item("AvgLoad")) Then
+                                sCPU.Points.Add(New DevExpress.XtraCharts.SeriesPoint(strNodeName, New Double() {RS2.Item("AvgLoad")}))
+                            End If
 
                         Loop
 
@@ -1346,7 +1359,9 @@ Module modCharts
                         Do While RS2.Read
 
                             ' Add data to the series
-                            sCPU.Points.Add(New DevExpress.XtraCharts.SeriesPoint(strNodeName, New Double() {RS2.Item("AvgLoad")}))
+                            If Not IsDBNull(RS2.Item("AvgLoad")) Then
+                                sCPU.Points.Add(New DevExpress.XtraCharts.SeriesPoint(strNodeName, New Double() {RS2.Item("AvgLoad")}))
+                            End If
 
                         Loop
 
@@ -1460,7 +1475,9 @@ Module modCharts
                         Do While RS2.Read
 
                             ' Add data to the series
-                            sCPU.Points.Add(New DevExpress.XtraCharts.SeriesPoint(strNodeName, New Double() {RS2.Item("AvgLoad")}))
+                            If Not IsDBNull(RS2.Item("AvgLoad")) Then
+                                sCPU.Points.Add(New DevExpress.XtraCharts.SeriesPoint(strNodeName, New Double() {RS2.Item("AvgLoad")}))
+                            End If
 
                         Loop
 
@@ -1584,7 +1601,7 @@ Module modCharts
                         If RS2.HasRows Then
                             Do While RS2.Read
                                 ' Add data to the temp variable
-                                lRes += RS2.Item("AvgPer")
+                                If Not IsDBNull(RS2.Item("AvgPer")) Then lRes += RS2.Item("AvgPer")
                             Loop
                         End If
 
