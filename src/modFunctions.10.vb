@@ -23,6 +23,8 @@ Partial Module modFunctions
     ''' </summary>
     ''' <remarks></remarks>
     Public Sub SnapshotDiskTrend()
+        Dim c1 As SqlConnection = Nothing
+        Dim c2 As SqlConnection = Nothing
         ' Every failure inside this block is swallowed, so the chart keeps whatever series were
         ' added before the error and no message is shown.
         Try
@@ -33,7 +35,6 @@ Partial Module modFunctions
             Dim node As New clsNode
             node.GetRecordByName(ActiveNode)
 
-            Dim c1 As SqlConnection
             ' True uses the SQL login stored in settings; otherwise the Windows account connects.
             ' Both attach srdb2.mdf from the Data folder under the application directory.
             If My.Settings.Connect_Auth = True Then
@@ -78,7 +79,6 @@ Partial Module modFunctions
 
                     ' A second connection is needed because dataReader1 still holds c1 open while
                     ' this drive's readings are read.
-                    Dim c2 As SqlConnection
                     If My.Settings.Connect_Auth = True Then
                         c2 = New SqlConnection(
                                                  "Data Source=" & My.Settings.Connect_Server & "\" & My.Settings.Connect_Instance & ";" &
@@ -174,6 +174,9 @@ Partial Module modFunctions
 
         Catch ex As Exception
             'Do Nothing Here
+        Finally
+            If c2 IsNot Nothing Then c2.Close()
+            If c1 IsNot Nothing Then c1.Close()
         End Try
     End Sub
 #End Region
