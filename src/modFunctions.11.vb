@@ -20,6 +20,8 @@ Partial Module modFunctions
 #Region "Snapshot Pagefile Chart"
 
     Public Sub SnapshotPagefile()
+        Dim connection As SqlConnection = Nothing
+        Dim reader As SqlDataReader = Nothing
         Try
             ' Old series are cleared first so a refresh never stacks a second line, and a window
             ' with no readings leaves the chart blank.
@@ -28,7 +30,6 @@ Partial Module modFunctions
             Dim objData As New clsNode
             objData.GetRecordByName(ActiveNode)
 
-            Dim connection As SqlConnection
             If My.Settings.Connect_Auth = True Then
                 connection = New SqlConnection("Data Source=" & My.Settings.Connect_Server & "\" & My.Settings.Connect_Instance & _
                                ";AttachDbFilename=" & My.Application.Info.DirectoryPath & "\Data\srdb2.mdf;User ID=" & My.Settings.Connect_Username & _
@@ -46,9 +47,9 @@ Partial Module modFunctions
             ' oldest first, so points plot left to right.
             Dim command As New SqlCommand("SELECT * FROM PerfPagefile WHERE NodeID = " & objData.NodeID & " AND Reading BETWEEN DATEADD(minute,-" & My.Settings.AtAGlance_Grab_Size & ",@Now) AND @Now ORDER BY Reading ASC", connection)
             command.Parameters.AddWithValue("@Now", CurrentTime())
-            ' With CloseConnection, closing the reader also closes the connection. The connection
-            ' is never closed on its own.
-            Dim reader As SqlDataReader = command.ExecuteReader(CommandBehavior.CloseConnection)
+            ' With CloseConnection, closing the reader also closes the connection. The Finally
+            ' block also closes the connection in case no reader was opened.
+            reader = command.ExecuteReader(CommandBehavior.CloseConnection)
 
             If reader.HasRows = True Then
                 ' Chart_3D = 0 selects the 3D view. Every diagram cast below keys off the same
@@ -62,7 +63,7 @@ Partial Module modFunctions
                 Do While reader.Read()
                     Dim ReadingTime As Date = CDate(reader.Item("Reading"))
                     Dim LoadPer As Double = CDbl(reader.Item("LoadPer"))
-                    newSeries.Points.Add(New DevExpress.XtraCharts.SeriesPoint(FormatDateTime(ReadingTime, DateFormat.LongTime), New Double() {LoadPer}))
+                    newSeries.Points.Add(New DevExpress.XtraCharts.SeriesPoint(ReadingTime, New Double() {LoadPer}))
                 Loop
                 frmMain.chPagefile.Series.Add(newSeries)
 
@@ -79,14 +80,14 @@ Partial Module modFunctions
                     DirectCast(frmMain.chPagefile.Diagram, DevExpress.XtraCharts.XYDiagram3D).RotationAngleZ = 0
                     DirectCast(frmMain.chPagefile.Diagram, DevExpress.XtraCharts.XYDiagram3D).ZoomPercent = 130
                     DirectCast(frmMain.chPagefile.Diagram, DevExpress.XtraCharts.XYDiagram3D).AxisX.DateTimeOptions.Format = DevExpress.XtraCharts.DateTimeFormat.LongTime
-                    DirectCast(frmMain.chPagefile.Diagram, DevExpress.XtraCharts.XYDiagram3D).AxisX.DateTimeMeasureUnit = DevExpress.XtraCharts.DateTimeMeasurementUnit.Hour
+                    DirectCast(frmMain.chPagefile.Diagram, DevExpress.XtraCharts.XYDiagram3D).AxisX.DateTimeMeasureUnit = DevExpress.XtraCharts.DateTimeMeasurementUnit.Minute
                     DirectCast(frmMain.chPagefile.Diagram, DevExpress.XtraCharts.XYDiagram3D).AxisX.GridSpacingAuto = False
                     DirectCast(frmMain.chPagefile.Diagram, DevExpress.XtraCharts.XYDiagram3D).AxisX.GridSpacing = 30
                 Else
                     DirectCast(frmMain.chPagefile.Diagram, DevExpress.XtraCharts.XYDiagram).AxisY.Label.EndText = "%"
                     DirectCast(frmMain.chPagefile.Diagram, DevExpress.XtraCharts.XYDiagram).AxisX.Label.Angle = -90
                     DirectCast(frmMain.chPagefile.Diagram, DevExpress.XtraCharts.XYDiagram).AxisX.DateTimeOptions.Format = DevExpress.XtraCharts.DateTimeFormat.LongTime
-                    DirectCast(frmMain.chPagefile.Diagram, DevExpress.XtraCharts.XYDiagram).AxisX.DateTimeMeasureUnit = DevExpress.XtraCharts.DateTimeMeasurementUnit.Hour
+                    DirectCast(frmMain.chPagefile.Diagram, DevExpress.XtraCharts.XYDiagram).AxisX.DateTimeMeasureUnit = DevExpress.XtraCharts.DateTimeMeasurementUnit.Minute
                     DirectCast(frmMain.chPagefile.Diagram, DevExpress.XtraCharts.XYDiagram).AxisX.GridSpacingAuto = False
                     DirectCast(frmMain.chPagefile.Diagram, DevExpress.XtraCharts.XYDiagram).AxisX.GridSpacing = 30
                 End If
@@ -95,6 +96,10 @@ Partial Module modFunctions
             command.Dispose()
             reader.Close()
         Catch ex As Exception
+            SRError(ex.Message)
+        Finally
+            If reader IsNot Nothing Then reader.Close()
+            If connection IsNot Nothing Then connection.Close()
         End Try
     End Sub
 
@@ -107,13 +112,16 @@ Partial Module modFunctions
     ''' reading, showing used against free space.
     ''' </summary>
     Public Sub SnapshotDisks()
+        Dim connection As SqlConnection = Nothing
+        Dim reader As SqlDataReader = Nothing
+        Dim connection2 As SqlConnection = Nothing
+        Dim reader2 As SqlDataReader = Nothing
         Try
             frmMain.chDisks.Series.Clear()
 
             Dim objData As New clsNode
             objData.GetRecordByName(ActiveNode)
 
-            Dim connection As SqlConnection
             If My.Settings.Connect_Auth = True Then
                 connection = New SqlConnection("Data Source=" & My.Settings.Connect_Server & "\" & My.Settings.Connect_Instance & _
                                ";AttachDbFilename=" & My.Application.Info.DirectoryPath & "\Data\srdb2.mdf;User ID=" & My.Settings.Connect_Username & _
@@ -128,7 +136,7 @@ Partial Module modFunctions
 
             ' One row per logical disk of this node. Capacity and DriveLetter come from this row.
             Dim command As New SqlCommand("SELECT * FROM LogicalDisks WHERE NodeID = " & objData.NodeID, connection)
-            Dim reader As SqlDataReader = command.ExecuteReader(CommandBehavior.CloseConnection)
+            reader = command.ExecuteReader(CommandBehavior.CloseConnection)
 
             If reader.HasRows = True Then
                 Dim x As Integer = 1
@@ -157,7 +165,6 @@ Partial Module modFunctions
 
                     ' A second connection is opened because the outer reader still holds the first
                     ' one open while it loops.
-                    Dim connection2 As SqlConnection
                     If My.Settings.Connect_Auth = True Then
                         connection2 = New SqlConnection("Data Source=" & My.Settings.Connect_Server & "\" & My.Settings.Connect_Instance & _
                                        ";AttachDbFilename=" & My.Application.Info.DirectoryPath & "\Data\srdb2.mdf;User ID=" & My.Settings.Connect_Username & _
@@ -173,7 +180,7 @@ Partial Module modFunctions
                     ' Newest reading first, so the single Read below gets the latest free space
                     ' and ignores the rest.
                     Dim command2 As New SqlCommand("SELECT * FROM PerfDisk WHERE LogicalDiskID = " & ldiskid & " ORDER BY Reading DESC", connection2)
-                    Dim reader2 As SqlDataReader = command2.ExecuteReader(CommandBehavior.CloseConnection)
+                    reader2 = command2.ExecuteReader(CommandBehavior.CloseConnection)
 
                     ' A disk with no PerfDisk readings adds no series and is left off the chart.
                     If reader2.HasRows = True Then
@@ -196,8 +203,10 @@ Partial Module modFunctions
                     command2.Dispose()
                 Loop
                 ' The axis is set up once after all disks are read, using the same Chart_3D
-                ' mapping as the series views.
-                If My.Settings.Chart_3D = 0 Then
+                ' mapping as the series views. With no disk readings yet there is no series and
+                ' no diagram to set up.
+                If frmMain.chDisks.Diagram Is Nothing Then
+                ElseIf My.Settings.Chart_3D = 0 Then
                     DirectCast(frmMain.chDisks.Diagram, DevExpress.XtraCharts.XYDiagram3D).AxisY.NumericOptions.Format = DevExpress.XtraCharts.NumericFormat.FixedPoint
                     DirectCast(frmMain.chDisks.Diagram, DevExpress.XtraCharts.XYDiagram3D).AxisY.NumericOptions.Precision = 0
                     DirectCast(frmMain.chDisks.Diagram, DevExpress.XtraCharts.XYDiagram3D).RuntimeRotation = True
@@ -215,6 +224,12 @@ Partial Module modFunctions
             command.Dispose()
             reader.Close()
         Catch ex As Exception
+            SRError(ex.Message)
+        Finally
+            If reader2 IsNot Nothing Then reader2.Close()
+            If connection2 IsNot Nothing Then connection2.Close()
+            If reader IsNot Nothing Then reader.Close()
+            If connection IsNot Nothing Then connection.Close()
         End Try
     End Sub
 

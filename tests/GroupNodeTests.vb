@@ -260,6 +260,8 @@ Public Class GroupNodeTests
             Reading("PerfProcessor", Node, Minute, "LoadPer", 10 * Minute)
             Reading("PerfMemory", Node, Minute, "LoadPer", 50)
         Next
+        ' A disk with no readings yet, as right after discovery.
+        Sql("INSERT INTO LogicalDisks (NodeID, DriveLetter, Capacity) VALUES (@p0, 'C', 1000)", Node.NodeID)
         Sql("INSERT INTO HostEvents (NodeID, Occurred, EventID, EventType, EventSource, EventLogFile, EventMessage) VALUES (@p0, @p1, 7, 1, 'Disk', 'System', 'Bad block')", Node.NodeID, Now.AddHours(-1))
         Sql("INSERT INTO HostEvents (NodeID, Occurred, EventID, EventType, EventSource, EventLogFile, EventMessage) VALUES (@p0, @p1, 8, 3, 'Backup', 'Application', 'Done')", Node.NodeID, Now.AddHours(-2))
         ChooseNode(Group, Node)
