@@ -558,8 +558,8 @@ Partial Module modFunctions
             srconnect.Open()
 
             Dim CommandSelect As SqlCommand = New SqlCommand("SELECT Name FROM Contacts", srconnect)
-            ' CloseConnection makes ReaderContacts.Close below also close srconnect, so the
-            ' connection needs no separate Close.
+            ' CloseConnection makes ReaderContacts.Close below also close srconnect, so on success
+            ' the connection needs no separate Close.
             Dim ReaderContacts As SqlDataReader = CommandSelect.ExecuteReader(CommandBehavior.CloseConnection)
 
             ' With no rows, the list stays empty.
@@ -574,6 +574,8 @@ Partial Module modFunctions
 
         Catch ex As Exception
             SRError(ex.Message)
+        Finally
+            srconnect.Dispose()
         End Try
     End Sub
 
