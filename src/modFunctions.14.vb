@@ -32,6 +32,8 @@ Partial Module modFunctions
                 ' Any open, query or read failure goes to SRError and the method returns normally.
                 ' Rows read before the failure stay in the list.
                 SRError(ex.Message)
+            Finally
+                conn2.Close()
             End Try
         Else
             ' This is the same load as above but with Windows integrated security. Keep the query
@@ -50,6 +52,8 @@ Partial Module modFunctions
                 dr2.Close()
             Catch ex As Exception
                 SRError(ex.Message)
+            Finally
+                conn2.Close()
             End Try
         End If
     End Sub
@@ -76,6 +80,8 @@ Partial Module modFunctions
                 frmMain.lstReportGroup.Text = "<None>"
             Catch ex As Exception
                 SRError(ex.Message)
+            Finally
+                conn2.Close()
             End Try
         Else
             Dim conn2 As New SqlConnection("Data Source=" & My.Settings.Connect_Server & "\" & My.Settings.Connect_Instance & ";AttachDbFilename=" & My.Application.Info.DirectoryPath & "\Data\srdb2.mdf;Integrated Security=True;User Instance=True;Initial Catalog=srdb2;")
@@ -93,6 +99,8 @@ Partial Module modFunctions
                 frmMain.lstReportGroup.Text = "<None>"
             Catch ex As Exception
                 SRError(ex.Message)
+            Finally
+                conn2.Close()
             End Try
         End If
     End Sub
@@ -117,6 +125,8 @@ Partial Module modFunctions
                 frmMain.lstReportNode.Text = "<None>"
             Catch ex As Exception
                 SRError(ex.Message)
+            Finally
+                conn2.Close()
             End Try
         Else
             Dim conn2 As New SqlConnection("Data Source=" & My.Settings.Connect_Server & "\" & My.Settings.Connect_Instance & ";AttachDbFilename=" & My.Application.Info.DirectoryPath & "\Data\srdb2.mdf;Integrated Security=True;User Instance=True;Initial Catalog=srdb2;")
@@ -134,6 +144,8 @@ Partial Module modFunctions
                 frmMain.lstReportNode.Text = "<None>"
             Catch ex As Exception
                 SRError(ex.Message)
+            Finally
+                conn2.Close()
             End Try
         End If
     End Sub
@@ -157,6 +169,8 @@ Partial Module modFunctions
                 frmMain.lstReportBranding.Text = "Default"
             Catch ex As Exception
                 SRError(ex.Message)
+            Finally
+                conn2.Close()
             End Try
         Else
             Dim conn2 As New SqlConnection("Data Source=" & My.Settings.Connect_Server & "\" & My.Settings.Connect_Instance & ";AttachDbFilename=" & My.Application.Info.DirectoryPath & "\Data\srdb2.mdf;Integrated Security=True;User Instance=True;Initial Catalog=srdb2;")
@@ -174,6 +188,8 @@ Partial Module modFunctions
                 frmMain.lstReportBranding.Text = "Default"
             Catch ex As Exception
                 SRError(ex.Message)
+            Finally
+                conn2.Close()
             End Try
         End If
     End Sub
