@@ -112,7 +112,7 @@ Partial Module modFunctions
 						Case "All Week"
 							adow = True
 						Case "Mon - Fri"
-							ah = StrConv(Format(Now, "ddd"), VbStrConv.Uppercase)
+							ah = Now.ToString("ddd", System.Globalization.CultureInfo.InvariantCulture).ToUpperInvariant()
 							Select Case ah
 								Case "MON"
 									adow = True
@@ -126,7 +126,7 @@ Partial Module modFunctions
 									adow = True
 							End Select
 						Case "Sat - Sun"
-							bh = StrConv(Format(Now, "ddd"), VbStrConv.Uppercase)
+							bh = Now.ToString("ddd", System.Globalization.CultureInfo.InvariantCulture).ToUpperInvariant()
 							Select Case bh
 								Case "SAT"
 									adow = True
@@ -141,6 +141,10 @@ Partial Module modFunctions
 					awindowtimeva = Split(myreader("WindowCloses"), ":")
 					If awindowtime(0) = "00" And awindowtime(1) = "00" And awindowtimeva(0) = "00" And awindowtimeva(1) = "00" Then
 						atime = True
+					ElseIf awindowtime(0) > awindowtimeva(0) Or (awindowtime(0) = awindowtimeva(0) And awindowtime(1) > awindowtimeva(1)) Then
+						If nhour > awindowtime(0) Or (nhour = awindowtime(0) And nmin >= awindowtime(1)) Or nhour < awindowtimeva(0) Or (nhour = awindowtimeva(0) And nmin <= awindowtimeva(1)) Then
+							atime = True
+						End If
 					ElseIf nhour > awindowtime(0) Or (nhour = awindowtime(0) And nmin >= awindowtime(1)) Then
 						If nhour < awindowtimeva(0) Then
 							atime = True
@@ -204,6 +208,8 @@ Partial Module modFunctions
 			myreader.Close()
 		Catch ex As Exception
 			SRLog(ex.Message, 0)
+		Finally
+			sqlconnect1.Close()
 		End Try
 	End Sub
 	Sub ClearAlert(ByVal NodeID As Long, ByVal AlertClass As Integer, ByVal AlertSummary As String, ByVal ClData As String)
@@ -224,6 +230,8 @@ Partial Module modFunctions
 			sqlconnect1.Close()
 		Catch ex As Exception
 			SRLog(ex.Message, 0)
+		Finally
+			sqlconnect1.Close()
 		End Try
 	End Sub
 	Sub TestAvailabilityResult(ByVal NodeID As Long, ByVal Result As Integer, ByVal ResponseTime As Integer)
