@@ -216,6 +216,7 @@ Partial Module modFunctions
             dr.Close()
         Catch ex As Exception
             SRLog(ex.Message, 3)
+            x.Close()
         End Try
     End Sub
 
@@ -301,11 +302,13 @@ Partial Module modFunctions
                     s.Host = d.Item("ServerAddress")
                     s.Port = d.Item("ServerPort")
                     f = d.Item("FromAddress")
-                    ' The same SmtpClient serves every rank, so credentials set for an earlier
-                    ' rank stay on it when a later rank needs none.
+                    ' The same SmtpClient serves every rank, so credentials are cleared when a
+                    ' rank needs none.
                     If d.Item("RequireAuthentication") = 1 Then
                         n = New NetworkCredential(CStr(d.Item("Username")), CStr(d.Item("Password")))
                         s.Credentials = n
+                    Else
+                        s.Credentials = Nothing
                     End If
                 Loop
             Else
@@ -314,6 +317,7 @@ Partial Module modFunctions
                 If intRank = 1 Then
                     SRLog("Email failed as no primary mail server is configured.", 0)
                 End If
+                d.Close()
                 Exit For
             End If
             d.Close()
@@ -346,6 +350,8 @@ Partial Module modFunctions
             Catch ey As Exception
                 SRLog("Email failed to " & ToAddress & " via " & s.Host & " with subject: " & Subject & " (" & ey.Message & ")", 0)
                 Continue For
+            Finally
+                m.Dispose()
             End Try
             Exit For
         Next
