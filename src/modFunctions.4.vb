@@ -18,8 +18,8 @@ Partial Module modFunctions
         Else
             sqlConnection = New SqlConnection("Data Source=" & My.Settings.Connect_Server & "\" & My.Settings.Connect_Instance & ";AttachDbFilename=" & My.Application.Info.DirectoryPath & "\Data\srdb2.mdf;Integrated Security=True;User Instance=True;Initial Catalog=srdb2;")
         End If
+        Dim sqlReader As SqlDataReader = Nothing
         Try
-            Dim sqlReader As SqlDataReader
             sqlConnection.Open()
             Dim sqlCommand As New SqlCommand("SELECT * FROM Nodes WHERE GroupID=" & GroupID & " ORDER BY Node_Class,Node_DisplayName", sqlConnection)
             ' CloseConnection ties the connection to the reader, so closing the reader also closes
@@ -35,9 +35,8 @@ Partial Module modFunctions
                     DataSource.Add(New clsNodeSummary(CStr(sqlReader("Node_DisplayName")), CStr(sqlReader("Node_Host")), CInt(sqlReader("Node_Class")), CStr(sqlReader("System_Manufacturer")), CStr(sqlReader("System_Model")), CStr(sqlReader("System_SerialNumber")), CStr(sqlReader("System_ProcessorName")), FormatNumber(sqlReader("System_TotalPhysicalMemory"), 0) & " bytes", CStr(sqlReader("OS_Description")), CDate(sqlReader("Node_Added")), CDate(sqlReader("Node_Updated"))))
                 Loop
             Else
-                ' A group with no nodes returns here. The node grid keeps its previous rows and
-                ' the alerts grid is not reloaded.
-                Exit Sub
+                ' A group with no nodes binds the empty list below, so the node grid is cleared
+                ' and the alerts grid is still reloaded.
             End If
             frmMain.gcGroupExplorer.DataSource = DataSource
             sqlCommand.Dispose()
@@ -45,6 +44,8 @@ Partial Module modFunctions
             ' below opens a closed connection for the Fill and closes it again.
             sqlReader.Close()
         Catch excError As Exception
+            If sqlReader IsNot Nothing Then sqlReader.Close()
+            sqlConnection.Close()
             SRError(excError.Message)
         End Try
         ' Alerts are filtered by the GroupID argument, not by the ActiveGroup name; ActiveGroup
@@ -87,8 +88,8 @@ Partial Module modFunctions
             Dim strSummary As String
             Dim strDetail As String
             ' Every cell is HTML-encoded because it is spliced directly into table markup. A
-            ' Nothing cell makes ToString throw, and the empty Catch then leaves the previous page
-            ' in the browser.
+            ' Nothing cell makes ToString throw, and the Catch then leaves the page
+            ' in the browser blank after logging the error.
             strGroup = WebUtility.HtmlEncode(frmMain.viewRecentAlerts.GetRowCellValue(frmMain.viewRecentAlerts.FocusedRowHandle, "GroupName").ToString)
             strNode = WebUtility.HtmlEncode(frmMain.viewRecentAlerts.GetRowCellValue(frmMain.viewRecentAlerts.FocusedRowHandle, "NodeName").ToString)
             strOccurred = WebUtility.HtmlEncode(frmMain.viewRecentAlerts.GetRowCellValue(frmMain.viewRecentAlerts.FocusedRowHandle, "Occurred").ToString)
@@ -118,6 +119,8 @@ Partial Module modFunctions
             End With
             frmMain.wbRecentAlerts.Navigate(HTML.HTMLFilename)
         Catch excError As Exception
+            SRLog(excError.Message, 0)
+            frmMain.wbRecentAlerts.Navigate("about:blank")
         End Try
     End Sub
 
@@ -154,6 +157,8 @@ Partial Module modFunctions
             End With
             frmMain.wbAlerts.Navigate(HTML.HTMLFilename)
         Catch excError As Exception
+            SRLog(excError.Message, 0)
+            frmMain.wbAlerts.Navigate("about:blank")
         End Try
     End Sub
 

@@ -139,6 +139,10 @@ Public Class GroupNodeTests
         Assert.Equal(New Double() {75, 100}, Points(Main.chGroupHealth, Busy, Device))
         Assert.Equal(New Double() {60}, Points(Main.chGroupStress, Busy))
         Assert.Equal(1, Main.viewGroupAlerts.RowCount)
+        ' A group with no nodes, chosen next, shows neither the nodes nor the alerts of the one before.
+        ChooseGroup(NewGroup().Name)
+        Assert.Equal(0, Main.viewGroupExplorer.RowCount)
+        Assert.Equal(0, Main.viewGroupAlerts.RowCount)
     End Sub
 
     <Fact>
