@@ -32,8 +32,8 @@ Partial Module modFunctions
     Public Sub BuildEventsSummary(ByVal NodeIn As clsNode)
 
         Dim cmT As SqlCommand
-        Dim cnT As SqlConnection
-        Dim drT As SqlDataReader
+        Dim cnT As SqlConnection = Nothing
+        Dim drT As SqlDataReader = Nothing
 
         Dim lngAppTotal As Long
         Dim lngAppInfo As Long
@@ -385,7 +385,8 @@ Partial Module modFunctions
             End If
 
             'format Y axis
-            If My.Settings.Chart_3D = 0 Then
+            If frmMain.chNodeEventSummary.Diagram Is Nothing Then
+            ElseIf My.Settings.Chart_3D = 0 Then
                 ' The chart diagram follows the view type of the series, so this branch assumes
                 ' XYDiagram3D only because the series above were built as 3D under the same
                 ' Chart_3D test.
@@ -469,6 +470,8 @@ Partial Module modFunctions
         Catch ex As Exception
             ' Any failure, including a database that cannot be opened, is reported through
             ' SRError. The method then returns without writing or showing the HTML page.
+            If drT IsNot Nothing Then drT.Close()
+            If cnT IsNot Nothing Then cnT.Close()
             SRError(ex.Message)
             Exit Sub
 

@@ -280,6 +280,18 @@ Public Class GroupNodeTests
         Assert.Equal(New Double() {40, 30, 20, 10}, Values(Main.chCPU))
         Assert.Equal(New Double() {50, 50, 50, 50}, Values(Main.chMemory))
         Assert.Same(Main.tabNode, Main.tabCtrlMain.SelectedTabPage)
+        ' With no event log mirrored the summary chart has no series, and the node still opens without an error.
+        With Global.DaldaNia.My.Settings
+            Try
+                .EventLogApplication = False : .EventLogSystem = False : .EventLogSecurity = False
+                File.Delete(fldWork & "\eventsummary.htm") : Dialogs.Reset("Yes")
+                ChooseNode(Group, Node)
+                Assert.Empty(Dialogs.Seen)
+                Assert.Contains("Event Summary for " & Node.Node_DisplayName, File.ReadAllText(fldWork & "\eventsummary.htm"))
+            Finally
+                .EventLogApplication = True : .EventLogSystem = True : .EventLogSecurity = True
+            End Try
+        End With
     End Sub
 
     <Fact>
