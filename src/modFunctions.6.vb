@@ -36,6 +36,7 @@ Partial Module modFunctions
             frmMain.wbEvents.Navigate("about:blank")
             EventViewClicked()
         Catch ex As Exception
+            SRError(ex.Message)
 
         End Try
     End Sub
