@@ -205,7 +205,7 @@ Partial Module modFunctions
                             Segment += 1
                             .AppendNode(New Object() {"WINS Primary", ifRecord.WINSPrimary}, szInterface, 19, 19, -1)
                             Segment += 1
-                            .AppendNode(New Object() {"WINS Secondary", ifRecord.WINSPrimary}, szInterface, 19, 19, -1)
+                            .AppendNode(New Object() {"WINS Secondary", ifRecord.WINSSecondary}, szInterface, 19, 19, -1)
                             Segment += 1
                         Next
                     End If
@@ -426,7 +426,8 @@ Partial Module modFunctions
                 .EndUnboundLoad()
             End With
         Catch ex As Exception
-
+            frmMain.tlNodeExplorer.EndUnboundLoad()
+            SRLog(ex.Message, 0)
         End Try
 
         ' The tree is built whether or not ActiveNode is set. The alert grid is refilled only when
