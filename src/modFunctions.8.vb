@@ -21,6 +21,8 @@ Partial Module modFunctions
 
     Public Sub BuildReportSchedule()
 
+        Dim unboundLoading As Boolean = False
+
         Try
 
             ' Clear Display
@@ -30,6 +32,7 @@ Partial Module modFunctions
             ' 31 are 9 to 39. Adding or reordering any node before the records shifts every parent
             ' ID.
             frmMain.tlSchedule.BeginUnboundLoad()
+            unboundLoading = True
 
             frmMain.tlSchedule.AppendNode(New Object() {"Named Days", "", ""}, -1, 2, 2, -1)
             frmMain.tlSchedule.AppendNode(New Object() {"Month Days", "", ""}, -1, 2, 2, -1)
@@ -82,8 +85,8 @@ Partial Module modFunctions
 
                 ' Get Schedule records
                 Dim cmdDB As New SqlClient.SqlCommand("SELECT * FROM ReportsSchedule", connDB)
-                ' With CloseConnection, closing the reader also closes connDB, so no separate
-                ' connection close is needed.
+                ' With CloseConnection, closing the reader also closes connDB on the normal
+                ' path.
                 Dim dtrDB As SqlClient.SqlDataReader = cmdDB.ExecuteReader(CommandBehavior.CloseConnection)
 
                 ' Run Loop
@@ -173,6 +176,7 @@ Partial Module modFunctions
                 dtrDB.Close()
 
                 ' Expand Tree
+                unboundLoading = False
                 frmMain.tlSchedule.EndUnboundLoad()
                 ' Only the two root groups are expanded. Weekday and month-day nodes stay
                 ' collapsed.
@@ -184,9 +188,15 @@ Partial Module modFunctions
             Catch ex As Exception
                 SRError(ex.Message)
 
+            Finally
+                connDB.Close()
+
             End Try
 
         Catch ex As Exception
+
+        Finally
+            If unboundLoading Then frmMain.tlSchedule.EndUnboundLoad()
 
         End Try
 
@@ -202,7 +212,8 @@ Partial Module modFunctions
     Public Function CurrentTime() As String
 
         ' Milliseconds are appended without padding: 7 ms gives ".7" and 123 ms gives ".123".
-        Return Format(DateTime.Now, "yyyy-MM-dd HH:mm:ss") & "." & DateTime.Now.Millisecond.ToString
+        Dim stamp As DateTime = DateTime.Now
+        Return Format(stamp, "yyyy-MM-dd HH:mm:ss") & "." & stamp.Millisecond.ToString
 
     End Function
 
@@ -307,6 +318,7 @@ Partial Module modFunctions
 
             ' Error
         Catch ex As Exception
+            frmMain.Cursor = Cursors.Default
             SRError(ex.Message)
 
         End Try
@@ -406,6 +418,7 @@ Partial Module modFunctions
 
             ' Error
         Catch ex As Exception
+            frmMain.Cursor = Cursors.Default
             SRError(ex.Message)
 
         End Try
