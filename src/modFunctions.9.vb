@@ -8,6 +8,7 @@ Partial Module modFunctions
     ''' series because it was cleared first.
     ''' </summary>
     Public Sub SnapshotMemory()
+        Dim dbReader As SqlDataReader = Nothing
         Try
 
             'clear chart series
@@ -43,7 +44,7 @@ Partial Module modFunctions
             dbCommand.Parameters.AddWithValue("@ToTime", CurrentTime())
             ' CloseConnection ties the connection to the reader, so closing the reader also closes
             ' the connection.
-            Dim dbReader As SqlDataReader = dbCommand.ExecuteReader(CommandBehavior.CloseConnection)
+            dbReader = dbCommand.ExecuteReader(CommandBehavior.CloseConnection)
 
             'if we have data
             If dbReader.HasRows = True Then
@@ -125,6 +126,8 @@ Partial Module modFunctions
 
         Catch ex As Exception
 
+        Finally
+            If dbReader IsNot Nothing Then dbReader.Close()
         End Try
 
     End Sub
@@ -134,6 +137,7 @@ Partial Module modFunctions
     ''' the active node. A processor count of zero adds no series.
     ''' </summary>
     Public Sub SnapshotProcessorInst()
+        Dim dbReader As SqlDataReader = Nothing
         Try
 
             'clear chart series
@@ -166,7 +170,7 @@ Partial Module modFunctions
                 dbCommand.Parameters.AddWithValue("@GrabSize", My.Settings.AtAGlance_Grab_Size)
                 dbCommand.Parameters.AddWithValue("@FromTime", CurrentTime())
                 dbCommand.Parameters.AddWithValue("@ToTime", CurrentTime())
-                Dim dbReader As SqlDataReader = dbCommand.ExecuteReader(CommandBehavior.CloseConnection)
+                dbReader = dbCommand.ExecuteReader(CommandBehavior.CloseConnection)
 
                 'if we have data
                 If dbReader.HasRows = True Then
@@ -244,6 +248,8 @@ Partial Module modFunctions
 
         Catch ex As Exception
 
+        Finally
+            If dbReader IsNot Nothing Then dbReader.Close()
         End Try
 
     End Sub
