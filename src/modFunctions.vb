@@ -41,6 +41,8 @@ Partial Module modFunctions
 
         Catch ex As Exception
             SRLog(ex.Message, 0)
+        Finally
+            SQLConn.Close()
         End Try
 
     End Sub
@@ -71,6 +73,8 @@ Partial Module modFunctions
 
         Catch ex As Exception
             SRLog(ex.Message, 0)
+        Finally
+            SQLConn.Close()
         End Try
 
     End Sub
@@ -168,14 +172,14 @@ Partial Module modFunctions
         Dim BootDate As DateTime
 
         ' Reads the first 14 characters of a WMI yyyymmddHHMMSS string. Fractional seconds and the
-        ' UTC offset are dropped. The month/day/year text is converted by the current culture's
+        ' UTC offset are dropped. The month/day/year text is converted by the invariant culture's
         ' rules.
-        BootDate = Mid(dtmBootup, 5, 2) & "/" & _
+        BootDate = DateTime.Parse(Mid(dtmBootup, 5, 2) & "/" & _
                 Mid(dtmBootup, 7, 2) & "/" & _
                 Left(dtmBootup, 4) & " " & _
                 Mid(dtmBootup, 9, 2) & ":" & _
                 Mid(dtmBootup, 11, 2) & ":" & _
-                Mid(dtmBootup, 13, 2)
+                Mid(dtmBootup, 13, 2), Globalization.CultureInfo.InvariantCulture)
 
         Return BootDate
 
@@ -243,6 +247,8 @@ Partial Module modFunctions
 
         Catch ex As Exception
             SRError(ex.Message)
+        Finally
+            SQLConn.Close()
         End Try
 
         ' The page is closed and shown even if the query failed, with whatever was written before
@@ -291,6 +297,7 @@ Partial Module modFunctions
 
         Catch ex As Exception
             SRLog(ex.Message, 0)
+            Return
         End Try
 
         'If alert doesnt exist, we need to insert it
@@ -308,6 +315,7 @@ Partial Module modFunctions
                 SQLConn.Close()
             Catch ex As Exception
                 SRLog(ex.Message, 0)
+                Return
             End Try
 
             'If an alert profile exists, do notifications
