@@ -17,11 +17,10 @@ Module modReports
                 Starting = Format(Date.Today.AddDays(-1), "yyyy-MM-dd 00:00:00")
                 Ending = Format(Date.Today.AddDays(-1), "yyyy-MM-dd 23:59:59")
             Case 2  'This Week To Date
-                ' The weeks run Monday to Sunday. The match depends on the current culture giving
-                ' lower-cased English three-letter day names. If no case matches, Starting stays
-                ' empty. Each step back from Monday adds one more day, so Wednesday starts two
-                ' days back.
-                Select Case Format(Date.Today, "ddd").ToLower
+                ' The weeks run Monday to Sunday. The day names are the invariant culture's
+                ' English three-letter names, lower-cased. Each step back from Monday adds one more
+                ' day, so Wednesday starts two days back.
+                Select Case Date.Today.ToString("ddd", Globalization.CultureInfo.InvariantCulture).ToLower
                     Case "mon"
                         Starting = Format(Date.Today, "yyyy-MM-dd 00:00:00")
                     Case "tue"
@@ -46,7 +45,7 @@ Module modReports
                 ' 23:59:59. For example, on a Wednesday this week's Monday is 2 days back, so
                 ' Starting is 9 days back and Ending is 3 days back. On a Monday the whole range
                 ' lies before today: 7 days back to 1 day back.
-                Select Case Format(Date.Today, "ddd").ToLower
+                Select Case Date.Today.ToString("ddd", Globalization.CultureInfo.InvariantCulture).ToLower
                     Case "mon"
                         Starting = Format(Date.Today.AddDays(-7), "yyyy-MM-dd 00:00:00")
                         Ending = Format(Date.Today.AddDays(-1), "yyyy-MM-dd 23:59:59")
@@ -608,6 +607,7 @@ Module modReports
                    "Integrated Security=True;User Instance=True;Initial Catalog=srdb2;"
             End If
             Dim conn As New SqlConnection(ConnString)
+            Dim drSQL As SqlDataReader = Nothing
             Try
 
                 conn.Open()
@@ -616,9 +616,9 @@ Module modReports
                 ' alone.
                 cmd = New SqlCommand("SELECT * FROM Nodes WHERE GroupID=@GroupID AND Node_Class=0 ORDER BY Node_Class,Node_DisplayName", conn)
                 cmd.Parameters.AddWithValue("@GroupID", tmpGroup.GroupID)
-                ' With CloseConnection, closing the reader also closes conn, so conn is never
-                ' closed on its own.
-                Dim drSQL As SqlDataReader = cmd.ExecuteReader(CommandBehavior.CloseConnection)
+                ' With CloseConnection, closing the reader also closes conn. conn is also closed
+                ' on its own at the end, in case the reader was never opened.
+                drSQL = cmd.ExecuteReader(CommandBehavior.CloseConnection)
 
                 ' HasRows is checked before any output, so an empty group writes no header, body
                 ' or footer from this routine.
@@ -1000,10 +1000,12 @@ Module modReports
 
                 End If
 
-                cmd.Dispose()
-                drSQL.Close()
             Catch ex As Exception
-
+                SRLog(ex.Message, 6)
+            Finally
+                If drSQL IsNot Nothing Then drSQL.Close()
+                If cmd IsNot Nothing Then cmd.Dispose()
+                conn.Close()
             End Try
         Catch ex As Exception
             SRLog(ex.Message, 6)
@@ -1057,6 +1059,7 @@ Module modReports
                    "Integrated Security=True;User Instance=True;Initial Catalog=srdb2;"
             End If
             Dim conn As New SqlConnection(ConnString)
+            Dim drSQL As SqlDataReader = Nothing
             Try
 
                 conn.Open()
@@ -1065,7 +1068,7 @@ Module modReports
                 cmd = New SqlCommand("SELECT * FROM Nodes WHERE GroupID=@GroupID AND Node_Class=1 ORDER BY Node_Class,Node_DisplayName", conn)
                 cmd.Parameters.AddWithValue("@GroupID", tmpGroup.GroupID)
                 ' Closing this reader also closes conn.
-                Dim drSQL As SqlDataReader = cmd.ExecuteReader(CommandBehavior.CloseConnection)
+                drSQL = cmd.ExecuteReader(CommandBehavior.CloseConnection)
 
                 If drSQL.HasRows = True Then
 
@@ -1422,10 +1425,12 @@ Module modReports
 
                 End If
 
-                cmd.Dispose()
-                drSQL.Close()
             Catch ex As Exception
-
+                SRLog(ex.Message, 6)
+            Finally
+                If drSQL IsNot Nothing Then drSQL.Close()
+                If cmd IsNot Nothing Then cmd.Dispose()
+                conn.Close()
             End Try
         Catch ex As Exception
             SRLog(ex.Message, 6)
