@@ -181,7 +181,7 @@ Public Class frmEventTriggers
     Private Sub cmdRemove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdRemove.Click
         Dim iAnswer As Integer = 0
         ' The text is shown as typed, and the delete uses it even when it was never saved.
-        iAnswer = MsgBox("Remove '" & lstTriggerText.Text & "'?", vbYesNo + vbQuestion + vbCritical, "Confirm")
+        iAnswer = MsgBox("Remove '" & lstTriggerText.Text & "'?", vbYesNo + vbQuestion, "Confirm")
         If iAnswer = vbYes Then
             Dim myConnect As SqlConnection
             Dim myCommand As SqlCommand

@@ -19,7 +19,7 @@ Partial Public Class frmMain
         Else
             Dim msgOp As Integer
             msgOp = 0
-            msgOp = MsgBox("Stop monitoring '" + ActiveGroup + "'?", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, "Confirm")
+            msgOp = MsgBox("Stop monitoring '" + ActiveGroup + "'?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Confirm")
             ' 7 is the value MsgBox returns for No, so answering No leaves the group's nodes and
             ' alerts untouched.
             If msgOp = 7 Then

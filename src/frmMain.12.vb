@@ -14,7 +14,7 @@ Partial Public Class frmMain
     Private Sub cmdPurgeClearedAlerts_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles cmdPurgeClearedAlerts.ItemClick
         Dim nConfirm As Integer
 
-        nConfirm = MsgBox("Purge all cleared alerts?", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, "Confirm")
+        nConfirm = MsgBox("Purge all cleared alerts?", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical, "Confirm")
 
         ' 6 is the Yes result of MsgBox. Any other answer, including closing the box, leaves the
         ' alerts untouched.

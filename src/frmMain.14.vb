@@ -186,7 +186,7 @@ Partial Public Class frmMain
         ' Nothing happens unless a report name is entered or selected.
         If Not lstReportName.Text = "" Then
             Dim intResponse As Integer = 0
-            intResponse = MsgBox("Remove '" & lstReportName.Text & "'?", vbYesNo + vbCritical + vbQuestion, "Confirm")
+            intResponse = MsgBox("Remove '" & lstReportName.Text & "'?", vbYesNo + vbQuestion, "Confirm")
             ' 6 is the Yes result of MsgBox.
             If intResponse = 6 Then
                 Dim sqlCnnMain As SqlClient.SqlConnection

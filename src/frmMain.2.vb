@@ -218,7 +218,7 @@ Partial Public Class frmMain
             SRError("There is no active group.")
         Else
             'show msgbox and assign value
-            Answer = MsgBox("Remove '" & ActiveGroup & "' and all contained data?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Confirm")
+            Answer = MsgBox("Remove '" & ActiveGroup & "' and all contained data?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Confirm")
             'determine msgbox result
             If Answer = 6 Then
                 ' Both branches attach Data\srdb2.mdf from the program folder as a user instance.
@@ -302,7 +302,7 @@ Partial Public Class frmMain
         End If
 
         'show msgbox and assign value
-        Answer = MsgBox("Remove '" & ActiveNode & "' and all associated data?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Confirm")
+        Answer = MsgBox("Remove '" & ActiveNode & "' and all associated data?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Confirm")
         'determine msgbox result
         If Answer = 6 Then
             Dim SQLC As SqlConnection

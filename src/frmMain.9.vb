@@ -308,7 +308,7 @@ Partial Public Class frmMain
         End If
 
         Dim ConfirmMsg As Integer = 0
-        ConfirmMsg = MsgBox("Start monitoring '" & ActiveNode & "'?", vbQuestion + vbYesNo + vbCritical, "Confirm")
+        ConfirmMsg = MsgBox("Start monitoring '" & ActiveNode & "'?", vbQuestion + vbYesNo, "Confirm")
         If ConfirmMsg = vbNo Then
             Exit Sub
         End If
@@ -350,7 +350,7 @@ Partial Public Class frmMain
         End If
 
         Dim ConfirmMsg As Integer = 0
-        ConfirmMsg = MsgBox("Stop monitoring '" & ActiveNode & "'?", vbQuestion + vbYesNo + vbCritical, "Confirm")
+        ConfirmMsg = MsgBox("Stop monitoring '" & ActiveNode & "'?", vbQuestion + vbYesNo, "Confirm")
         If ConfirmMsg = vbNo Then
             Exit Sub
         End If
@@ -405,7 +405,7 @@ Partial Public Class frmMain
         End If
 
         Dim ConfirmMsg As Integer = 0
-        ConfirmMsg = MsgBox("Start monitoring '" & ActiveGroup & "'?", vbQuestion + vbYesNo + vbCritical, "Confirm")
+        ConfirmMsg = MsgBox("Start monitoring '" & ActiveGroup & "'?", vbQuestion + vbYesNo, "Confirm")
         If ConfirmMsg = vbNo Then
             Exit Sub
         End If

@@ -206,7 +206,7 @@ Public Class frmThresholdSets
 
             Dim varMsgBox As Integer
             varMsgBox = 0
-            varMsgBox = MsgBox("Remove '" & Me.lstThresholdSet.Text & "'?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, "Confirm")
+            varMsgBox = MsgBox("Remove '" & Me.lstThresholdSet.Text & "'?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Confirm")
 
             ' 6 is the Yes answer of a Yes/No message box. Any other answer leaves the set and its
             ' alerts untouched.
