@@ -118,7 +118,7 @@ Partial Module modFunctions
                             ' Dividing twice by 1024 gives the MB shown on the axis. For example,
                             ' a FreeSpace of 10,485,760 is plotted as 10.
                             Dim y As Double = (dataReader2.Item("FreeSpace") / 1024) / 1024
-                            s1.Points.Add(New SeriesPoint(FormatDateTime(reading, DateFormat.LongTime), y))
+                            s1.Points.Add(New SeriesPoint(reading, y))
                         Loop
 
                         ' The diagram type follows the view of the series that is added. The casts
@@ -245,7 +245,7 @@ Partial Module modFunctions
                     ' LoadPer is plotted unscaled, and the axis only adds a "%" suffix.
                     Dim load As Double = dataReader.Item("LoadPer")
 
-                    s.Points.Add(New SeriesPoint(FormatDateTime(reading, DateFormat.LongTime), load))
+                    s.Points.Add(New SeriesPoint(reading, load))
                 Loop
 
                 ' The series must be added before the diagram casts below, because the diagram is

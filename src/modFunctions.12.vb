@@ -71,9 +71,8 @@ Partial Module modFunctions
                 While reader3.Read
                     timetemp = reader3.Item("Reading")
                     rttemp = reader3.Item("RoundTripTime")
-                    ' Points are added in Reading order, and each argument is the long-time text
-                    ' of the reading.
-                    TheSeries.Points.Add(New SeriesPoint(FormatDateTime(timetemp, DateFormat.LongTime), New Double() {rttemp}))
+                    ' Points are added in Reading order, and each argument is the reading's time.
+                    TheSeries.Points.Add(New SeriesPoint(timetemp, New Double() {rttemp}))
                 End While
 
                 frmMain.chRoundTrip.Series.Add(TheSeries)
@@ -91,7 +90,7 @@ Partial Module modFunctions
                     DiagramX.RotationAngleZ = 0
                     DiagramX.ZoomPercent = 130
                     DiagramX.AxisX.DateTimeOptions.Format = DateTimeFormat.LongTime
-                    DiagramX.AxisX.DateTimeMeasureUnit = CType(5, DateTimeMeasurementUnit)
+                    DiagramX.AxisX.DateTimeMeasureUnit = DateTimeMeasurementUnit.Minute
                     DiagramX.AxisX.GridSpacingAuto = False
                     ' The axis labels are fixed at 30 of the unit set above instead of being
                     ' spaced automatically.
@@ -100,7 +99,7 @@ Partial Module modFunctions
                     DirectCast(frmMain.chRoundTrip.Diagram, XYDiagram).AxisY.Label.EndText = "ms"
                     DirectCast(frmMain.chRoundTrip.Diagram, XYDiagram).AxisX.Label.Angle = -90
                     DirectCast(frmMain.chRoundTrip.Diagram, XYDiagram).AxisX.DateTimeOptions.Format = DateTimeFormat.LongTime
-                    DirectCast(frmMain.chRoundTrip.Diagram, XYDiagram).AxisX.DateTimeMeasureUnit = CType(5, DateTimeMeasurementUnit)
+                    DirectCast(frmMain.chRoundTrip.Diagram, XYDiagram).AxisX.DateTimeMeasureUnit = DateTimeMeasurementUnit.Minute
                     DirectCast(frmMain.chRoundTrip.Diagram, XYDiagram).AxisX.GridSpacingAuto = False
                     DirectCast(frmMain.chRoundTrip.Diagram, XYDiagram).AxisX.GridSpacing = 30
                 End If
