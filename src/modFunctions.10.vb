@@ -25,8 +25,8 @@ Partial Module modFunctions
     Public Sub SnapshotDiskTrend()
         Dim c1 As SqlConnection = Nothing
         Dim c2 As SqlConnection = Nothing
-        ' Every failure inside this block is swallowed, so the chart keeps whatever series were
-        ' added before the error and no message is shown.
+        ' A failure inside this block is reported, and the chart keeps whatever series were
+        ' added before the error.
         Try
             ' The chart is rebuilt from scratch on each call, so old series never mix with new
             ' readings.
@@ -173,7 +173,7 @@ Partial Module modFunctions
 
 
         Catch ex As Exception
-            'Do Nothing Here
+            SRError(ex.Message)
         Finally
             If c2 IsNot Nothing Then c2.Close()
             If c1 IsNot Nothing Then c1.Close()
@@ -187,14 +187,14 @@ Partial Module modFunctions
     ''' </summary>
     ''' <remarks></remarks>
     Public Sub SnapshotProcessor()
-        ' Any exception ends the refresh silently and leaves chCPU cleared or partly built.
+        ' Any exception ends the refresh with a message and leaves chCPU cleared or partly built.
+        Dim c As SqlConnection = Nothing
         Try
             frmMain.chCPU.Series.Clear()
 
             Dim node As New clsNode
             node.GetRecordByName(ActiveNode)
 
-            Dim c As SqlConnection
             If My.Settings.Connect_Auth = True Then
                 c = New SqlConnection(
                                          "Data Source=" & My.Settings.Connect_Server & "\" & My.Settings.Connect_Instance & ";" &
@@ -279,7 +279,9 @@ Partial Module modFunctions
             command.Dispose()
             dataReader.Close()
         Catch ex As Exception
-            Exit Sub
+            SRError(ex.Message)
+        Finally
+            If c IsNot Nothing Then c.Close()
         End Try
     End Sub
 

@@ -14,12 +14,12 @@ Partial Module modFunctions
     ''' exception is swallowed without a message.
     ''' </summary>
     Public Sub SnapshotRoundTripTime()
+        Dim myConnection As SqlConnection = Nothing
         Try
             frmMain.chRoundTrip.Series.Clear()
             Dim NodeRecord As New clsNode
             NodeRecord.GetRecordByName(ActiveNode)
 
-            Dim myConnection As SqlConnection
             ' Connect_Auth True uses the stored SQL login, otherwise Windows integrated security.
             ' Both attach Data\srdb2.mdf from the application folder as a user instance.
             If My.Settings.Connect_Auth = True Then
@@ -49,7 +49,7 @@ Partial Module modFunctions
             If reader3.HasRows = True Then 'this will trap crashes if no avail snapshot has been taken
                 ' Chart_3D 0 takes the 3D layout below and every other value takes the 2D layout.
                 ' The view passed here must match the diagram type cast further down, or the cast
-                ' throws and the Catch ends the method silently.
+                ' throws and the Catch ends the method with a message.
                 Dim TheSeries As New Series("Response", IIf(My.Settings.Chart_3D = 0, 33, 6))
                 With TheSeries
                     .ValueScaleType = DevExpress.XtraCharts.ScaleType.Numerical
@@ -109,6 +109,9 @@ Partial Module modFunctions
             command3.Dispose()
             reader3.Close()
         Catch Ex1 As Exception
+            SRError(Ex1.Message)
+        Finally
+            If myConnection IsNot Nothing Then myConnection.Close()
         End Try
     End Sub
 
@@ -159,6 +162,9 @@ Partial Module modFunctions
             command3.Dispose()
             reader3.Close()
         Catch Ex1 As Exception
+            SRError(Ex1.Message)
+        Finally
+            If myConnection IsNot Nothing Then myConnection.Close()
         End Try
     End Sub
 

@@ -125,7 +125,7 @@ Partial Module modFunctions
             dbReader.Close()
 
         Catch ex As Exception
-
+            SRError(ex.Message)
         Finally
             If dbReader IsNot Nothing Then dbReader.Close()
         End Try
@@ -247,7 +247,7 @@ Partial Module modFunctions
                 Next
 
         Catch ex As Exception
-
+            SRError(ex.Message)
         Finally
             If dbReader IsNot Nothing Then dbReader.Close()
         End Try
