@@ -1,4 +1,4 @@
-' Alerts and notification (J27-J30, J32, J33, J48, J39) and issue 7's read-backs, each through frmMain's own
+' Alerts and notification and their read-backs, each through frmMain's own
 ' handlers, timers and dialogs as a user or the program reaches them.
 
 Public Class AlertTests

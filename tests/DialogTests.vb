@@ -1,4 +1,4 @@
-' The four dialogs frmMain opens (issue 8), each driven through its own buttons.
+' The four dialogs frmMain opens, each driven through its own buttons.
 
 Public Class DialogTests
 

@@ -1,4 +1,4 @@
-' Groups, nodes, their pages, charts and grids (jobs J4-J9, J12-J17, J19-J21; issues 4 and 5), each driven through
+' Groups, nodes, their pages, charts and grids, each driven through
 ' frmMain's ribbon buttons, nav bar and menus and the dialogs they open, on groups and nodes added by the program's
 ' own classes (clsGroup, clsNode PutRecord) with the host localhost.
 
@@ -321,7 +321,7 @@ Public Class GroupNodeTests
         Assert.Equal(fldWork & "\Availability.png", Mail("AttachmentList"))
         Assert.StartsWith("Look<BR><HR><BR>Availability chart for " & Node.Node_DisplayName, CStr(Mail("Body")))
         Assert.True(File.Exists(fldWork & "\Availability.png"))
-        ' The event summary chart is the node's too, and its mail names the node (issue 15).
+        ' The event summary chart is the node's too, and its mail names the node.
         Address = Unique("events") & "@localhost"
         OnDialog(Of frmRecipients)(Sub() Main.cmdEvSummEmImage.PerformClick(), 
             Sub(Dialog)

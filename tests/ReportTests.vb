@@ -101,7 +101,6 @@ Public Class ReportTests
         Return Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Unique("daldania-reports-"))).FullName
     End Function
 
-    ' J34
     <Fact>
     Public Sub ReportDefinitionIsSavedLoadedUpdatedClearedAndRemoved()
         Dim Group As String = MonitoredGroup()
@@ -150,7 +149,7 @@ Public Class ReportTests
         End With
     End Sub
 
-    ' J34: a definition loaded after another comes back with its own subject, comment and branding (issues 15, 16).
+    ' A definition loaded after another comes back with its own subject, comment and branding.
     <Fact>
     Public Sub LoadedDefinitionShowsItsOwnSubjectCommentAndBranding()
         Dim Group As String = MonitoredGroup()
@@ -194,7 +193,6 @@ Public Class ReportTests
         Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM Reports WHERE Name = @p0", Name)))
     End Sub
 
-    ' J35
     <Fact>
     Public Sub RunNowWritesThePageWithTheChartsItNamesAndMailsIt()
         Dim Group As String = MonitoredGroup()
@@ -226,7 +224,6 @@ Public Class ReportTests
         Directory.Delete(Folder, True)
     End Sub
 
-    ' J36
     <Fact>
     Public Sub ScheduleIsSavedShownInTheTreeAndDeleted()
         Dim Group As String = MonitoredGroup()
@@ -264,7 +261,6 @@ Public Class ReportTests
         Assert.DoesNotContain(Main.tlSchedule.Nodes(0).Nodes(2).Nodes.Cast(Of TreeListNode), Function(n) Equals(n.GetValue("Report"), Name))
     End Sub
 
-    ' J49
     <Fact>
     Public Sub ReportingWorkerRunsOnlyTheReportDueThisMinute()
         Dialogs.WaitFor(Function() Now.Second < 45, 30)
@@ -292,7 +288,7 @@ Public Class ReportTests
         Directory.Delete(Folder, True)
     End Sub
 
-    ' J37. Mono's WebBrowser has no engine here (it loads no page, and its save and print throw
+    ' Mono's WebBrowser has no engine here (it loads no page, and its save and print throw
     ' NotImplementedException), so this tests what the handlers do: queue the page by mail, and never fail.
     <Fact>
     Public Sub BrowserToolbarAndMenuQueueThePageByMailAndNeverFail()
@@ -324,7 +320,6 @@ Public Class ReportTests
         Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM PostBox WHERE ToAddress = @p0", Address)))
     End Sub
 
-    ' J40 (issue 7)
     <Fact>
     Public Sub DatabaseConsoleRunsASelectAndAnUpdateTypedByAUser()
         Dim Contact As String = NewContact("console@localhost")
@@ -358,7 +353,6 @@ Public Class ReportTests
         End Try
     End Sub
 
-    ' J41
     <Fact>
     Public Sub SystemOptionsSavesAndShowsItAgain()
         Dim Kept() As Object = {S.Startup_Minimize, S.AdminEmail_Enabled, S.AdminEmail_Address, S.AtAGlance_Grab_Size, S.HTMLImageFormat}
@@ -520,7 +514,6 @@ Public Class ReportTests
         End Try
     End Sub
 
-    ' J42
     <Fact>
     Public Sub ProductLicenseRefusesAWrongCode()
         Dim Kept As String = ProductCode
@@ -545,7 +538,6 @@ Public Class ReportTests
         End Try
     End Sub
 
-    ' J43
     <Fact>
     Public Sub AboutShowsTheVersion()
         Dim f As New frmAbout

@@ -1,4 +1,4 @@
-' The start, the shell and the workers (J1-J3, J18, J25, J26, J38, J44, J51 and the ribbon), each run in a main
+' The start, the shell, the workers and the ribbon, each run in a main
 ' window started as the program starts it; the window is disposed after each test, which stops its workers' timers.
 
 Public Class StartTests
@@ -97,14 +97,14 @@ Public Class StartTests
         End Try
     End Sub
 
-    ' Issue 13: what the user never changed is saved on exit as it is, and what a dialog changed as changed.
+    ' What the user never changed is saved on exit as it is, and what a dialog changed as changed.
     <Fact>
     Public Sub SettingsSavedOnCloseComeBackAtTheNextStart()
         Dim Kept() As Object = {S.ChartMarkerDefault, S.ChartMarkerFrequency}
         Dim SaveOnExit As MethodInfo = GetType(Global.DaldaNia.My.MySettings).GetMethod("AutoSaveSettings", BindingFlags.Static Or BindingFlags.NonPublic)
         Dim Main As frmMain = Start()
         Try
-            ' Issue 19: a one-digit value typed into the spin edit (its text box's text changes as a keystroke changes it).
+            ' A one-digit value typed into the spin edit (its text box's text changes as a keystroke changes it).
             GroupNodeTests.OnDialog(Of frmChartingOptions)(Sub() Main.cmdChartingOptions.PerformClick(),
                 Sub(Charting)
                     Charting.chkUseDefaults.Checked = False

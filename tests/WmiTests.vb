@@ -1,4 +1,4 @@
-' Tests of the jobs that read and act on a host over WMI (issue 9), each through the program's own code, with this
+' Tests of the jobs that read and act on a host over WMI, each through the program's own code, with this
 ' machine as the host "localhost" answered by the WMI stand-in (stubs/Wbem).
 
 Public Class WmiTests
@@ -90,7 +90,7 @@ Public Class WmiTests
         Assert.Equal(1, Count("SELECT COUNT(*) FROM Alerts WHERE NodeID = @p0 AND RecordNumber = @p1 AND AlertClass = 7 AND Cleared = 0", ID, Record))
     End Sub
 
-    ' J22 from Nodes > Services; a service with no description is listed too (issue 14).
+    ' From Nodes > Services; a service with no description is listed too.
     <Fact>
     Public Sub ServiceStartedAndStoppedFromTheServicesWindowChangesState()
         File.AppendAllText(Path.Combine(Host.Folder, "Win32_Service.txt"), vbLf & "Quiet | Quiet Service |  | C:\quiet.exe | Manual | Stopped | OK" & vbLf)
@@ -124,7 +124,7 @@ Public Class WmiTests
         Form.Close()
     End Sub
 
-    ' J23 from Nodes > Processes, on this machine's processes, some of which have no executable path (issue 14).
+    ' From Nodes > Processes, on this machine's processes, some of which have no executable path.
     <Fact>
     Public Sub ProcessEndedFromTheProcessesWindow()
         Dim Sleeper As Process = Process.Start(New ProcessStartInfo("sleep", "300") With {.UseShellExecute = False})
