@@ -50,7 +50,7 @@ Partial Module modFunctions
                 ' Chart_3D 0 takes the 3D layout below and every other value takes the 2D layout.
                 ' The view passed here must match the diagram type cast further down, or the cast
                 ' throws and the Catch ends the method with a message.
-                Dim TheSeries As New Series("Response", IIf(My.Settings.Chart_3D = 0, 33, 6))
+                Dim TheSeries As New Series("Response", IIf(My.Settings.Chart_3D = 0, ViewType.Line3D, ViewType.Line))
                 With TheSeries
                     .ValueScaleType = DevExpress.XtraCharts.ScaleType.Numerical
                     .PointOptions.ValueNumericOptions.Precision = 0

@@ -1,7 +1,6 @@
 ' Stand-in for DevExpress.XtraCharts (DevExpress WinForms charts): series, points, views, diagrams, axes and options the program sets.
 Namespace DevExpress.XtraCharts
 
-    ' Line = 6 and Line3D = 33 because modFunctions.12.vb:53 passes those numbers for the two line views.
     Public Enum ViewType
         Bar = 0
         FullStackedBar = 2
@@ -35,7 +34,6 @@ Namespace DevExpress.XtraCharts
         LongTime
     End Enum
 
-    ' modFunctions.12.vb:94 sets the unit as CType(5, DateTimeMeasurementUnit): 5 is Week.
     Public Enum DateTimeMeasurementUnit
         Second = 1
         Minute = 2
