@@ -245,7 +245,7 @@ Public Class frmAlertProfiles
         If Me.lstName.Text <> "" Then
 
             ' 6 is the Yes answer of a Yes/No message box.
-            If MsgBox("Remove '" & Me.lstName.Text & "'?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Confirm") = 6 Then
+            If MsgBox("Remove '" & Me.lstName.Text & "'?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Confirm") = vbYes Then
 
                 Dim objProfile As New clsAlertProfile
                 objProfile.GetRecordByName(Me.lstName.Text)

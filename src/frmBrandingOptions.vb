@@ -163,7 +163,7 @@ Public Class frmBrandingOptions
         If Me.lstName.Text <> "" Then
 
             ' 6 is the Yes answer of a Yes/No message box.
-            If MsgBox("Remove '" & Me.lstName.Text & "'?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Confirm") = 6 Then
+            If MsgBox("Remove '" & Me.lstName.Text & "'?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Confirm") = vbYes Then
 
                 Dim dbConnect As SqlClient.SqlConnection
                 If My.Settings.Connect_Auth = True Then

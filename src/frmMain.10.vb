@@ -20,9 +20,8 @@ Partial Public Class frmMain
             Dim msgOp As Integer
             msgOp = 0
             msgOp = MsgBox("Stop monitoring '" + ActiveGroup + "'?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Confirm")
-            ' 7 is the value MsgBox returns for No, so answering No leaves the group's nodes and
-            ' alerts untouched.
-            If msgOp = 7 Then
+            ' Answering No leaves the group's nodes and alerts untouched.
+            If msgOp = vbNo Then
                 Exit Sub
             End If
 

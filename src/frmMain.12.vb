@@ -16,9 +16,8 @@ Partial Public Class frmMain
 
         nConfirm = MsgBox("Purge all cleared alerts?", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical, "Confirm")
 
-        ' 6 is the Yes result of MsgBox. Any other answer, including closing the box, leaves the
-        ' alerts untouched.
-        If nConfirm = 6 Then
+        ' Any answer other than Yes, including closing the box, leaves the alerts untouched.
+        If nConfirm = vbYes Then
             Dim cmd As SqlCommand
             Dim cn As SqlConnection
             If My.Settings.Connect_Auth Then

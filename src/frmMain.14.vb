@@ -187,8 +187,7 @@ Partial Public Class frmMain
         If Not lstReportName.Text = "" Then
             Dim intResponse As Integer = 0
             intResponse = MsgBox("Remove '" & lstReportName.Text & "'?", vbYesNo + vbQuestion, "Confirm")
-            ' 6 is the Yes result of MsgBox.
-            If intResponse = 6 Then
+            If intResponse = vbYes Then
                 Dim sqlCnnMain As SqlClient.SqlConnection
                 ' When Connect_Auth is True, the stored user name and password are used; otherwise
                 ' Windows integrated security is used. Both branches attach Data\srdb2.mdf under

@@ -220,7 +220,7 @@ Partial Public Class frmMain
             'show msgbox and assign value
             Answer = MsgBox("Remove '" & ActiveGroup & "' and all contained data?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Confirm")
             'determine msgbox result
-            If Answer = 6 Then
+            If Answer = vbYes Then
                 ' Both branches attach Data\srdb2.mdf from the program folder as a user instance.
                 ' Connect_Auth picks a SQL login from settings over Windows integrated security.
                 Dim SQLC As SqlConnection
@@ -304,7 +304,7 @@ Partial Public Class frmMain
         'show msgbox and assign value
         Answer = MsgBox("Remove '" & ActiveNode & "' and all associated data?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Confirm")
         'determine msgbox result
-        If Answer = 6 Then
+        If Answer = vbYes Then
             Dim SQLC As SqlConnection
             'OPEN THE DB
             'build the connection string
@@ -606,7 +606,7 @@ Partial Public Class frmMain
                 'show msgbox and assign value
                 Answer = MsgBox("Reboot '" & ActiveNode & "'?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Confirm")
                 'determine msgbox result
-                If Answer = 7 Then
+                If Answer = vbNo Then
                     'they clicked No - get out of Dodge
                     Exit Sub
                 End If
@@ -615,7 +615,7 @@ Partial Public Class frmMain
                 'show msgbox and assign value
                 Answer = MsgBox("Pressing 'Yes' will reboot " & ActiveNode & ". Are you sure?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Confirm")
                 'determine msgbox result
-                If Answer = 7 Then
+                If Answer = vbNo Then
                     'they clicked No - get out of Dodge
                     Exit Sub
                 End If

@@ -340,15 +340,13 @@ Partial Public Class frmMain
         If My.Settings.Monitoring_Dependency = True Then If objNodeControl.NodeUp() = False Then SRError("Node is not responding to ping - connection aborted.") : Exit Sub
 
         Dim objPopupControl As Integer = 0
-        ' OkCancel (1) Or AbortRetryIgnore (2) gives 3, the YesNoCancel button set, so the box
-        ' shows Yes, No and Cancel. The Question flag only adds the icon.
-        objPopupControl = MsgBox("Connect to the server console?", MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.Question, "Confirm")
-        ' MsgBox returns 2 for Cancel, so no session is started.
-        If objPopupControl = 2 Then Exit Sub
+        objPopupControl = MsgBox("Connect to the server console?", MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question, "Confirm")
+        ' Cancel starts no session.
+        If objPopupControl = vbCancel Then Exit Sub
         Try
-            ' Yes (6) attaches to the server console session. No (7) opens an ordinary full-screen
+            ' Yes attaches to the server console session. No opens an ordinary full-screen
             ' session.
-            If objPopupControl = 6 Then
+            If objPopupControl = vbYes Then
                 Dim objShell As New ProcessStartInfo
                 objShell.WindowStyle = ProcessWindowStyle.Normal
                 objShell.FileName = "mstsc.exe"

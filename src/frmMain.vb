@@ -18,7 +18,7 @@ Partial Public Class frmMain
 
         '  Check if user hit No and if so cancel any attempt to close the form
         '
-        If (fclResponse = 7) Then
+        If (fclResponse = vbNo) Then
             ' MsgBox returns 7 (MsgBoxResult.No) when the user answers No. Cancelling here keeps
             ' the form open and skips everything below, so no email is sent, no alerts are cleared
             ' and the Workers keep running.

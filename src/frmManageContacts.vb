@@ -169,9 +169,8 @@ Public Class frmManageContacts
 
             Dim Result As Integer = 0
             Result = MsgBox("Remove '" + lstName.Text + "'?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Confirm")
-            ' 6 is the value MsgBox returns for Yes, so No or closing the box leaves the record
-            ' alone.
-            If Result = 6 Then
+            ' No or closing the box leaves the record alone.
+            If Result = vbYes Then
 
                 ' Open Database
                 Dim dbConnect As SqlConnection

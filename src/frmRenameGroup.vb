@@ -79,8 +79,7 @@ Public Class frmRenameGroup
         Dim iMsgResult As Integer = 0
         iMsgResult = MsgBox("Rename '" & ActiveGroup & "' to '" & txtNewName.Text & "'?", MsgBoxStyle.YesNo + MsgBoxStyle.Exclamation, "Confirm")
 
-        ' 7 is the No result of MsgBox.
-        If iMsgResult = 7 Then
+        If iMsgResult = vbNo Then
 
             'Cancel and return
             Exit Sub

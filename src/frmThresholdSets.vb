@@ -208,9 +208,8 @@ Public Class frmThresholdSets
             varMsgBox = 0
             varMsgBox = MsgBox("Remove '" & Me.lstThresholdSet.Text & "'?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Confirm")
 
-            ' 6 is the Yes answer of a Yes/No message box. Any other answer leaves the set and its
-            ' alerts untouched.
-            If varMsgBox = 6 Then
+            ' Any answer other than Yes leaves the set and its alerts untouched.
+            If varMsgBox = vbYes Then
 
                 Dim c_Delete As SqlClient.SqlCommand
                 Dim c_Alerts As SqlClient.SqlCommand
