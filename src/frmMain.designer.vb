@@ -113,6 +113,7 @@ Partial Class frmMain
     Friend WithEvents wbMain As System.Windows.Forms.WebBrowser
     Friend WithEvents cmdBrowserPrint As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents cmdBrowserForward As DevExpress.XtraEditors.SimpleButton
+    Private WithEvents cmdBrowserBack As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents LayoutControlItem1 As DevExpress.XtraLayout.LayoutControlItem
     Friend WithEvents LayoutControlItem2 As DevExpress.XtraLayout.LayoutControlItem
     Friend WithEvents LayoutControlItem3 As DevExpress.XtraLayout.LayoutControlItem

@@ -1,4 +1,0 @@
-Partial Class frmMailServers
-    Inherits DevExpress.XtraEditors.XtraForm
-
-End Class

@@ -1,6 +1,0 @@
-Partial Class frmMain
-    Inherits DevExpress.XtraEditors.XtraForm
-
-    Private WithEvents cmdBrowserBack As DevExpress.XtraEditors.SimpleButton
-
-End Class

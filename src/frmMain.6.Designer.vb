@@ -1,4 +1,0 @@
-Partial Class frmMain
-    Inherits DevExpress.XtraEditors.XtraForm
-
-End Class

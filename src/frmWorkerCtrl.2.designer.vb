@@ -1,4 +1,0 @@
-Partial Class frmWorkerCtrl
-    Inherits DevExpress.XtraEditors.XtraForm
-
-End Class
