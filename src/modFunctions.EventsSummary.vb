@@ -47,14 +47,14 @@ Partial Module modFunctions
         Dim lngSysWarning As Long
         Dim lngSysError As Long
 
-        Dim sernieAppInfo As Series
-        Dim sernieAppWarn As Series
-        Dim sernieAppError As Series
-        Dim sernieSecSuccess As Series
-        Dim sernieSecFailure As Series
-        Dim sernieSysInfo As Series
-        Dim sernieSysWarn As Series
-        Dim sernieSysError As Series
+        Dim seriesAppInfo As Series
+        Dim seriesAppWarn As Series
+        Dim seriesAppError As Series
+        Dim seriesSecSuccess As Series
+        Dim seriesSecFailure As Series
+        Dim seriesSysInfo As Series
+        Dim seriesSysWarn As Series
+        Dim seriesSysError As Series
 
         Try
 
@@ -272,11 +272,11 @@ Partial Module modFunctions
             If My.Settings.EventLogApplication = True Then
 
                 'add a new series to the chart    
-                sernieAppInfo = New Series("Information", CType(IIf(My.Settings.Chart_3D = 0, ViewType.FullStackedBar3D, ViewType.FullStackedBar), ViewType))
-                sernieAppWarn = New Series("Warning", CType(IIf(My.Settings.Chart_3D = 0, ViewType.FullStackedBar3D, ViewType.FullStackedBar), ViewType))
-                sernieAppError = New Series("Error", CType(IIf(My.Settings.Chart_3D = 0, ViewType.FullStackedBar3D, ViewType.FullStackedBar), ViewType))
+                seriesAppInfo = New Series("Information", CType(IIf(My.Settings.Chart_3D = 0, ViewType.FullStackedBar3D, ViewType.FullStackedBar), ViewType))
+                seriesAppWarn = New Series("Warning", CType(IIf(My.Settings.Chart_3D = 0, ViewType.FullStackedBar3D, ViewType.FullStackedBar), ViewType))
+                seriesAppError = New Series("Error", CType(IIf(My.Settings.Chart_3D = 0, ViewType.FullStackedBar3D, ViewType.FullStackedBar), ViewType))
 
-                With sernieAppInfo
+                With seriesAppInfo
                     .ValueScaleType = ScaleType.Numerical
                     .PointOptions.ValueNumericOptions.Format = NumericFormat.Number
                     ' Precision 0 with the Number format shows the counts as whole numbers, since
@@ -285,14 +285,14 @@ Partial Module modFunctions
                     .Label.Shadow.Visible = True
                     .Label.Antialiasing = True
                 End With
-                With sernieAppWarn
+                With seriesAppWarn
                     .ValueScaleType = ScaleType.Numerical
                     .PointOptions.ValueNumericOptions.Format = NumericFormat.Number
                     .PointOptions.ValueNumericOptions.Precision = 0
                     .Label.Shadow.Visible = True
                     .Label.Antialiasing = True
                 End With
-                With sernieAppError
+                With seriesAppError
                     .ValueScaleType = ScaleType.Numerical
                     .PointOptions.ValueNumericOptions.Format = NumericFormat.Number
                     .PointOptions.ValueNumericOptions.Precision = 0
@@ -301,39 +301,39 @@ Partial Module modFunctions
                 End With
 
                 'add the new data to the series
-                sernieAppInfo.Points.Add(New SeriesPoint("Application", New Double() {CDbl(lngAppInfo)}))
-                sernieAppWarn.Points.Add(New SeriesPoint("Application", New Double() {CDbl(lngAppWarning)}))
-                sernieAppError.Points.Add(New SeriesPoint("Application", New Double() {CDbl(lngAppError)}))
+                seriesAppInfo.Points.Add(New SeriesPoint("Application", New Double() {CDbl(lngAppInfo)}))
+                seriesAppWarn.Points.Add(New SeriesPoint("Application", New Double() {CDbl(lngAppWarning)}))
+                seriesAppError.Points.Add(New SeriesPoint("Application", New Double() {CDbl(lngAppError)}))
 
                 'add the series to the chart
-                frmMain.chNodeEventSummary.Series.Add(sernieAppInfo)
-                frmMain.chNodeEventSummary.Series.Add(sernieAppWarn)
-                frmMain.chNodeEventSummary.Series.Add(sernieAppError)
+                frmMain.chNodeEventSummary.Series.Add(seriesAppInfo)
+                frmMain.chNodeEventSummary.Series.Add(seriesAppWarn)
+                frmMain.chNodeEventSummary.Series.Add(seriesAppError)
 
             End If
 
             If My.Settings.EventLogSystem = True Then
 
                 'add a new series to the chart    
-                sernieSysInfo = New Series("Information", CType(IIf(My.Settings.Chart_3D = 0, ViewType.FullStackedBar3D, ViewType.FullStackedBar), ViewType))
-                sernieSysWarn = New Series("Warning", CType(IIf(My.Settings.Chart_3D = 0, ViewType.FullStackedBar3D, ViewType.FullStackedBar), ViewType))
-                sernieSysError = New Series("Error", CType(IIf(My.Settings.Chart_3D = 0, ViewType.FullStackedBar3D, ViewType.FullStackedBar), ViewType))
+                seriesSysInfo = New Series("Information", CType(IIf(My.Settings.Chart_3D = 0, ViewType.FullStackedBar3D, ViewType.FullStackedBar), ViewType))
+                seriesSysWarn = New Series("Warning", CType(IIf(My.Settings.Chart_3D = 0, ViewType.FullStackedBar3D, ViewType.FullStackedBar), ViewType))
+                seriesSysError = New Series("Error", CType(IIf(My.Settings.Chart_3D = 0, ViewType.FullStackedBar3D, ViewType.FullStackedBar), ViewType))
 
-                With sernieSysInfo
+                With seriesSysInfo
                     .ValueScaleType = ScaleType.Numerical
                     .PointOptions.ValueNumericOptions.Format = NumericFormat.Number
                     .PointOptions.ValueNumericOptions.Precision = 0
                     .Label.Shadow.Visible = True
                     .Label.Antialiasing = True
                 End With
-                With sernieSysWarn
+                With seriesSysWarn
                     .ValueScaleType = ScaleType.Numerical
                     .PointOptions.ValueNumericOptions.Format = NumericFormat.Number
                     .PointOptions.ValueNumericOptions.Precision = 0
                     .Label.Shadow.Visible = True
                     .Label.Antialiasing = True
                 End With
-                With sernieSysError
+                With seriesSysError
                     .ValueScaleType = ScaleType.Numerical
                     .PointOptions.ValueNumericOptions.Format = NumericFormat.Number
                     .PointOptions.ValueNumericOptions.Precision = 0
@@ -342,31 +342,31 @@ Partial Module modFunctions
                 End With
 
                 'add the new data to the series
-                sernieSysInfo.Points.Add(New SeriesPoint("System", New Double() {CDbl(lngSysInfo)}))
-                sernieSysWarn.Points.Add(New SeriesPoint("System", New Double() {CDbl(lngSysWarning)}))
-                sernieSysError.Points.Add(New SeriesPoint("System", New Double() {CDbl(lngSysError)}))
+                seriesSysInfo.Points.Add(New SeriesPoint("System", New Double() {CDbl(lngSysInfo)}))
+                seriesSysWarn.Points.Add(New SeriesPoint("System", New Double() {CDbl(lngSysWarning)}))
+                seriesSysError.Points.Add(New SeriesPoint("System", New Double() {CDbl(lngSysError)}))
 
                 'add the series to the chart
-                frmMain.chNodeEventSummary.Series.Add(sernieSysInfo)
-                frmMain.chNodeEventSummary.Series.Add(sernieSysWarn)
-                frmMain.chNodeEventSummary.Series.Add(sernieSysError)
+                frmMain.chNodeEventSummary.Series.Add(seriesSysInfo)
+                frmMain.chNodeEventSummary.Series.Add(seriesSysWarn)
+                frmMain.chNodeEventSummary.Series.Add(seriesSysError)
 
             End If
 
             If My.Settings.EventLogSecurity = True Then
 
                 'add a new series to the chart    
-                sernieSecSuccess = New Series("Success", CType(IIf(My.Settings.Chart_3D = 0, ViewType.FullStackedBar3D, ViewType.FullStackedBar), ViewType))
-                sernieSecFailure = New Series("Failure", CType(IIf(My.Settings.Chart_3D = 0, ViewType.FullStackedBar3D, ViewType.FullStackedBar), ViewType))
+                seriesSecSuccess = New Series("Success", CType(IIf(My.Settings.Chart_3D = 0, ViewType.FullStackedBar3D, ViewType.FullStackedBar), ViewType))
+                seriesSecFailure = New Series("Failure", CType(IIf(My.Settings.Chart_3D = 0, ViewType.FullStackedBar3D, ViewType.FullStackedBar), ViewType))
 
-                With sernieSecSuccess
+                With seriesSecSuccess
                     .ValueScaleType = ScaleType.Numerical
                     .PointOptions.ValueNumericOptions.Format = NumericFormat.Number
                     .PointOptions.ValueNumericOptions.Precision = 0
                     .Label.Shadow.Visible = True
                     .Label.Antialiasing = True
                 End With
-                With sernieSecFailure
+                With seriesSecFailure
                     .ValueScaleType = ScaleType.Numerical
                     .PointOptions.ValueNumericOptions.Format = NumericFormat.Number
                     .PointOptions.ValueNumericOptions.Precision = 0
@@ -375,12 +375,12 @@ Partial Module modFunctions
                 End With
 
                 'add the new data to the series
-                sernieSecSuccess.Points.Add(New SeriesPoint("Security", New Double() {CDbl(lngSecSuccess)}))
-                sernieSecFailure.Points.Add(New SeriesPoint("Security", New Double() {CDbl(lngSecFailure)}))
+                seriesSecSuccess.Points.Add(New SeriesPoint("Security", New Double() {CDbl(lngSecSuccess)}))
+                seriesSecFailure.Points.Add(New SeriesPoint("Security", New Double() {CDbl(lngSecFailure)}))
 
                 'add the series to the chart
-                frmMain.chNodeEventSummary.Series.Add(sernieSecSuccess)
-                frmMain.chNodeEventSummary.Series.Add(sernieSecFailure)
+                frmMain.chNodeEventSummary.Series.Add(seriesSecSuccess)
+                frmMain.chNodeEventSummary.Series.Add(seriesSecFailure)
 
             End If
 

@@ -3,12 +3,12 @@ Partial Module modFunctions
     Public Sub BuildEventsView(ByVal NodeIn As clsNode)
         Try
             frmMain.viewEvents.ClearColumnsFilter()
-            Dim sqlConnectionSa001 As New SqlClient.SqlConnection
+            Dim sqlConnectionEvents As New SqlClient.SqlConnection
             ' Connect_Auth selects a SQL login; otherwise Windows authentication is used.
             If My.Settings.Connect_Auth = True Then
-                sqlConnectionSa001.ConnectionString = "Data Source=" & My.Settings.Connect_Server & "\" & My.Settings.Connect_Instance & ";AttachDbFilename=" & My.Application.Info.DirectoryPath & "\Data\srdb2.mdf;User ID=" & My.Settings.Connect_Username & ";Password=" & My.Settings.Connect_Password & ";User Instance=True;Initial Catalog=srdb2;"
+                sqlConnectionEvents.ConnectionString = "Data Source=" & My.Settings.Connect_Server & "\" & My.Settings.Connect_Instance & ";AttachDbFilename=" & My.Application.Info.DirectoryPath & "\Data\srdb2.mdf;User ID=" & My.Settings.Connect_Username & ";Password=" & My.Settings.Connect_Password & ";User Instance=True;Initial Catalog=srdb2;"
             Else
-                sqlConnectionSa001.ConnectionString = "Data Source=" & My.Settings.Connect_Server & "\" & My.Settings.Connect_Instance & ";AttachDbFilename=" & My.Application.Info.DirectoryPath & "\Data\srdb2.mdf;Integrated Security=True;User Instance=True;Initial Catalog=srdb2;"
+                sqlConnectionEvents.ConnectionString = "Data Source=" & My.Settings.Connect_Server & "\" & My.Settings.Connect_Instance & ";AttachDbFilename=" & My.Application.Info.DirectoryPath & "\Data\srdb2.mdf;Integrated Security=True;User Instance=True;Initial Catalog=srdb2;"
             End If
 
             ' Unbind and drop the columns first so the grid builds its columns from the new table.
@@ -17,7 +17,7 @@ Partial Module modFunctions
             ' Occurred is converted with style 121 (yyyy-mm-dd hh:mi:ss.mmm), and ORDER BY uses
             ' that text alias, so newest-first holds only because this format sorts as text in
             ' time order.
-            Dim daventS101 As New SqlClient.SqlDataAdapter("SELECT CONVERT(varchar,HostEvents.Occurred,121) AS Occurred," & _
+            Dim daEvents As New SqlClient.SqlDataAdapter("SELECT CONVERT(varchar,HostEvents.Occurred,121) AS Occurred," & _
             "HostEvents.EventID AS EventID," & _
             "LU_EventType.Description AS Type," & _
             "HostEvents.EventSource AS Source," & _
@@ -26,12 +26,12 @@ Partial Module modFunctions
             "FROM HostEvents " & _
             "INNER JOIN LU_EventType ON HostEvents.EventType = LU_EventType.EventType " & _
             "WHERE HostEvents.NodeID = @NodeID" & _
-            " ORDER BY Occurred DESC", sqlConnectionSa001)
-            daventS101.SelectCommand.Parameters.AddWithValue("@NodeID", NodeIn.NodeID)
-            Dim dsvent101 As New DataSet
-            daventS101.Fill(dsvent101)
+            " ORDER BY Occurred DESC", sqlConnectionEvents)
+            daEvents.SelectCommand.Parameters.AddWithValue("@NodeID", NodeIn.NodeID)
+            Dim dsEvents As New DataSet
+            daEvents.Fill(dsEvents)
 
-            frmMain.gcEvents.DataSource = dsvent101.Tables(0)
+            frmMain.gcEvents.DataSource = dsEvents.Tables(0)
             ' Blank the message preview.
             frmMain.wbEvents.Navigate("about:blank")
             EventViewClicked()
