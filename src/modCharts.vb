@@ -198,8 +198,8 @@ Module modCharts
                 If My.Settings.Chart_3D = 0 Then
                     ' EndText appends the unit to every Y label, so 250 shows as 250ms. The -90
                     ' angle turns the date labels on the X axis vertical.
-                    CType(CType(nChart.Diagram, XYDiagram3D).AxisY.Label, AxisLabel).EndText = "ms"
-                    CType(CType(nChart.Diagram, XYDiagram3D).AxisX.Label, AxisLabel).Angle = -90
+                    CType(nChart.Diagram, XYDiagram3D).AxisY.Label.EndText = "ms"
+                    CType(nChart.Diagram, XYDiagram3D).AxisX.Label.Angle = -90
                 Else
                     CType(nChart.Diagram, XYDiagram).AxisY.Label.EndText = "ms"
                     CType(nChart.Diagram, XYDiagram).AxisX.Label.Angle = -90
@@ -290,8 +290,8 @@ Module modCharts
                 FormatChart(Period, nChart)
 
                 If My.Settings.Chart_3D = 0 Then
-                    CType(CType(nChart.Diagram, XYDiagram3D).AxisY.Label, AxisLabel).EndText = "%"
-                    CType(CType(nChart.Diagram, XYDiagram3D).AxisX.Label, AxisLabel).Angle = -90
+                    CType(nChart.Diagram, XYDiagram3D).AxisY.Label.EndText = "%"
+                    CType(nChart.Diagram, XYDiagram3D).AxisX.Label.Angle = -90
                 Else
                     CType(nChart.Diagram, XYDiagram).AxisY.Label.EndText = "%"
                     CType(nChart.Diagram, XYDiagram).AxisX.Label.Angle = -90
@@ -407,8 +407,8 @@ Module modCharts
                     FormatChart(Period, nChart)
 
                     If My.Settings.Chart_3D = 0 Then
-                        CType(CType(nChart.Diagram, XYDiagram3D).AxisY.Label, AxisLabel).EndText = "%"
-                        CType(CType(nChart.Diagram, XYDiagram3D).AxisX.Label, AxisLabel).Angle = -90
+                        CType(nChart.Diagram, XYDiagram3D).AxisY.Label.EndText = "%"
+                        CType(nChart.Diagram, XYDiagram3D).AxisX.Label.Angle = -90
                     Else
                         CType(nChart.Diagram, XYDiagram).AxisY.Label.EndText = "%"
                         CType(nChart.Diagram, XYDiagram).AxisX.Label.Angle = -90
@@ -504,8 +504,8 @@ Module modCharts
                 FormatChart(Period, nChart)
 
                 If My.Settings.Chart_3D = 0 Then
-                    CType(CType(nChart.Diagram, XYDiagram3D).AxisY.Label, AxisLabel).EndText = "%"
-                    CType(CType(nChart.Diagram, XYDiagram3D).AxisX.Label, AxisLabel).Angle = -90
+                    CType(nChart.Diagram, XYDiagram3D).AxisY.Label.EndText = "%"
+                    CType(nChart.Diagram, XYDiagram3D).AxisX.Label.Angle = -90
                 Else
                     CType(nChart.Diagram, XYDiagram).AxisY.Label.EndText = "%"
                     CType(nChart.Diagram, XYDiagram).AxisX.Label.Angle = -90
@@ -596,8 +596,8 @@ Module modCharts
                 FormatChart(Period, nChart)
 
                 If My.Settings.Chart_3D = 0 Then
-                    CType(CType(nChart.Diagram, XYDiagram3D).AxisY.Label, AxisLabel).EndText = "%"
-                    CType(CType(nChart.Diagram, XYDiagram3D).AxisX.Label, AxisLabel).Angle = -90
+                    CType(nChart.Diagram, XYDiagram3D).AxisY.Label.EndText = "%"
+                    CType(nChart.Diagram, XYDiagram3D).AxisX.Label.Angle = -90
                 Else
                     CType(nChart.Diagram, XYDiagram).AxisY.Label.EndText = "%"
                     CType(nChart.Diagram, XYDiagram).AxisX.Label.Angle = -90
@@ -859,8 +859,8 @@ Module modCharts
                             ' FixedPoint with 0 decimals shows 5120.4 as 5120MB.
                             CType(nChart.Diagram, XYDiagram3D).AxisY.NumericOptions.Format = NumericFormat.FixedPoint
                             CType(nChart.Diagram, XYDiagram3D).AxisY.NumericOptions.Precision = 0
-                            CType(CType(nChart.Diagram, XYDiagram3D).AxisY.Label, AxisLabel).EndText = "MB"
-                            CType(CType(nChart.Diagram, XYDiagram3D).AxisX.Label, AxisLabel).Angle = -90
+                            CType(nChart.Diagram, XYDiagram3D).AxisY.Label.EndText = "MB"
+                            CType(nChart.Diagram, XYDiagram3D).AxisX.Label.Angle = -90
                         Else
                             CType(nChart.Diagram, XYDiagram).AxisY.NumericOptions.Format = NumericFormat.FixedPoint
                             CType(nChart.Diagram, XYDiagram).AxisY.NumericOptions.Precision = 0
@@ -1024,8 +1024,8 @@ Module modCharts
                 ' Cleanup the chart
                 If My.Settings.Chart_3D = 0 Then
                     ' 270 is the same rotation as the -90 used on the node charts.
-                    CType(CType(nChart.Diagram, XYDiagram3D).AxisY.Label, AxisLabel).EndText = "%"
-                    CType(CType(nChart.Diagram, XYDiagram3D).AxisX.Label, AxisLabel).Angle = 270
+                    CType(nChart.Diagram, XYDiagram3D).AxisY.Label.EndText = "%"
+                    CType(nChart.Diagram, XYDiagram3D).AxisX.Label.Angle = 270
                 Else
                     CType(nChart.Diagram, XYDiagram).AxisY.Label.EndText = "%"
                     CType(nChart.Diagram, XYDiagram).AxisX.Label.Angle = 270
@@ -1142,8 +1142,8 @@ Module modCharts
 
                 ' Cleanup the chart
                 If My.Settings.Chart_3D = 0 Then
-                    CType(CType(nChart.Diagram, XYDiagram3D).AxisY.Label, AxisLabel).EndText = "ms"
-                    CType(CType(nChart.Diagram, XYDiagram3D).AxisX.Label, AxisLabel).Angle = 270
+                    CType(nChart.Diagram, XYDiagram3D).AxisY.Label.EndText = "ms"
+                    CType(nChart.Diagram, XYDiagram3D).AxisX.Label.Angle = 270
                 Else
                     CType(nChart.Diagram, XYDiagram).AxisY.Label.EndText = "ms"
                     CType(nChart.Diagram, XYDiagram).AxisX.Label.Angle = 270
@@ -1261,8 +1261,8 @@ Module modCharts
 
                 ' Cleanup the chart
                 If My.Settings.Chart_3D = 0 Then
-                    CType(CType(nChart.Diagram, XYDiagram3D).AxisY.Label, AxisLabel).EndText = "%"
-                    CType(CType(nChart.Diagram, XYDiagram3D).AxisX.Label, AxisLabel).Angle = 270
+                    CType(nChart.Diagram, XYDiagram3D).AxisY.Label.EndText = "%"
+                    CType(nChart.Diagram, XYDiagram3D).AxisX.Label.Angle = 270
                 Else
                     CType(nChart.Diagram, XYDiagram).AxisY.Label.EndText = "%"
                     CType(nChart.Diagram, XYDiagram).AxisX.Label.Angle = 270
@@ -1377,8 +1377,8 @@ Module modCharts
 
                 ' Cleanup the chart
                 If My.Settings.Chart_3D = 0 Then
-                    CType(CType(nChart.Diagram, XYDiagram3D).AxisY.Label, AxisLabel).EndText = "%"
-                    CType(CType(nChart.Diagram, XYDiagram3D).AxisX.Label, AxisLabel).Angle = 270
+                    CType(nChart.Diagram, XYDiagram3D).AxisY.Label.EndText = "%"
+                    CType(nChart.Diagram, XYDiagram3D).AxisX.Label.Angle = 270
                 Else
                     CType(nChart.Diagram, XYDiagram).AxisY.Label.EndText = "%"
                     CType(nChart.Diagram, XYDiagram).AxisX.Label.Angle = 270
@@ -1493,8 +1493,8 @@ Module modCharts
 
                 ' Cleanup the chart
                 If My.Settings.Chart_3D = 0 Then
-                    CType(CType(nChart.Diagram, XYDiagram3D).AxisY.Label, AxisLabel).EndText = "%"
-                    CType(CType(nChart.Diagram, XYDiagram3D).AxisX.Label, AxisLabel).Angle = 270
+                    CType(nChart.Diagram, XYDiagram3D).AxisY.Label.EndText = "%"
+                    CType(nChart.Diagram, XYDiagram3D).AxisX.Label.Angle = 270
                 Else
                     CType(nChart.Diagram, XYDiagram).AxisY.Label.EndText = "%"
                     CType(nChart.Diagram, XYDiagram).AxisX.Label.Angle = 270
@@ -1774,7 +1774,7 @@ Module modCharts
                 ' Cleanup the chart
                 If My.Settings.Chart_3D = 0 Then
                     ' No unit text is set because the values are plain counts.
-                    CType(CType(nChart.Diagram, XYDiagram3D).AxisX.Label, AxisLabel).Angle = 270
+                    CType(nChart.Diagram, XYDiagram3D).AxisX.Label.Angle = 270
                 Else
                     CType(nChart.Diagram, XYDiagram).AxisX.Label.Angle = 270
                 End If

@@ -247,9 +247,9 @@ Partial Module modFunctions
             frmMain.chGroupHealth.Series.Add(sHealth)
             frmMain.chGroupStress.Series.Add(sStress)
             If My.Settings.Chart_3D = 0 Then
-                CType(CType(frmMain.chGroupHealth.Diagram, XYDiagram3D).AxisY.Label, AxisLabel).EndText = "%"
-                CType(CType(frmMain.chGroupAlerts24Hours.Diagram, XYDiagram3D).AxisX.Label, AxisLabel).Angle = 270
-                CType(CType(frmMain.chGroupHealth.Diagram, XYDiagram3D).AxisX.Label, AxisLabel).Angle = 270
+                CType(frmMain.chGroupHealth.Diagram, XYDiagram3D).AxisY.Label.EndText = "%"
+                CType(frmMain.chGroupAlerts24Hours.Diagram, XYDiagram3D).AxisX.Label.Angle = 270
+                CType(frmMain.chGroupHealth.Diagram, XYDiagram3D).AxisX.Label.Angle = 270
             Else
                 CType(frmMain.chGroupHealth.Diagram, XYDiagram).AxisY.Label.EndText = "%"
                 CType(frmMain.chGroupAlerts24Hours.Diagram, XYDiagram).AxisX.Label.Angle = 270

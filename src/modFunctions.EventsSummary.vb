@@ -390,8 +390,8 @@ Partial Module modFunctions
                 ' The chart diagram follows the view type of the series, so this branch assumes
                 ' XYDiagram3D only because the series above were built as 3D under the same
                 ' Chart_3D test.
-                CType(CType(frmMain.chNodeEventSummary.Diagram, DevExpress.XtraCharts.XYDiagram3D).AxisY, DevExpress.XtraCharts.AxisBase).NumericOptions.Format = NumericFormat.Number
-                CType(CType(frmMain.chNodeEventSummary.Diagram, DevExpress.XtraCharts.XYDiagram3D).AxisY, DevExpress.XtraCharts.AxisBase).NumericOptions.Precision = 0
+                CType(frmMain.chNodeEventSummary.Diagram, DevExpress.XtraCharts.XYDiagram3D).AxisY.NumericOptions.Format = NumericFormat.Number
+                CType(frmMain.chNodeEventSummary.Diagram, DevExpress.XtraCharts.XYDiagram3D).AxisY.NumericOptions.Precision = 0
                 ' The angles and the 130 percent zoom are set again on every call. Any rotation or
                 ' zoom the user made at runtime is reset whenever a node summary is rebuilt.
                 CType(frmMain.chNodeEventSummary.Diagram, DevExpress.XtraCharts.XYDiagram3D).RuntimeRotation = True
@@ -402,8 +402,8 @@ Partial Module modFunctions
                 CType(frmMain.chNodeEventSummary.Diagram, DevExpress.XtraCharts.XYDiagram3D).RotationAngleZ = 0
                 CType(frmMain.chNodeEventSummary.Diagram, DevExpress.XtraCharts.XYDiagram3D).ZoomPercent = 130
             Else
-                CType(CType(frmMain.chNodeEventSummary.Diagram, DevExpress.XtraCharts.XYDiagram).AxisY, DevExpress.XtraCharts.AxisBase).NumericOptions.Format = NumericFormat.Number
-                CType(CType(frmMain.chNodeEventSummary.Diagram, DevExpress.XtraCharts.XYDiagram).AxisY, DevExpress.XtraCharts.AxisBase).NumericOptions.Precision = 0
+                CType(frmMain.chNodeEventSummary.Diagram, DevExpress.XtraCharts.XYDiagram).AxisY.NumericOptions.Format = NumericFormat.Number
+                CType(frmMain.chNodeEventSummary.Diagram, DevExpress.XtraCharts.XYDiagram).AxisY.NumericOptions.Precision = 0
             End If
 
             'create the html file for display

@@ -129,11 +129,11 @@ Partial Module modFunctions
                         ' match the view chosen when the series was created, or the cast fails and
                         ' the catch ends the refresh.
                         If My.Settings.Chart_3D = 0 Then
-                            CType(CType(frmMain.chDiskTrend.Diagram, XYDiagram3D).AxisY, Axis3D).NumericOptions.Format = DevExpress.XtraCharts.NumericFormat.Number
+                            CType(frmMain.chDiskTrend.Diagram, XYDiagram3D).AxisY.NumericOptions.Format = DevExpress.XtraCharts.NumericFormat.Number
                             ' A precision of 0 shows whole megabytes on the value axis.
-                            CType(CType(frmMain.chDiskTrend.Diagram, XYDiagram3D).AxisY, Axis3D).NumericOptions.Precision = 0
-                            CType(CType(frmMain.chDiskTrend.Diagram, XYDiagram3D).AxisY, Axis3D).Label.EndText = "MB"
-                            CType(CType(frmMain.chDiskTrend.Diagram, XYDiagram3D).AxisX, Axis3D).Label.Angle = -90
+                            CType(frmMain.chDiskTrend.Diagram, XYDiagram3D).AxisY.NumericOptions.Precision = 0
+                            CType(frmMain.chDiskTrend.Diagram, XYDiagram3D).AxisY.Label.EndText = "MB"
+                            CType(frmMain.chDiskTrend.Diagram, XYDiagram3D).AxisX.Label.Angle = -90
                             CType(frmMain.chDiskTrend.Diagram, XYDiagram3D).RuntimeRotation = True
                             CType(frmMain.chDiskTrend.Diagram, XYDiagram3D).RuntimeScrolling = True
                             CType(frmMain.chDiskTrend.Diagram, XYDiagram3D).RuntimeZooming = True
@@ -141,21 +141,21 @@ Partial Module modFunctions
                             CType(frmMain.chDiskTrend.Diagram, XYDiagram3D).RotationAngleY = -40
                             CType(frmMain.chDiskTrend.Diagram, XYDiagram3D).RotationAngleZ = 0
                             CType(frmMain.chDiskTrend.Diagram, XYDiagram3D).ZoomPercent = 130
-                            CType(CType(frmMain.chDiskTrend.Diagram, XYDiagram3D).AxisX, Axis3D).DateTimeOptions.Format = DevExpress.XtraCharts.DateTimeFormat.LongTime
+                            CType(frmMain.chDiskTrend.Diagram, XYDiagram3D).AxisX.DateTimeOptions.Format = DevExpress.XtraCharts.DateTimeFormat.LongTime
                             ' The minute unit together with a fixed GridSpacing of 30 puts a grid
                             ' line every 30 minutes along the time axis.
-                            CType(CType(frmMain.chDiskTrend.Diagram, XYDiagram3D).AxisX, Axis3D).DateTimeMeasureUnit = DevExpress.XtraCharts.DateTimeMeasurementUnit.Minute
-                            CType(CType(frmMain.chDiskTrend.Diagram, XYDiagram3D).AxisX, Axis3D).GridSpacingAuto = False
-                            CType(CType(frmMain.chDiskTrend.Diagram, XYDiagram3D).AxisX, Axis3D).GridSpacing = 30
+                            CType(frmMain.chDiskTrend.Diagram, XYDiagram3D).AxisX.DateTimeMeasureUnit = DevExpress.XtraCharts.DateTimeMeasurementUnit.Minute
+                            CType(frmMain.chDiskTrend.Diagram, XYDiagram3D).AxisX.GridSpacingAuto = False
+                            CType(frmMain.chDiskTrend.Diagram, XYDiagram3D).AxisX.GridSpacing = 30
                         Else
-                            CType(CType(frmMain.chDiskTrend.Diagram, XYDiagram).AxisY, Axis).NumericOptions.Format = DevExpress.XtraCharts.NumericFormat.Number
-                            CType(CType(frmMain.chDiskTrend.Diagram, XYDiagram).AxisY, Axis).NumericOptions.Precision = 0
-                            CType(CType(frmMain.chDiskTrend.Diagram, XYDiagram).AxisY, Axis).Label.EndText = "MB"
-                            CType(CType(frmMain.chDiskTrend.Diagram, XYDiagram).AxisX, Axis).Label.Angle = -90
-                            CType(CType(frmMain.chDiskTrend.Diagram, XYDiagram).AxisX, Axis).DateTimeOptions.Format = DevExpress.XtraCharts.DateTimeFormat.LongTime
-                            CType(CType(frmMain.chDiskTrend.Diagram, XYDiagram).AxisX, Axis).DateTimeMeasureUnit = DevExpress.XtraCharts.DateTimeMeasurementUnit.Minute
-                            CType(CType(frmMain.chDiskTrend.Diagram, XYDiagram).AxisX, Axis).GridSpacingAuto = False
-                            CType(CType(frmMain.chDiskTrend.Diagram, XYDiagram).AxisX, Axis).GridSpacing = 30
+                            CType(frmMain.chDiskTrend.Diagram, XYDiagram).AxisY.NumericOptions.Format = DevExpress.XtraCharts.NumericFormat.Number
+                            CType(frmMain.chDiskTrend.Diagram, XYDiagram).AxisY.NumericOptions.Precision = 0
+                            CType(frmMain.chDiskTrend.Diagram, XYDiagram).AxisY.Label.EndText = "MB"
+                            CType(frmMain.chDiskTrend.Diagram, XYDiagram).AxisX.Label.Angle = -90
+                            CType(frmMain.chDiskTrend.Diagram, XYDiagram).AxisX.DateTimeOptions.Format = DevExpress.XtraCharts.DateTimeFormat.LongTime
+                            CType(frmMain.chDiskTrend.Diagram, XYDiagram).AxisX.DateTimeMeasureUnit = DevExpress.XtraCharts.DateTimeMeasurementUnit.Minute
+                            CType(frmMain.chDiskTrend.Diagram, XYDiagram).AxisX.GridSpacingAuto = False
+                            CType(frmMain.chDiskTrend.Diagram, XYDiagram).AxisX.GridSpacing = 30
                         End If
 
                     End If
@@ -253,8 +253,8 @@ Partial Module modFunctions
                 frmMain.chCPU.Series.Add(s)
 
                 If My.Settings.Chart_3D = 0 Then
-                    CType(CType(frmMain.chCPU.Diagram, XYDiagram3D).AxisY, Axis3D).Label.EndText = "%"
-                    CType(CType(frmMain.chCPU.Diagram, XYDiagram3D).AxisX, Axis3D).Label.Angle = -90
+                    CType(frmMain.chCPU.Diagram, XYDiagram3D).AxisY.Label.EndText = "%"
+                    CType(frmMain.chCPU.Diagram, XYDiagram3D).AxisX.Label.Angle = -90
                     CType(frmMain.chCPU.Diagram, XYDiagram3D).RuntimeRotation = True
                     CType(frmMain.chCPU.Diagram, XYDiagram3D).RuntimeScrolling = True
                     CType(frmMain.chCPU.Diagram, XYDiagram3D).RuntimeZooming = True
@@ -262,17 +262,17 @@ Partial Module modFunctions
                     CType(frmMain.chCPU.Diagram, XYDiagram3D).RotationAngleY = -40
                     CType(frmMain.chCPU.Diagram, XYDiagram3D).RotationAngleZ = 0
                     CType(frmMain.chCPU.Diagram, XYDiagram3D).ZoomPercent = 130
-                    CType(CType(frmMain.chCPU.Diagram, XYDiagram3D).AxisX, Axis3D).DateTimeOptions.Format = DevExpress.XtraCharts.DateTimeFormat.LongTime
-                    CType(CType(frmMain.chCPU.Diagram, XYDiagram3D).AxisX, Axis3D).DateTimeMeasureUnit = DevExpress.XtraCharts.DateTimeMeasurementUnit.Minute
-                    CType(CType(frmMain.chCPU.Diagram, XYDiagram3D).AxisX, Axis3D).GridSpacingAuto = False
-                    CType(CType(frmMain.chCPU.Diagram, XYDiagram3D).AxisX, Axis3D).GridSpacing = 30
+                    CType(frmMain.chCPU.Diagram, XYDiagram3D).AxisX.DateTimeOptions.Format = DevExpress.XtraCharts.DateTimeFormat.LongTime
+                    CType(frmMain.chCPU.Diagram, XYDiagram3D).AxisX.DateTimeMeasureUnit = DevExpress.XtraCharts.DateTimeMeasurementUnit.Minute
+                    CType(frmMain.chCPU.Diagram, XYDiagram3D).AxisX.GridSpacingAuto = False
+                    CType(frmMain.chCPU.Diagram, XYDiagram3D).AxisX.GridSpacing = 30
                 Else
-                    CType(CType(frmMain.chCPU.Diagram, XYDiagram).AxisY, Axis).Label.EndText = "%"
-                    CType(CType(frmMain.chCPU.Diagram, XYDiagram).AxisX, Axis).Label.Angle = -90
-                    CType(CType(frmMain.chCPU.Diagram, XYDiagram).AxisX, Axis).DateTimeOptions.Format = DevExpress.XtraCharts.DateTimeFormat.LongTime
-                    CType(CType(frmMain.chCPU.Diagram, XYDiagram).AxisX, Axis).DateTimeMeasureUnit = DevExpress.XtraCharts.DateTimeMeasurementUnit.Minute
-                    CType(CType(frmMain.chCPU.Diagram, XYDiagram).AxisX, Axis).GridSpacingAuto = False
-                    CType(CType(frmMain.chCPU.Diagram, XYDiagram).AxisX, Axis).GridSpacing = 30
+                    CType(frmMain.chCPU.Diagram, XYDiagram).AxisY.Label.EndText = "%"
+                    CType(frmMain.chCPU.Diagram, XYDiagram).AxisX.Label.Angle = -90
+                    CType(frmMain.chCPU.Diagram, XYDiagram).AxisX.DateTimeOptions.Format = DevExpress.XtraCharts.DateTimeFormat.LongTime
+                    CType(frmMain.chCPU.Diagram, XYDiagram).AxisX.DateTimeMeasureUnit = DevExpress.XtraCharts.DateTimeMeasurementUnit.Minute
+                    CType(frmMain.chCPU.Diagram, XYDiagram).AxisX.GridSpacingAuto = False
+                    CType(frmMain.chCPU.Diagram, XYDiagram).AxisX.GridSpacing = 30
                 End If
             End If
 
