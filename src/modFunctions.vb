@@ -362,6 +362,7 @@ Partial Module modFunctions
 
         Catch ex As Exception
             SRLog(ex.Message, 0)
+            Return
         End Try
 
         'If alert doesnt exist, we need to insert it
@@ -379,6 +380,7 @@ Partial Module modFunctions
                 SQLConn.Close()
             Catch ex As Exception
                 SRLog(ex.Message, 0)
+                Return
             End Try
 
             'If an alert profile exists, do notifications
