@@ -128,11 +128,10 @@ Public Class frmAddNodes
 
         ' Clean fields
         With Me
-            ' Single quotes are removed from every field before validation and discovery, so a
-            ' password or address containing one is used without it.
+            ' Single quotes are removed from every field but the password before validation and
+            ' discovery, so an address containing one is used without it.
             .txtDomain.Text = Replace(.txtDomain.Text, "'", "")
             .txtUsername.Text = Replace(.txtUsername.Text, "'", "")
-            .txtPassword.Text = Replace(.txtPassword.Text, "'", "")
             .txtNodes.Text = Replace(.txtNodes.Text, "'", "")
         End With
 

@@ -211,7 +211,6 @@ Public Class frmGroupProperties
             .txtDescription.Text = Replace(.txtDescription.Text, "'", "")
             .txtDomain.Text = Replace(.txtDomain.Text, "'", "")
             .txtUsername.Text = Replace(.txtUsername.Text, "'", "")
-            .txtPassword.Text = Replace(.txtPassword.Text, "'", "")
         End With
 
         'Validate User Input

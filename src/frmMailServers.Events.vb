@@ -13,17 +13,14 @@ Partial Public Class frmMailServers
 
         ' Sanitize - primary
         With txtPrimaryServer
-            ' Apostrophes are removed from the text boxes themselves before validation runs. The
-            ' user sees the change, and a password containing one is saved and tested without it.
+            ' Apostrophes are removed from the text boxes themselves before validation runs, and the
+            ' user sees the change. Passwords are kept as typed.
             .Text = Replace(.Text, "'", "")
         End With
         With txtPrimaryFromAddress
             .Text = Replace(.Text, "'", "")
         End With
         With txtPrimaryUsername
-            .Text = Replace(.Text, "'", "")
-        End With
-        With txtPrimaryPassword
             .Text = Replace(.Text, "'", "")
         End With
 
@@ -37,9 +34,6 @@ Partial Public Class frmMailServers
         With txtSecondaryUsername
             .Text = Replace(.Text, "'", "")
         End With
-        With txtSecondaryPassword
-            .Text = Replace(.Text, "'", "")
-        End With
 
         ' Sanitize - tertiary
         With txtTertiaryServer
@@ -49,9 +43,6 @@ Partial Public Class frmMailServers
             .Text = Replace(.Text, "'", "")
         End With
         With txtTertiaryUsername
-            .Text = Replace(.Text, "'", "")
-        End With
-        With txtTertiaryPassword
             .Text = Replace(.Text, "'", "")
         End With
 

@@ -137,7 +137,6 @@ Public Class frmNodeOverrides
         With Me
             .txtDomain.Text = Strings.Replace(.txtDomain.Text, "'", "")
             .txtUsername.Text = Strings.Replace(.txtUsername.Text, "'", "")
-            .txtPassword.Text = Strings.Replace(.txtPassword.Text, "'", "")
         End With
 
         Dim strErrors As String = ValidateForm()

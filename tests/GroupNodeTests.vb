@@ -30,12 +30,12 @@ Public Class GroupNodeTests
                 Dialog.txtDescription.Text = "Lab o'hosts"
                 Dialog.txtDomain.Text = "workgroup"
                 Dialog.txtUsername.Text = "admin"
-                Dialog.txtPassword.Text = "secret"
+                Dialog.txtPassword.Text = "it's secret"
                 Dialog.cmdAccept.PerformClick()
             End Sub)
         Assert.Contains(Dialogs.Seen, Function(Box) Box.EndsWith("A new record was created"))
         Dim Row As DataRow = Sql("SELECT * FROM Groups WHERE Name = @p0", Name).Rows(0)
-        Assert.Equal({"Lab ohosts", "workgroup", "admin", "secret"}, {Row("Description"), Row("Domain"), Row("Username"), Row("Password")})
+        Assert.Equal({"Lab ohosts", "workgroup", "admin", "it's secret"}, {Row("Description"), Row("Domain"), Row("Username"), Row("Password")})
         Assert.Equal(Sql("SELECT AlertProfileID FROM AlertProfiles WHERE Name = 'Default'").Rows(0)(0), Row("AlertProfileID"))
         Assert.NotNull(Main.navMain.Groups(Name))
     End Sub
@@ -66,11 +66,12 @@ Public Class GroupNodeTests
                 Dialog.txtDescription.Text = "Moved"
                 Dialog.txtDomain.Text = "corp"
                 Dialog.txtUsername.Text = "operator"
+                Dialog.txtPassword.Text = "it's new"
                 Dialog.cmdAccept.PerformClick()
             End Sub)
         Assert.Contains(Dialogs.Seen, Function(Box) Box.EndsWith("An existing record was updated"))
-        Assert.Equal({"Moved", "corp", "operator"}, Sql("SELECT Description, Domain, Username FROM Groups WHERE GroupID = @p0", Group.GroupID).Rows(0).ItemArray)
-        Assert.Equal({"corp", "operator"}, Sql("SELECT Node_Domain, Node_Username FROM Nodes WHERE NodeID = @p0", Node.NodeID).Rows(0).ItemArray)
+        Assert.Equal({"Moved", "corp", "operator", "it's new"}, Sql("SELECT Description, Domain, Username, Password FROM Groups WHERE GroupID = @p0", Group.GroupID).Rows(0).ItemArray)
+        Assert.Equal({"corp", "operator", "it's new"}, Sql("SELECT Node_Domain, Node_Username, Node_Password FROM Nodes WHERE NodeID = @p0", Node.NodeID).Rows(0).ItemArray)
     End Sub
 
     <Fact>
@@ -192,11 +193,11 @@ Public Class GroupNodeTests
                 Assert.Contains(Dialogs.Seen, Function(Box) Box.Contains(" Domain"))
                 Dialog.txtDomain.Text = "branch"
                 Dialog.txtUsername.Text = "svc"
-                Dialog.txtPassword.Text = "pw"
+                Dialog.txtPassword.Text = "p'w"
                 Dialog.lstAlertProfile.Text = Profile.Name
                 Dialog.cmdAccept.PerformClick()
             End Sub)
-        Assert.Equal(New Object() {"branch", "svc", "pw", CInt(Profile.AlertProfileID)}, Sql("SELECT Node_Domain, Node_Username, Node_Password, AlertProfileID FROM Nodes WHERE NodeID = @p0", Node.NodeID).Rows(0).ItemArray)
+        Assert.Equal(New Object() {"branch", "svc", "p'w", CInt(Profile.AlertProfileID)}, Sql("SELECT Node_Domain, Node_Username, Node_Password, AlertProfileID FROM Nodes WHERE NodeID = @p0", Node.NodeID).Rows(0).ItemArray)
     End Sub
 
     <Fact>

@@ -494,7 +494,7 @@ Public Class ReportTests
         f.Show()
         Application.DoEvents()
         Try
-            Assert.Equal({"127.0.0.1", Port, "options@daldania.test", "True", "mailer", "its secret", "", "25"},
+            Assert.Equal({"127.0.0.1", Port, "options@daldania.test", "True", "mailer", "it's secret", "", "25"},
                          {f.txtPrimaryServer.Text, f.txtPrimaryPort.Text, f.txtPrimaryFromAddress.Text, f.chkPrimaryAuth.Checked.ToString(), f.txtPrimaryUsername.Text, f.txtPrimaryPassword.Text, f.txtSecondaryServer.Text, f.txtSecondaryPort.Text})
             Assert.True(f.txtPrimaryUsername.Enabled)
 

@@ -39,6 +39,7 @@ Public Class WmiTests
         Assert.Contains(Dialogs.Seen, Function(Box) Box.EndsWith("Node discovery completed"))
         Assert.Equal(Environment.MachineName.ToLowerInvariant() & ".workgroup", Node("Node_DisplayName"))
         Assert.True(CBool(Node("Node_Monitored")))
+        Assert.Equal("it's secret", Node("Node_Password"))
         Assert.StartsWith("<LI>", CStr(Node("Node_Roles")))
         Assert.Equal(Environment.ProcessorCount, CInt(Node("System_NumberOfLogicalProcessors")))
         Assert.Contains(CStr(Node("OS_Description")), File.ReadAllText("/etc/os-release"))
@@ -193,6 +194,7 @@ Public Class WmiTests
         If Group.GroupID = 0 Then
             Group.Name = GroupName
             Group.Domain = "workgroup"
+            Group.Password = "it's secret"
             Assert.Equal("New", Group.PutRecord())
         End If
         Rediscovering = False
