@@ -197,12 +197,12 @@ Partial Public Class clsNode
                         For i = 0 To UBound(DisksArray)
                             Dim NewLogicalDisk As New clsLogicalDisk(DisksArray(i))
                             Dim tmpIdent As Long = 0
-                            ' Does this drive already exist? (we look for a mounted drive with the same letter & serial number)
-                            SQLCommander = New SqlCommand("SELECT LogicalDiskID FROM LogicalDisks WHERE DriveLetter = @DriveLetter AND VolumeSerialNumber = @VolumeSerialNumber", SQLConnector)
-                            ' The lookup matches on drive letter plus volume serial number only,
-                            ' with no NodeID filter, so it can find a disk row recorded under any
-                            ' node. If several rows match, the loop below keeps the last
-                            ' LogicalDiskID read.
+                            ' Does this drive already exist? (we look for this node's mounted drive with the same letter & serial number)
+                            SQLCommander = New SqlCommand("SELECT LogicalDiskID FROM LogicalDisks WHERE NodeID = @NodeID AND DriveLetter = @DriveLetter AND VolumeSerialNumber = @VolumeSerialNumber", SQLConnector)
+                            ' The lookup matches this node's rows only, so a cloned machine with
+                            ' the same letter and serial keeps its own disk row. If several rows
+                            ' match, the loop below keeps the last LogicalDiskID read.
+                            SQLCommander.Parameters.AddWithValue("@NodeID", NodeID)
                             SQLCommander.Parameters.AddWithValue("@DriveLetter", NewLogicalDisk.DriveLetter & "")
                             SQLCommander.Parameters.AddWithValue("@VolumeSerialNumber", NewLogicalDisk.VolumeSerialNumber & "")
                             Dim datReader As SqlDataReader = SQLCommander.ExecuteReader()
@@ -229,9 +229,9 @@ Partial Public Class clsNode
                             Else
                                 ' Update the existing record (by LogicalDiskID!) to handle cases where changes may occur (device paths for volumes, etc)
                                 SQLCommander = New SqlCommand("UPDATE LogicalDisks SET NodeID=" & NodeID & ",DriveLetter=@DriveLetter,FileSystem=@FileSystem,VolumeLabel=@VolumeLabel,VolumeSerialNumber=@VolumeSerialNumber,Capacity=" & NewLogicalDisk.Capacity & " WHERE LogicalDiskID=" & tmpIdent, SQLConnector)
-                                ' This moves the matched disk row to the current node and
-                                ' refreshes its details while keeping its LogicalDiskID, so
-                                ' anything keyed on that ID stays attached to it.
+                                ' This refreshes the matched disk row's details while keeping
+                                ' its LogicalDiskID, so anything keyed on that ID stays attached
+                                ' to it.
                                 SQLCommander.Parameters.AddWithValue("@DriveLetter", NewLogicalDisk.DriveLetter & "")
                                 SQLCommander.Parameters.AddWithValue("@FileSystem", NewLogicalDisk.FileSystem & "")
                                 SQLCommander.Parameters.AddWithValue("@VolumeLabel", NewLogicalDisk.VolumeLabel & "")

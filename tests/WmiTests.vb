@@ -176,9 +176,15 @@ Public Class WmiTests
         Dim ID As Object = NodeRow(True)("NodeID")
         Sql("UPDATE Nodes SET Node_Updated = @p0 WHERE NodeID = @p1", Now.AddHours(-Global.DaldaNia.My.Settings.IntervalDiscovery - 2), ID)
         Sql("DELETE FROM InstalledPrinters WHERE NodeID = @p0", ID)
+        ' A clone of this machine reports the same drive letter and volume serial.
+        Dim Clone As New clsNode With {.GroupID = CLng(NodeRow()("GroupID")), .Node_DisplayName = "clone.workgroup", .Node_Host = "clone", .Node_Added = Now, .Node_Updated = Now}
+        Assert.Equal("New", Clone.PutRecord())
+        Clone.GetRecordByName(Clone.Node_DisplayName)
+        Sql("INSERT INTO LogicalDisks (NodeID, DriveLetter, VolumeSerialNumber, Capacity) SELECT @p0, DriveLetter, VolumeSerialNumber, 1 FROM LogicalDisks WHERE NodeID = @p1", Clone.NodeID, ID)
         RunWorker(Main.bwDiscovery)
         Assert.True(CDate(NodeRow()("Node_Updated")) > Now.AddMinutes(-5))
         Assert.Equal(2, Count("SELECT COUNT(*) FROM InstalledPrinters WHERE NodeID = @p0", ID))
+        Assert.Equal(Count("SELECT COUNT(*) FROM LogicalDisks WHERE NodeID = @p0", ID), Count("SELECT COUNT(*) FROM LogicalDisks WHERE NodeID = @p0 AND Capacity = 1", Clone.NodeID))
     End Sub
 
     Private Shared ReadOnly Property Main As frmMain
