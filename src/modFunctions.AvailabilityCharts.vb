@@ -392,6 +392,9 @@ Partial Module modFunctions
             SetActiveNode("")
 
         Catch ConnectEx As Exception
+            SRError(ConnectEx.Message)
+            SetActiveGroup("")
+            SetActiveNode("")
         End Try
     End Sub
 

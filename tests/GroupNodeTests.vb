@@ -50,6 +50,18 @@ Public Class GroupNodeTests
         Assert.Equal({Server.Node_DisplayName, Device.Node_DisplayName}, Shown.ItemLinks.Select(Function(Link) Link.Caption).ToArray())
         Assert.Equal("localhost", Shown.ItemLinks(0).Item.Hint)
         Assert.Equal(CInt(Sql("SELECT COUNT(*) FROM Groups").Rows(0)(0)), Main.navMain.Groups.Count)
+
+        ' With the database out of reach, the rebuild reports it and leaves no group or node active.
+        ChooseNode(Group, Server)
+        Dim Kept As String = Global.DaldaNia.My.Settings.Connect_Server
+        Global.DaldaNia.My.Settings.Connect_Server = "127.0.0.2"
+        Try
+            BuildNavBar()
+        Finally
+            Global.DaldaNia.My.Settings.Connect_Server = Kept
+        End Try
+        Assert.NotEmpty(Dialogs.Seen)
+        Assert.Equal({"", ""}, {ActiveGroup, ActiveNode})
     End Sub
 
     <Fact>
