@@ -6,8 +6,8 @@ Partial Public Class frmMailServers
 
     ''' <summary>
     ''' Any of the three Accept buttons ends up here. The order is: strip apostrophes, validate,
-    ''' replace the table contents, then close. Database errors are reported one by one, and the
-    ''' form still closes afterwards.
+    ''' replace the table contents, then close. A database error is reported and the form stays
+    ''' open with the user's entries, so Accept can save them again.
     ''' </summary>
     Public Sub AcceptButtonPressed()
 
@@ -76,13 +76,14 @@ Partial Public Class frmMailServers
             ' reopens it.
             myConn.Open()
             ' The whole table is emptied and rebuilt from the form, so every Accept saves all
-            ' three tiers. A failure here is shown, but the inserts below still run.
+            ' three tiers. A failure here is shown and nothing below runs.
             myCmd = New SqlCommand("DELETE FROM MailServers", myConn)
             myCmd.ExecuteNonQuery()
             myCmd.Dispose()
             myConn.Close()
         Catch ex As Exception
             SRError(ex.Message)
+            Return
         Finally
             myConn.Close()
         End Try
@@ -111,6 +112,7 @@ Partial Public Class frmMailServers
                 myConn.Close()
             Catch ex As Exception
                 SRError(ex.Message)
+                Return
             Finally
                 myConn.Close()
             End Try
@@ -132,6 +134,7 @@ Partial Public Class frmMailServers
                 myConn.Close()
             Catch ex As Exception
                 SRError(ex.Message)
+                Return
             Finally
                 myConn.Close()
             End Try
@@ -153,6 +156,7 @@ Partial Public Class frmMailServers
                 myConn.Close()
             Catch ex As Exception
                 SRError(ex.Message)
+                Return
             Finally
                 myConn.Close()
             End Try

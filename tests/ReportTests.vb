@@ -508,6 +508,18 @@ Public Class ReportTests
             Assert.Contains("X-MailFrom: options@daldania.test", Mail)
             Assert.Contains("X-RcptTo: tester@localhost", Mail)
             Assert.Contains("This is a test email from Dordalin Rex", Mail)
+
+            ' With the database out of reach, Accept reports it once and keeps the form and its entries.
+            Dim Server As String = S.Connect_Server
+            S.Connect_Server = "127.0.0.2"
+            Try
+                Dialogs.Reset()
+                Click(f.cmdAcceptPri)
+            Finally
+                S.Connect_Server = Server
+            End Try
+            Assert.True(f.Visible)
+            Assert.Single(Dialogs.Seen)
         Finally
             f.Dispose()
             Sql("UPDATE MailServers SET RequireAuthentication = 0")
