@@ -10,8 +10,8 @@ Partial Module modFunctions
 
     ''' <summary>
     ''' Rebuilds the round-trip chart for ActiveNode from its PerfAvailability readings. The old
-    ''' series is cleared first, so any failure or empty result leaves the chart blank, and every
-    ''' exception is swallowed without a message.
+    ''' series is cleared first, so any failure or empty result leaves the chart blank, and an
+    ''' exception is reported through SRError.
     ''' </summary>
     Public Sub SnapshotRoundTripTime()
         Dim myConnection As SqlConnection = Nothing
