@@ -208,9 +208,9 @@ Public Class frmAddGroup
     ''' </summary>
     Private Sub cmdAccept_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAccept.Click
         With Me
-            ' Apostrophes are removed from every text field but the password and written back into the boxes before
-            ' validation runs. A name made only of apostrophes therefore becomes empty and fails
-            ' the Group Name check.
+            ' Apostrophes are removed from every text field but the password and written back
+            ' into the boxes before validation runs. A name made only of apostrophes therefore
+            ' becomes empty and fails the Group Name check.
             .txtName.Text = Replace(.txtName.Text, "'", "")
             .txtDescription.Text = Replace(.txtDescription.Text, "'", "")
             .txtDomain.Text = Replace(.txtDomain.Text, "'", "")
